@@ -1,0 +1,268 @@
+Imports System.Data.SQLite
+Imports System.Data.OleDb
+Imports Newtonsoft.Json
+Imports System.ServiceModel
+Imports CentralPix.Net.CentralPix
+Imports System.Reflection.Emit
+
+Module PDV
+
+    Public Enum PermiteFinalizarVendaPosteriormente As Byte
+        Nao = 0
+        PgtosDiferenteCartaoPix = 1
+        PgtosSemIntegracaoTefSmartPos = 2
+        Todos = 3
+    End Enum
+
+    Public glCodigoTerminal As Integer
+    Public glEmVenda As Boolean
+    Public glCresceVendasHabilitado As Boolean
+    Public glCodigoOperador As Long
+    Public glLayoutImpresaoNFe As String
+
+    Public glControleNFe As Double
+    Public glTblMovimento As SQLiteData.RecordsetSQLite
+
+    Public glCommander As CentralCompumate.Net.Commander
+
+
+    ''' <summary>
+    ''' Returns True only after the back office reports no message and the local rows are written.
+    ''' If the sale is not found locally, nothing is sent and the result is False.
+    ''' </summary>
+    Public Function RetaguardaCriarNFe(byControle As String) As Boolean
+        Dim mySQL As String = ""
+        Dim tblFilial As New SQLiteData.RecordsetSQLite()
+        Dim tblMovimentoNFe As New SQLiteData.RecordsetSQLite()
+        Dim myRecord As New CentralCompumate.Net.Recordset
+
+        '/* Apresenta mensagem */
+        Dim frmMSG As New frmMensagem("Gerando NFe...", "Aguarde", frmMensagem.TipoMensagem.Mensagem, 1)
+        frmMSG.Show()
+        DoEvents()
+
+        '/* Recupera dados para gerar NFe */
+        mySQL = "SELECT Movimento.Filial"
+        mySQL = mySQL & " FROM Movimento"
+        ' Single quotes are doubled so the text stays one SQLite literal. Every local query on
+        ' byControle does the same.
+        mySQL = mySQL & " WHERE Movimento.Controle = '" & Replace(byControle, "'", "''") & "'"
+        tblFilial.Open(mySQL, dbCupomLite, True, 0, 10)
+
+        If tblFilial.EOF = False Then
+            ' The back-office script works on glControleNFe, not byControle, so glControleNFe must
+            ' hold this sale's back-office control before the call.
+            mySQL = "DECLARE @MovimentoControle FLOAT
+                        DECLARE @MensagemRetorno VARCHAR(4000)
+                        DECLARE @StatusMovimento INT
+                        DECLARE @TemControleOrigemItem INT
+                        DECLARE @Nota INT
+                        DECLARE @Serie VARCHAR(2)
+                        DECLARE @Ambiente INT
+                        DECLARE @Versao VARCHAR(10)
+                        DECLARE @Status INT
+                        DECLARE @tpEmis INT
+                        DECLARE @StatusCancelar INT
+
+                        SET @MovimentoControle = '" & glControleNFe & "'
+                        SET @TemControleOrigemItem = 0
+                        SET @Ambiente = 0
+
+                        SET @Nota = 0
+                        SET @Serie = ''
+                        SET @Ambiente = 0
+                        SET @Versao = ''
+                        SET @tpEmis = 0
+                        SET @TemControleOrigemItem = 0
+
+                        EXEC GERAL..ImprimirCupomVerificar " & tblFilial("Filial") & ", " & glCodigoTerminal & ", " & glCodigoOperador & ", @MovimentoControle, @MensagemRetorno OUTPUT, 'NFe'
+                     
+                        IF ISNULL(@MensagemRetorno, '') = '' BEGIN
+            	            EXEC GERAL..ImprimirCupomGerar " & tblFilial("Filial") & ", " & glCodigoTerminal & ", " & glCodigoOperador & ", @MovimentoControle, 0, 'NFe'		
+                     
+            	            --Procurando status digitado para o novo pedido(Setando os dois status, Digitado e logo em seguida o Faturado)
+            	            EXEC GERAL..BuscaCodigoStatusTipo 2, @StatusMovimento OUTPUT, " & glCodigoOperador & ", 0, @MovimentoControle
+            	            IF ISNULL(@StatusMovimento, 0) <> 0 BEGIN
+            		            EXEC GERAL..GravaHistoricoPedido " & glCodigoOperador & ", 0, @MovimentoControle, @StatusMovimento, 1, 'Cupom gerado pela SP GerarCupomTEFTransacao'
+            	            END
+                        END ELSE BEGIN
+                            IF @TemControleOrigemItem = 1 BEGIN
+                                UPDATE DIVERSOS..AgroMovimentoItem SET ControleOrigem = Temp.ControleOrigem, DataTransmissao = GETDATE(), DataAlt = GETDATE() FROM DIVERSOS..AgroMovimentoItem INNER JOIN #TempAgroMovimentoItem AS Temp ON AgroMovimentoItem.ControleOrigem = Temp.ControleDestino                                         
+                            END
+                        END
+
+                        SELECT @Nota = NotaNFE, @Serie = SerieNFE, @Ambiente = Ambiente, @Versao = Versao, @Status = Status, @tpEmis = tpEmis FROM GERAL..MovimentoNFE WHERE Controle = @MovimentoControle                
+                        SELECT @MensagemRetorno AS MensagemRetorno, @MovimentoControle AS Controle, @Nota AS Nota, @Serie AS Serie, @Ambiente AS Ambiente, @Versao AS Versao, @Status AS Status, @StatusCancelar AS StatusCancelar, @tpEmis AS tpEmis"
+
+            '/* GeraNFe Retaguarda */
+            tblFilial.OpenService(mySQL, "CaldaRioGerandoNFe", "GERAL", False, True)
+            ' The script is logged after it runs, so a run that fails inside OpenService may leave
+            ' no log entry.
+            glCommander.GravarLog("COMANDO PARA GERAR NFE:" & mySQL, True, "", "")
+
+            frmMSG.Dispose()
+
+            '/* Apresenta mensagens 'não' encotradas no SQL acima */
+            If tblFilial.EOF = False Then
+                If tblFilial("MensagemRetorno") <> "" Then
+                    ' Cancel only reopens the message. The loop ends only when the operator
+                    ' presses OK.
+                    Do Until MsgBoxNovo("Erro ao gerar NF-e:" & vbCrLf & tblFilial("MensagemRetorno"), "Mensagem", frmMensagem.TipoMensagem.MensagemOkCancelar, 2) = DialogResult.OK
+                    Loop
+                    Return False
+                Else
+                    '/* Libera venda */
+                    glEmVenda = False
+
+                    '/* Atualiza MovimentoNFE */
+                    myRecord.Clear()
+                    myRecord.Add("Nota", tblFilial("Nota"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("Serie", tblFilial("Serie"), CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("Especie", "55", CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.Data_Hora_3)
+                    myRecord.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    dbCupomLite.Execute("UPDATE Movimento " & myRecord.Update(False) & " WHERE Controle = '" & Replace(byControle, "'", "''") & "'")
+
+                    '/* Requery Movimento */
+                    glTblMovimento.Requery()
+
+                    '/* Atualiza Status Cancelar */
+                    myRecord.Clear()
+                    ' Controle and ControleOriginal both get byControle, so the local MovimentoNFE
+                    ' row refers to itself as its origin.
+                    myRecord.Add("Controle", byControle, CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("ControleOriginal", byControle, CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("NotaNfe", glTblMovimento("Nota"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("FilialNfe", glTblMovimento("Filial"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("SerieNfe", glTblMovimento("Serie"), CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("DataNfe", glTblMovimento("Data"), CentralCompumate.Net.Recordset.TP.Data_Hora_3)
+                    myRecord.Add("finNFE", 1, CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("tpEmis", tblFilial("tpEmis"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("Status", tblFilial("Status"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("Ambiente", tblFilial("Ambiente"), CentralCompumate.Net.Recordset.TP.Inteiro_0)
+                    myRecord.Add("Terminal", glCodigoTerminal, CentralCompumate.Net.Recordset.TP.Inteiro_0)
+                    myRecord.Add("Versao", tblFilial("Versao"), CentralCompumate.Net.Recordset.TP.Caracter_2)
+                    myRecord.Add("ModeloNFe", 55, CentralCompumate.Net.Recordset.TP.Inteiro_0)
+                    myRecord.Add("StatusCancelar", tblFilial("StatusCancelar"), CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    myRecord.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.Data_Hora_3)
+                    myRecord.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Inteiro_1)
+                    dbCupomLite.Execute("INSERT INTO MovimentoNFE " & myRecord.Insert(False))
+                    myRecord.Add("", Nothing, CentralCompumate.Net.Recordset.TP.Inteiro_0)
+
+                    '/* Atualiza Status Movimento para Gerando NFe */
+                    myRecord.Add("ECFStatus", 3, CentralCompumate.Net.Recordset.TP.Inteiro_0)
+                    ' ECFStatus 3 is written only after the MovimentoNFE row exists, so a sale
+                    ' marked this way always has a local NFe row.
+                    dbCupomLite.Execute("UPDATE Movimento " & myRecord.Update(False) & " WHERE Controle = '" & Replace(byControle, "'", "''") & "'")
+
+                    '/* Atualiza status da NFe na tela */
+                    If glCommander.ValNull(glTblMovimento("DocumentoDesconto"), "") <> "" And glCresceVendasHabilitado Then
+                        Dim myCresceVendas As New CresceVendas
+                        myCresceVendas.Processa(CresceVendas.Tipo.CompraFinal)
+                    End If
+                    Dim myNFe As New NFCe
+                    ' tblFilial("Controle") is the back-office control from the script, while
+                    ' byControle is the local one. Both are passed so the screen can link them.
+                    myNFe.NFeAtualizarVisualizar(byControle, tblFilial("Controle"), True)
+
+                    '/* Imprime NFce se modo de impressão estiver em Fiscal */
+                    If glLayoutImpresaoNFe <> "Não Fiscal" Then
+                        Basico.glFiscal.ecf_ImprimirComprovantes(byControle, False, True)
+                    End If
+
+                    '/* Fecha mensagem */
+                    frmMSG.Dispose()
+
+                    '/* Monta NFe/NFCe */
+                    tblMovimentoNFe.Open("SELECT Status FROM MovimentoNFE WHERE Controle = '" & Replace(byControle, "'", "''") & "'", dbCupomLite, True, 0, 10)
+                    ' Status is read after NFeAtualizarVisualizar, so it reflects what that call
+                    ' left in MovimentoNFE. Status 2 opens maintenance, and status 3 or 4 prints
+                    ' the receipt.
+                    If tblMovimentoNFe.EOF = False Then
+                        '/*Verifica se a NFCe foi Bloqueada pela Sefaz*/
+                        If tblMovimentoNFe.Item("Status") = 2 Then
+                            '/* mostra mensagem para reenviar */
+                            frmNFCeManutencao.ShowDialog()
+                        End If
+
+                        ' *Verifica se a NFCe foi confirmada com sucesso*
+                        If tblMovimentoNFe.Item("Status") = 3 Or tblMovimentoNFe.Item("Status") = 4 Then
+                            Call myNFe.ImprimirCupom(byControle, False, "", False, False)
+                        End If
+                    End If
+
+
+                    ' True is returned whatever the status, even when no receipt was printed.
+                    Return True
+                End If
+            Else
+                ' The service returned no row at all, as opposed to a row carrying an error
+                ' message.
+                Call MsgBoxNovo("Erro ao gerar NF-e", "Mensagem", frmMensagem.TipoMensagem.MensagemOkCancelar, 2)
+                Return False
+            End If
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Copies the back office's recalculated order totals and item values into the local database.
+    ''' It does nothing when glControleNFe is 0.
+    ''' </summary>
+    Sub RetaguardaAtualizaValoresClassTrib()
+        Dim tblCalcular As New CentralCompumate.Net.Recordset
+        Dim tblMovimento As New SQLiteData.RecordsetSQLite
+        Dim mySQL As String
+
+        '/* Valida se NFe foi gerada */
+        If glControleNFe = 0 Then
+            Exit Sub
+        End If
+
+        '/* Recupera valores das tabelas de retaguarda para propagar para o SQlite */
+        mySQL = "SELECT Item, Movimento.ValorNota PedidoValorNota, Movimento.ValorAcrescimo PedidoValorAcrescimo, Movimento.ValorDesconto PedidoValorDesconto, MovimentoItem.ValorDesconto ItemValorDesconto, "
+        mySQL &= " MovimentoItem.ValorDescontoRateio ItemValorDescontoRateio, MovimentoItem.ValorAcrescimoRateio ItemValorAcrescimoRateio, MovimentoItem.ValorUnitario ItemValorUnitario, "
+        mySQL &= " MovimentoItem.ValorUnitarioAux ItemValorUnitarioAux, MovimentoItem.TotalItem ItemTotalItem "
+        mySQL &= " FROM Movimento"
+        mySQL &= " INNER JOIN MovimentoItem ON MovimentoItem.ItemControle = Movimento.Controle"
+        ' The INNER JOIN returns no rows for an order without items. In that case even the order
+        ' totals are not copied.
+        mySQL &= " WHERE Movimento.Controle = " & glControleNFe
+        mySQL &= " ORDER BY MovimentoItem.Item ASC"
+
+        tblCalcular.OpenService(mySQL, "Movimento", "Geral", False, True, 0)
+        If tblCalcular.EOF = False Then
+            '/* Atualiza Movimento */
+            tblMovimento.Add("", Nothing, SQLiteData.RecordsetSQLite.TP.Decimal_0)
+            ' Every joined row repeats the order totals, so the first row is enough for Movimento.
+            tblMovimento.Add("ValorNota", tblCalcular.Fields("PedidoValorNota"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+            tblMovimento.Add("ValorAcrescimo", tblCalcular.Fields("PedidoValorAcrescimo"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+            tblMovimento.Add("ValorDesconto", tblCalcular.Fields("PedidoValorDesconto"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+            tblMovimento.Add("DataAlt", Today & " " & TimeOfDay, SQLiteData.RecordsetSQLite.TP.Data_Hora_3)
+            tblMovimento.Add("OperadorAlt", glCodigoOperador, SQLiteData.RecordsetSQLite.TP.Inteiro_1)
+            ' Local rows are matched by glTblMovimento("Controle"), so glTblMovimento must be
+            ' positioned on the same sale as glControleNFe.
+            dbCupomLite.Execute("UPDATE Movimento " & tblMovimento.Update() & " WHERE Controle = '" & glTblMovimento("Controle").ToString & "'")
+
+            While tblCalcular.EOF = False
+                tblMovimento.Add("", Nothing, SQLiteData.RecordsetSQLite.TP.Decimal_0)
+
+                '/* Atualiza MovimentoItem */                
+                tblMovimento.Add("ValorDesconto", tblCalcular.Fields("ItemValorDesconto"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("ValorDescontoRateio", tblCalcular.Fields("ItemValorDescontoRateio"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("ValorAcrescimoRateio", tblCalcular.Fields("ItemValorAcrescimoRateio"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("ValorUnitario", tblCalcular.Fields("ItemValorUnitario"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("ValorUnitarioAux", tblCalcular.Fields("ItemValorUnitarioAux"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("TotalItem", tblCalcular.Fields("ItemTotalItem"), SQLiteData.RecordsetSQLite.TP.Decimal_0)
+                tblMovimento.Add("DataAlt", Today & " " & TimeOfDay, SQLiteData.RecordsetSQLite.TP.Data_Hora_3)
+                tblMovimento.Add("OperadorAlt", glCodigoOperador, SQLiteData.RecordsetSQLite.TP.Inteiro_1)
+                ' Items are matched by Item number. A back-office item with no local counterpart
+                ' updates zero rows and raises no error.
+                dbCupomLite.Execute("UPDATE MovimentoItem " & tblMovimento.Update() & " WHERE Controle = '" & glTblMovimento("Controle").ToString & "' AND Item = " & tblCalcular.Fields("Item"))
+
+                tblCalcular.MoveNext()
+            End While
+        End If
+    End Sub
+
+
+End Module

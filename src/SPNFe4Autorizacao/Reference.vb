@@ -1,0 +1,19 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace SPNFe4Autorizacao
+	
+	''' <summary>
+	''' Handler signature for completion of the asynchronous batch authorisation call.
+	''' </summary>
+	<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9221.0")>  _
+	Public Delegate Sub nfeAutorizacaoLoteCompletedEventHandler(ByVal sender As Object, ByVal e As nfeAutorizacaoLoteCompletedEventArgs)
+	
+	''' <summary>
+	''' Handler for the zipped batch variant, which has its own event-args type.
+	''' </summary>
+	<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9221.0")>  _
+	Public Delegate Sub nfeAutorizacaoLoteZipCompletedEventHandler(ByVal sender As Object, ByVal e As nfeAutorizacaoLoteZipCompletedEventArgs)
+	
+End Namespace

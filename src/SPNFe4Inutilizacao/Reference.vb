@@ -1,0 +1,13 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace SPNFe4Inutilizacao
+	
+	''' <summary>
+	''' Handler signature for completion of the asynchronous voiding call.
+	''' </summary>
+	<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9221.0")>  _
+	Public Delegate Sub nfeInutilizacaoNFCompletedEventHandler(ByVal sender As Object, ByVal e As nfeInutilizacaoNFCompletedEventArgs)
+	
+End Namespace

@@ -1,0 +1,13 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace SPNFe4RecepcaoEvento
+	
+	''' <summary>
+	''' Handler signature for completion of the asynchronous event call.
+	''' </summary>
+	<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9221.0")>  _
+	Public Delegate Sub nfeRecepcaoEventoNFCompletedEventHandler(ByVal sender As Object, ByVal e As nfeRecepcaoEventoNFCompletedEventArgs)
+	
+End Namespace

@@ -1,0 +1,62 @@
+Module Threads
+    ''' <summary>
+    ''' Both callbacks run on thread-pool threads. The version/load check first fires after 60 s and
+    ''' then every 60 s. The general tasks fire after 10 s and then every 10 s.
+    ''' </summary>
+    Public Sub IniciarThreads()
+        'Verificar Versão Carga
+        fVerificarVersaoCarga = New VerificarVersaoCarga
+        fDelegateVerificarVersao = AddressOf fVerificarVersaoCarga.Processar
+        fTimerVerificarVersao = New System.Threading.Timer(fDelegateVerificarVersao, Nothing, 60000, 60000)
+
+        'Verificar Geral
+        fVerificarGeral = New ThreadsSerializadas
+        fDelegateGeral = AddressOf fVerificarGeral.Processar
+        fTimerGeral = New System.Threading.Timer(fDelegateGeral, Nothing, 10000, 10000)
+    End Sub
+    ''' <summary>
+    ''' A worker that is running gets 1 (pause requested). An idle one is marked 2 (paused) at once.
+    ''' </summary>
+    Public Sub PausarThreads()
+        If fVerificarVersaoCarga.pbRodando = True Then
+            fVerificarVersaoCarga.pbPausarThread = 1 '1 - pausar
+        Else
+            fVerificarVersaoCarga.pbPausarThread = 2 '2 - pausada
+        End If
+
+        If fVerificarGeral.pbRodando = True Then
+            fVerificarGeral.pbPausarThread = 1 '1 - pausar
+        Else
+            fVerificarGeral.pbPausarThread = 2 '2 - pausada
+        End If
+    End Sub
+    ''' <summary>
+    ''' True only when both workers report 2, so a caller can poll this after PausarThreads.
+    ''' </summary>
+    Public Function ThreadsPausadas() As Boolean
+        ThreadsPausadas = False
+        If fVerificarVersaoCarga.pbPausarThread = 2 Then
+            If fVerificarGeral.pbPausarThread = 2 Then
+                Return True
+            End If
+        End If
+    End Function
+    ''' <summary>
+    ''' Sets both back to 0 whatever state they reached, including a pause not yet acknowledged.
+    ''' </summary>
+    Public Sub ContinuarThreads()
+        fVerificarVersaoCarga.pbPausarThread = 0 '0 - nada
+        fVerificarGeral.pbPausarThread = 0 '0 - nada
+    End Sub
+
+    ''' <summary>
+    ''' The timers are kept in module fields so they stay referenced and keep firing.
+    ''' </summary>
+    Private fDelegateVerificarVersao As System.Threading.TimerCallback
+    Private fTimerVerificarVersao As System.Threading.Timer
+    Private fVerificarVersaoCarga As VerificarVersaoCarga
+
+    Private fDelegateGeral As System.Threading.TimerCallback
+    Private fTimerGeral As System.Threading.Timer
+    Private fVerificarGeral As ThreadsSerializadas
+End Module

@@ -1,0 +1,456 @@
+Imports System.Guid
+Imports CentralCompumate.Net
+
+Partial Public Class frmExtratoCliente
+    Inherits System.Windows.Forms.Form
+
+    Public Sub Totais()
+
+        Dim lData As Recordset = New Recordset, sCmd, sTitulo, sParcela As String, sAux As String = ""
+
+        If CDbl(txtForcli.Text) = 0 Then Exit Sub
+
+        sCmd = ""
+        If cmbRecPag.Text = "Receber" Then
+            sCmd = " and recpag = 0 "
+        Else
+            sCmd = " and recpag = 1 "
+        End If
+
+        If CInt(txtFilial.Text) > 0 Then sCmd = sCmd & " and titulo.filial = " & txtFilial.Text
+
+        sTitulo = "Titulo"
+        sParcela = "TituloParcelas"
+        sAux = "Select count(distinct(tituloparcelas.controletitulo)), sum(valor) "
+        sAux = sAux & " from " & sTitulo & " as titulo inner join " & sParcela & " as tituloparcelas on titulo.controle = tituloparcelas.controletitulo "
+        sAux = sAux & " inner join tipocontas on tituloparcelas.tipo = tipocontas.codigo "
+        sAux = sAux & " where forcli = " & Me.txtForcli.Text
+        sAux = sAux & " and tipocontas.vendacompra = 1 " & sCmd
+
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        If lData.EOF Then Exit Sub
+
+        Me.txtCont0.Value = glCommander.ValNull(lData.Fields(0), "**")
+        Me.txtVal0.Value = glCommander.ValNull(lData.Fields(1), "**")
+
+        sAux = "Select count(distinct(tituloparcelas.controletitulo)), sum(valor) "
+        sAux = sAux & " from " & sTitulo & " as titulo inner join " & sParcela & " as tituloparcelas on titulo.controle = tituloparcelas.controletitulo "
+        sAux = sAux & " inner join tipocontas on tituloparcelas.tipo = tipocontas.codigo "
+        sAux = sAux & " where forcli = " & Me.txtForcli.Text
+        sAux = sAux & " and tipocontas.vendacompra = 1 and (grupo = 1 or tipocontas.nome like 'ENTRADA%')" & sCmd
+
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        Me.txtCont2.Value = glCommander.ValNull(lData.Fields(0), "**")
+        Me.txtVal2.Value = glCommander.ValNull(lData.Fields(1), "**")
+
+        Me.txtCont1.Value = CDbl(Me.txtCont0.Text) - CDbl(Me.txtCont2.Text)
+        Me.txtVal1.Value = CDbl(Me.txtVal0.Text) - CDbl(Me.txtVal2.Text)
+
+        'Em Atraso
+        sAux = "Select Count(tituloparcelas.controle), sum(valor) FROM (Titulo INNER JOIN TituloParcelas ON Titulo.Controle = TituloParcelas.ControleTitulo) INNER JOIN TipoContas ON TituloParcelas.Tipo = TipoContas.Codigo where tipocontas.grupo = 2 and data <= datavcto and forcli = " & Me.txtForcli.Text
+        sAux = sAux & sCmd
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        Me.txtCont3.Value = glCommander.ValNull(lData.Fields(0), "**")
+        Me.txtVal3.Value = glCommander.ValNull(lData.Fields(1), "**")
+
+        'Atraso
+        sAux = "Select Count(tituloparcelas.controle), sum(valor) FROM (Titulo INNER JOIN TituloParcelas ON Titulo.Controle = TituloParcelas.ControleTitulo) INNER JOIN TipoContas ON TituloParcelas.Tipo = TipoContas.Codigo where tipocontas.grupo = 2 and data > datavcto and forcli = " & Me.txtForcli.Text
+        sAux = sAux & sCmd
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        Me.txtCont4.Value = glCommander.ValNull(lData.Fields(0), "**")
+        Me.txtVal4.Value = glCommander.ValNull(lData.Fields(1), "**")
+
+        'Parcelas Vencidas
+        sAux = "Select tituloparcelas.controletitulo, parcela, Sum(tituloparcelas.valor * tipoacao) as saldo " & _
+               "FROM (Titulo INNER JOIN TituloParcelas ON Titulo.Controle = " & _
+               "TituloParcelas.ControleTitulo) INNER JOIN TipoContas ON " & _
+               "TituloParcelas.Tipo = TipoContas.Codigo where datavcto < " & _
+               glCommander.DataPesquisa(Today) & " And forcli = " & Me.txtForcli.Text
+        sAux = sAux & sCmd
+        sAux = sAux & " group by tituloparcelas.controletitulo, parcela " & _
+               "having Sum(tituloparcelas.valor * tipoacao) > 0 "
+
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        If Not lData.EOF Then
+            While Not lData.EOF
+                Me.txtCont5.Value = Me.txtCont5.Text + 1
+                Me.txtVal5.Value = Me.txtVal5.Text + glCommander.ValNull(lData.Fields("Saldo"), "**")
+                lData.MoveNext()
+            End While
+        End If
+
+        'Parcelas a Vencer
+        sAux = "Select tituloparcelas.controletitulo, parcela, Sum(tituloparcelas.valor * tipoacao) as saldo " & _
+               "FROM (Titulo INNER JOIN TituloParcelas ON Titulo.Controle = " & _
+               "TituloParcelas.ControleTitulo) INNER JOIN TipoContas ON " & _
+               "TituloParcelas.Tipo = TipoContas.Codigo where dataVcto >= " & _
+               glCommander.DataPesquisa(Today) & " And forcli = " & Me.txtForcli.Text
+        sAux = sAux & sCmd
+        sAux = sAux & " group by tituloparcelas.controletitulo, parcela " & _
+               "having Sum(tituloparcelas.valor * tipoacao) > 0 "
+
+        lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
+
+        If Not lData.EOF Then
+            While Not lData.EOF
+                Me.txtCont6.Value = Me.txtCont6.Text + 1
+                Me.txtVal6.Value = Me.txtVal6.Text + glCommander.ValNull(lData.Fields("Saldo"), "**")
+                lData.MoveNext()
+            End While
+        End If
+
+    End Sub
+
+    Private Sub cmdTodos_Click(sender As Object, e As EventArgs) Handles cmdTodos.Click
+
+        MarcarTodos()
+
+    End Sub
+
+    Public Sub MarcarTodos()
+
+        Dim lData As Recordset = New Recordset, lGuid As Guid = NewGuid()
+
+        Select Case MsgBox("Considerar o Juro por Atraso (se tiver) ?", MsgBoxStyle.Question + vbYesNo, "Mensagem")
+
+            Case MsgBoxResult.Yes
+                fComJuro = True
+                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 255, PgtoSemJuro = 0 WHERE IDterminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+                End While
+                lData.OpenService("Select isnull(sum(saldoparcela),0) as valor from ExtratoCC where IDterminal = " & glCommander.IDTerminal, "ExtratoCC", "CRP0001", False, True, 0)
+
+            Case Else
+                fComJuro = False
+                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 0, PgtoSemJuro = 255 WHERE IDterminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+                End While
+                lData.OpenService("SELECT ISNULL(SUM(SaldoParcela - JuroAtraso),0) AS Valor FROM ExtratoCC WHERE IDterminal = " & glCommander.IDTerminal, "ExtratoCC", "CRP0001", False, True, 0)
+
+        End Select
+
+        If Not lData.EOF Then Me.txtTotalLiquidar.Value = Format(lData.Fields("Valor"), "#,###,##0.00")
+
+        AtualizaMarcadores()
+
+    End Sub
+
+    Private Sub AtualizaMarcadores()
+
+        Dim lData As Recordset = New Recordset, lLin As Integer
+
+        lData.OpenService("Select * from extratocc where saldoparcela > 0 and IDterminal = " & glCommander.IDTerminal & " order by datavcto, autonumero", "ExtratoCC", "CRP0001", False, True, 0)
+        lData.MoveFirst()
+        While Not lData.EOF
+            For lLin = 0 To Me.grd.RowCount - 1
+                If Not IsDBNull(grd.Rows(lLin).Cells(0).Value) Then
+                    If lData.Fields("Titulo") = grd.Rows(lLin).Cells("Titulo").Value And lData.Fields("Parc") = grd.Rows(lLin).Cells("Parc").Value And lData.Fields("Serie") = glCommander.ValNull(grd.Rows(lLin).Cells("Serie").Value, "") Then
+                        grd.Rows(lLin).Cells("PgtoSemJuro").Value = False
+                        grd.Rows(lLin).Cells("PgtoComJuro").Value = False
+                        If lData.Fields("PgtoComJuro") = 255 Then
+                            grd.Rows(lLin).Cells("PgtoComJuro").Value = True
+                            grd.Rows(lLin).Cells("PgtoSemJuro").Value = False
+                        End If
+                        If lData.Fields("PgtoSemJuro") = 255 Then
+                            grd.Rows(lLin).Cells("PgtoSemJuro").Value = True
+                            grd.Rows(lLin).Cells("PgtoComJuro").Value = False
+                        End If
+                        Exit For
+                    End If
+                Else
+                    grd.Rows(lLin).Cells("PgtoSemJuro").Value = False
+                    grd.Rows(lLin).Cells("PgtoComJuro").Value = False
+                End If
+            Next
+            lData.MoveNext()
+        End While
+
+    End Sub
+
+    Private Sub cmdNenhum_Click(sender As Object, e As EventArgs) Handles cmdNenhum.Click
+        DesmarcarTodos()
+    End Sub
+
+    Public Sub DesmarcarTodos()
+
+        Dim lGuid As Guid = NewGuid()
+        While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 0, PgtoSemJuro = 0 WHERE IDterminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+        End While
+        Me.txtTotalLiquidar.Value = 0
+        AtualizaMarcadores()
+
+    End Sub
+
+    Public Function OperadorContaCorrente() As String
+
+        Dim lData As Recordset = New Recordset, sRetorno As String = ""
+
+        lData.OpenService("SELECT ContaCorrente FROM Operador WHERE Codigo = " & glCodigoOperador, "Operador", "GERAL", False, True, 0)
+        If Not lData.EOF Then
+            On Error Resume Next
+            If lData.Fields("ContaCorrente") = 1 Then sRetorno = "R"
+            If lData.Fields("ContaCorrente") = 2 Then sRetorno = "P"
+            On Error GoTo 0
+        End If
+        OperadorContaCorrente = sRetorno
+    End Function
+
+    Private Sub txtForcli_LostFocus(sender As Object, e As EventArgs) Handles txtForcli.LostFocus
+
+        If Me.txtForcli.Value > 0 And Me.txtForcli.Value <> fUltimoCliente Then
+            Me.txtDataI.Text = RetornaData_PrimeiroTituloEmAberto(Me.txtForcli.Value)
+            fUltimoCliente = CDbl(Me.txtForcli.Value)
+        End If
+
+    End Sub
+
+    Private Sub txtForcli_TextChanged(sender As Object, e As EventArgs) Handles txtForcli.TextChanged
+
+        Me.List1.Items.Clear()
+        Me.List1.Visible = False
+        Me.lblSaldoLimite.Text = ""
+        Me.txtSaldoLimite.Visible = False
+
+    End Sub
+
+    Public Function RetornaData_PrimeiroTituloEmAberto(byForcli As Double) As String
+
+        Dim lData As Recordset = New Recordset, sCmd As String = ""
+
+        sCmd = "select top 1 min(data) as data, sum(valor * tipocontas.tipoacao)"
+        sCmd = sCmd & "from titulo "
+        sCmd = sCmd & "inner join tituloparcelas on titulo.controle = tituloparcelas.controletitulo "
+        sCmd = sCmd & "inner join tipocontas on tituloparcelas.tipo = tipocontas.codigo "
+        sCmd = sCmd & "Where forcli = " & byForcli & " And data Is Not NULL "
+        sCmd = sCmd & "group by titulo.controle, tituloparcelas.parcela "
+        sCmd = sCmd & "Having Sum(Valor * tipocontas.tipoacao) <> 0 "
+        sCmd = sCmd & "order by min(data) "
+
+        lData.OpenService(sCmd, "Titulo", "CRP0001", False, True, 0)
+
+        If lData.EOF Then
+            RetornaData_PrimeiroTituloEmAberto = glCommander.BuscaEntradaPadraoSQLite("ExtratoClienteDATAINICIAL", dbGeralLite)
+        Else
+            If IsDate(lData.Fields("Data")) And lData.Fields("Data") <> "00:00:00" Then
+                RetornaData_PrimeiroTituloEmAberto = lData.Fields("Data")
+            Else
+                RetornaData_PrimeiroTituloEmAberto = glCommander.BuscaEntradaPadraoSQLite("ExtratoClienteDATAINICIAL", dbGeralLite)
+            End If
+        End If
+
+        If RetornaData_PrimeiroTituloEmAberto = "" Then
+            RetornaData_PrimeiroTituloEmAberto = "01/01/1900"
+        End If
+        If RetornaData_PrimeiroTituloEmAberto = "00:00:00" Then
+            RetornaData_PrimeiroTituloEmAberto = "01/01/1900"
+        End If
+
+        If lData.State = 1 Then lData.Close()
+
+    End Function
+
+    Private Sub chkSomenteAberto_CheckedChanged(sender As Object, e As EventArgs) Handles chkSomenteAberto.CheckedChanged
+    End Sub
+
+    Private Sub chkSomenteAberto_Click(sender As Object, e As EventArgs) Handles chkSomenteAberto.Click
+
+        If grd.RowCount > 0 Then AtualizaGrid()
+
+    End Sub
+
+    Private Sub cmdConsultar_Click(sender As Object, e As EventArgs) Handles cmdConsultar.Click
+        Consultar()
+    End Sub
+
+    Private Sub chkIgnorarJuroMora_Click(sender As Object, e As EventArgs) Handles chkIgnorarJuroMora.Click
+
+        If grd.RowCount > 0 Then Consultar()
+        If chkIgnorarJuroMora.Checked Then
+            chkIgnorarJuroMora.ForeColor = Color.Red
+        Else
+            chkIgnorarJuroMora.ForeColor = Color.Black
+        End If
+
+    End Sub
+
+    Private Sub chkComProduto_Click(sender As Object, e As EventArgs) Handles chkComProduto.Click
+
+        If grd.RowCount > 0 Then Consultar()
+
+    End Sub
+
+    Private Sub ValorSelecionado(byRowIndex As Integer, byColIndex As Integer)
+
+        Dim lROw As DataGridViewRow, pbTotalAPagar As Double
+
+        If byColIndex = grd.Columns("PgtoComJuro").Index Then
+            grd.Rows(byRowIndex).Cells("PgtoSemJuro").Value = False
+        End If
+        If byColIndex = grd.Columns("PgtoSemJuro").Index Then
+            grd.Rows(byRowIndex).Cells("PgtoComJuro").Value = False
+        End If
+
+        On Error Resume Next
+        For Each lROw In grd.Rows
+            Me.grd.Update()
+            If lROw.Cells("PgtoComJuro").Value = True Then
+                pbTotalAPagar = pbTotalAPagar + lROw.Cells("SaldoParcela").Value
+                grd.Rows(lROw.Index).Cells("PgtoSemJuro").Value = False
+            Else
+                If lROw.Cells("PgtoSemJuro").Value = True Then
+                    pbTotalAPagar = pbTotalAPagar + lROw.Cells("SaldoParcela").Value - lROw.Cells("JuroAtraso").Value
+                    grd.Rows(lROw.Index).Cells("PgtoComJuro").Value = False
+                End If
+            End If
+        Next
+        txtTotalLiquidar.Value = Format(pbTotalAPagar, "#,###,##0.00")
+
+    End Sub
+
+    Private Sub grd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles grd.CellFormatting
+
+        If Not IsDBNull(grd.Rows(e.RowIndex).Cells("Controle").Value) Then
+            If e.ColumnIndex = grd.Columns("SaldoParcela").Index Then
+                e.CellStyle.BackColor = Color.Yellow
+                e.CellStyle.ForeColor = Color.Black
+                Exit Sub
+            End If
+            If IsDBNull(grd.Rows(e.RowIndex).Cells("COr").Value) Then
+                e.CellStyle.BackColor = Color.White
+                e.CellStyle.ForeColor = Color.Black
+            Else
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 0 Then 'Em Dia
+                    e.CellStyle.BackColor = txtVal0.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 1 Then 'À Vencer
+                    e.CellStyle.BackColor = txtVal1.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 2 Then 'A Receber / A Pagar
+                    e.CellStyle.BackColor = txtVal2.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 3 Then 'Em Atraso
+                    e.CellStyle.BackColor = txtVal3.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 4 Then 'Em Atraso a Mais de n dias ( 30 por exemplo )
+                    e.CellStyle.BackColor = txtVal4.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 5 Then 'Parcelas Vencidas
+                    e.CellStyle.BackColor = txtVal5.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+                If grd.Rows(e.RowIndex).Cells("COr").Value = 6 Then 'Parcelas a Vencer
+                    e.CellStyle.BackColor = txtVal6.BackColor
+                    e.CellStyle.ForeColor = Color.White
+                End If
+            End If
+        Else
+            e.CellStyle.BackColor = Color.White
+            e.CellStyle.ForeColor = Color.Black
+        End If
+
+    End Sub
+
+    Private Sub grd_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellValueChanged
+
+        If grd.RowCount = 0 Or fPorMarcar = False Then Exit Sub
+
+        fPorMarcar = False
+        grd.EndEdit()
+
+        Call ValorSelecionado(e.RowIndex, e.ColumnIndex)
+
+        fPorMarcar = True
+
+    End Sub
+
+    Private Sub EndEditMode(sender As Object, e As EventArgs) Handles grd.CurrentCellDirtyStateChanged
+        If grd.IsCurrentCellDirty Then
+            grd.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+
+    Private Sub cmdLiquidar_Click(sender As Object, e As EventArgs) Handles cmdLiquidar.Click
+
+        Dim lData As Recordset = New Recordset, pbDtPgto As String
+
+        If grd.RowCount = 0 Then Exit Sub
+        If VerificaConexaoONLINE() = False Then
+            MsgBox("Não é possivel liquidar." & vbNewLine & "Motivo: Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+            Exit Sub
+        Else
+            If VerificaPermissao(PermissaoUsuario.Bloquear_Liquidação) Then
+                MsgBox("Operador não tem permissão para Liquidação", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
+        End If
+        If CDbl(Me.txtForcli.Text) = 0 Then
+            MsgBox("Liquidação não permitida sem Cliente/Fornecedor informado", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+        If CDbl(Me.txtTotalLiquidar.Text) = 0 Then
+            MsgBox("Nenhum Valor para ser Liquidado.", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        Else
+            If Not VerificaPermissoesForcli() Then Exit Sub
+            Me.cmdLiquidar.Enabled = False
+
+            If glCommander.ValNull(glCommander.BuscaEntradaPadraoSQLite("LiquidacaoMultiplaDeTitulos", dbGeralLite), "**") = 1 Then
+                LiquidacaoMultipla()
+            Else
+                lData.OpenService("SELECT GETDATE()", "Data", "GERAL", False, True, 0)
+                pbDtPgto = Format(CDate(lData.Fields(0)), "dd/MM/yyyy")
+                If MsgBox("Confirmar Liquidação das Parcelas Marcadas ( Data Pgto = " & pbDtPgto & ") ?", MsgBoxStyle.Question + vbYesNo, "Mensagem") = MsgBoxResult.No Then
+                    Me.cmdLiquidar.Enabled = True
+                    Me.cmdLiquidar.Focus()
+                    Exit Sub
+                End If
+
+                frmLiquidacao.pbDataPgto = pbDtPgto
+                frmLiquidacao.pbValorAPagar = Me.txtTotalLiquidar.Value
+                frmLiquidacao.pbPgtoAteValor = 0
+                frmLiquidacao.ShowDialog()
+            End If
+            Call Consultar()
+            Me.txtTotalLiquidar.Value = 0
+            Me.cmdLiquidar.Enabled = True
+
+        End If
+
+    End Sub
+
+    Public Function VerificaPermissao(byPermissao As PermissaoUsuario, Optional byOperador As Integer = 0) As Boolean
+
+        Dim lData As New Recordset, sRetorno As String = ""
+
+        VerificaPermissao = True
+
+        On Error Resume Next
+
+        sRetorno = "select formulariopermissao.formulario from operadoresquema inner join formulario on operadoresquema.esquema = formulario.esquema  inner join cadprog on cadprog.codigo = formulario.codprog inner join formulariopermissao on formulariopermissao.sistema = formulario.sistema and formulariopermissao.esquema = formulario.esquema and cadprog.formulario = formulariopermissao.formulario where cadprog.FORMULARIO = 'ExtratoCliente' and codigopermissao = " & byPermissao
+        If byOperador > 0 Then
+            sRetorno = sRetorno & " and codoperador = " & byOperador
+        Else
+            sRetorno = sRetorno & " and codoperador = " & glCodigoOperador
+        End If
+        lData.OpenService(sRetorno, "operadoresquema", "GERAL", False, True, 0)
+        If Err.Number = 0 Then
+            If lData.EOF Then
+                VerificaPermissao = False
+            Else
+                VerificaPermissao = True
+            End If
+        End If
+
+        On Error GoTo 0
+
+    End Function
+
+End Class

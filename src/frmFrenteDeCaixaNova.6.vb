@@ -1,0 +1,34 @@
+Imports System.Drawing.Printing
+Imports System.Data.SQLite
+Imports Namtuk.MyCommandButtonNET
+Imports CentralPix.CentralRecebimentos
+Imports System.Web.Script.Serialization
+Imports NFSELibNET
+Imports CentralCompumate.NFe.NotaEnvioLoteRPS
+Imports CentralCompumate.NFe.RetornoEnvioLoteRPS
+Imports PAFNFce.PafNFCe
+Imports MessagingToolkit.Barcode
+Imports System.ServiceModel
+Imports CentralNFe.Net
+
+Partial Public Class frmFrenteDeCaixaNova
+    Inherits System.Windows.Forms.Form
+
+    Public Function ProcuraProduto(byCodigoProduto As String) As Boolean
+        Try
+            Return ProcurarProduto(byCodigoProduto)
+
+        Catch ex As Exception
+buscaproduto:
+            If MsgBox("Erro pesquisando produto. Erro: " & Err.Description & "  - ESC para finalizar sistema.", vbCritical + vbYesNo + vbOKCancel + vbQuestion, "Atenção") = vbCancel Then
+                ' Exit Try falls through to End Function with no Return, so the function yields
+                ' False and the caller reads it as not found.
+                Exit Try
+            Else
+                ' Any answer but Cancel shows the dialog again.
+                GoTo buscaproduto
+            End If
+        End Try
+
+    End Function
+End Class

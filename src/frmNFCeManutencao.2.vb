@@ -1,0 +1,425 @@
+Imports System.Data.Common
+Imports System.Runtime.InteropServices.ComTypes
+Imports System.Windows.Forms.VisualStyles.VisualStyleElement
+Imports Newtonsoft.Json
+Imports EnvioWhatsApp
+Imports System.ServiceModel
+Imports CentralNFe.Net.nfeStatusServicoV4
+Imports CentralNFe.Net.nfeConsultaNFV4
+Imports CentralNFe.Net.nfeRecepcaoV4
+Imports CentralNFe.Net
+Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Window
+Imports iTextSharp.text
+Imports iTextSharp.text.pdf
+Imports iTextSharp.text.html
+Partial Public Class frmNFCeManutencao
+    Inherits System.Windows.Forms.Form
+
+    Private Sub cmdXML_Click(sender As Object, e As EventArgs)
+
+
+        If grd.SelectedCells.Count = 0 Then Exit Sub
+
+        Dim r As New SQLiteData.RecordsetSQLite
+        ' The row comes from the current cell, not from the checked rows that getSelecao returns.
+        r.Open("SELECT Protocolo, Versao, Chave, xml, MensagemErro, retConsReciNFE, retConsSitNFE, XMLDistribuicaoInutilizacao FROM NFE INNER JOIN MovimentoNFE ON MovimentoNFE.Controle = NFE.Controle WHERE MovimentoNFE.Controle = '" & grd.Rows(grd.CurrentCell.RowIndex).Cells("Controle").Value.ToString & "'", SQLiteFunctions.dbCupomLite, True, 0, 10, 0)
+
+        If Not r.EOF Then
+
+            Dim f As New frmVisualizar
+            ' A stored retConsSitNFe takes priority and is shown with the invoice XML. Otherwise
+            ' the void-range distribution XML is shown on its own. Otherwise the invoice XML is
+            ' shown with retConsReciNFe.
+            If r("retConsSitNFe") <> "" Then
+                f.Carrega(ZIPDescompactaBase64RetornandoXML(r("xml")), ZIPDescompactaBase64RetornandoXML(r("retConsSitNFe")), r("Chave"), r("Protocolo"), r("Versao"), r("mensagemerro"))
+            Else
+                If r("XMLDistribuicaoInutilizacao") <> "" Then
+                    f.Carrega(ZIPDescompactaBase64RetornandoXML(r("XMLDistribuicaoInutilizacao")), "", r("Chave"), r("Protocolo"), r("Versao"), r("mensagemerro"))
+                Else
+                    f.Carrega(ZIPDescompactaBase64RetornandoXML(r("xml")), ZIPDescompactaBase64RetornandoXML(r("retConsReciNFe")), r("Chave"), r("Protocolo"), r("Versao"), r("mensagemerro"))
+                End If
+
+            End If
+
+            f.ShowDialog()
+
+        End If
+
+    End Sub
+
+    Private Sub AtualizaListaPendencia()
+
+        ' The numbering check runs before the stored entry is read. The dialog opens only when the
+        ' entry for this terminal is non-empty.
+        VericacaoDeNumeracao()
+
+        Dim NotasComProblema As Boolean
+        NotasComProblema = BuscaEntradaPadraoSQLite(glCommander, "NFeVerificacaoDeNumeracaoTotal65CaldaRio" & glCodigoTerminal, dbLocalLite) <> ""
+
+
+        If NotasComProblema Then
+            frmNotasComProblema.ShowDialog()
+        End If
+
+    End Sub
+    Private Sub mniNotasProblema_Click(sender As Object, e As EventArgs)
+        ' Unlike AtualizaListaPendencia, this always opens the dialog, even with nothing pending.
+        VericacaoDeNumeracao()
+        frmNotasComProblema.ShowDialog()
+    End Sub
+
+    Private Sub mniInutilizar_Click(sender As Object, e As EventArgs)
+
+        ' An inactive terminal may not void number ranges. The password prompt comes after this
+        ' check, so it is never shown on an inactive terminal.
+        If glCommander.ValNull(glTblPDVTerminal("Inativo"), "**") = 1 Then
+            MsgBox("Terminal inativo!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        ' A failed or cancelled password stops the action before the void dialog opens.
+        If Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") = False Then Exit Sub
+
+        frmNFCeInutilizacao.ShowDialog()
+
+    End Sub
+
+    Private Sub cmdIr_Click(sender As Object, e As EventArgs)
+        ' The click and the drop-down both open the same menu directly under the button.
+        mnIr.Show(cmdIr, 0, cmdIr.Height)
+    End Sub
+
+    Private Sub cmdIr_ClickDropDown(sender As Object, e As EventArgs)
+        mnIr.Show(cmdIr, 0, cmdIr.Height)
+    End Sub
+
+    Private Sub mniContingencia_Click(sender As Object, e As EventArgs)
+        frmNFCeContingencia.ShowDialog()
+    End Sub
+
+    Private Sub cmdCorrigirNFCe_Click(sender As Object, e As EventArgs)
+
+        Dim Nota As String
+
+        Nota = getSelecao(False)
+
+        If Nota = "" Then
+            MsgBox("Nenhuma nota selecionada!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        Dim vNotas As String() = Split(Nota, ",")
+
+        ' UBound above 0 means the list has two or more items.
+        If UBound(vNotas) > 0 Then
+            MsgBox("Somente é possível corrigir uma nota de cada vez!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+    End Sub
+
+    Private Sub grd_RowPostPaint(sender As Object, e As DataGridViewRowPostPaintEventArgs)
+        fFuncoesGrid.GridBordaSelecao_RowPosPaint(grd, e, False)
+    End Sub
+
+    Private Sub grd_Scroll(sender As Object, e As ScrollEventArgs)
+        fFuncoesGrid.GridBordaSelecao_Scroll(grd)
+    End Sub
+
+    Private Sub mniItens_Click(sender As Object, e As EventArgs)
+
+        If grd.RowCount = 0 Then Exit Sub
+
+
+        ' EndEdit commits any pending cell edit before the selected row is read.
+        grd.EndEdit()
+
+        frmNFCeItens.pbControle = grd.SelectedRows(0).Cells("ControleNFE").Value.ToString
+        frmNFCeItens.ShowDialog()
+
+    End Sub
+
+    Private Sub mniStatus_Click(sender As Object, e As EventArgs)
+        frmNFCe.ShowDialog()
+    End Sub
+
+    Private Sub cmdListaCliente_Click(sender As Object, e As EventArgs)
+        ProcuraCadastroGeral(txtCliente, "", "")
+    End Sub
+
+    Private Sub mnRessincronizar_Click(sender As Object, e As EventArgs)
+        Dim Nota As String
+
+        Nota = getSelecao(False)
+
+        If Nota = "" Then
+            MsgBox("Nenhuma nota selecionada!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        ' Subtracts 10 only where ECFStatus is above 10, so a row at 25 becomes 15 and then 5 on a
+        ' second click. Rows at 10 or below are left alone. Nota is placed directly inside IN
+        ' (...), so it must be a comma-separated list of Controle values.
+        dbCupomLite.Execute("UPDATE MOVIMENTO SET ECFStatus = ECFStatus - 10 where ECFStatus > 10 and Controle in (" & Nota & ")")
+
+        MsgBox("Comando executado com sucesso. Aguarde a sincronização e dentro de alguns segundos consulte no servidor.", MsgBoxStyle.Information, "Mensagem")
+    End Sub
+
+    Private Sub cmdSetarDataAtualSelecionadosComProblema_Click(sender As Object, e As EventArgs)
+
+        Dim Nota As String
+        Dim vNotas() As String
+
+        Dim r As New SQLiteData.RecordsetSQLite
+        Dim rTbl As New CentralCompumate.Net.Recordset
+
+        'valida se o terminal está habilitado uso
+        If glCommander.ValNull(glTblPDVTerminal("Inativo"), "**") = 1 Then
+            MsgBox("Terminal inativo!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        Nota = getSelecao(True)
+
+        If Nota = "" Then
+            MsgBox("Nenhuma nota selecionada!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        vNotas = Split(Nota, ",")
+
+        For i As Integer = 0 To UBound(vNotas)
+
+            r.Open(" SELECT Status, tpEmis FROM MovimentoNFE WHERE Controle = " & vNotas(i), SQLiteFunctions.dbCupomLite, True, 0, 10, 0)
+
+            If Not r.EOF Then
+
+                ' Only rows whose tpEmis is not 9 and whose Status is 0, 2 or 8 are redated. Any
+                ' other row in the selection is skipped without a message.
+                If ((r("Status") = 2 And r("tpEmis") <> 9) Or (r("tpEmis") <> 9 And (r("Status") = 8 Or r("Status") = 0))) Then
+
+                    ' Every table block starts with this blank entry and then lists its own
+                    ' fields. Keep the same pattern when another table is added.
+                    rTbl.Add("", Nothing, Nothing)
+
+                    rTbl.Add("Data", Today, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("Hora", Format(TimeOfDay, "HH:mm:ss"), CentralCompumate.Net.Recordset.TP.Hora)
+                    rTbl.Add("DataHoraEmissao", Format(Today & " " & TimeOfDay, "yyyy-MM-ddTHH:mm:ss"), CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("DataHoraEstoque", Format(Today & " " & TimeOfDay, "yyyy-MM-ddTHH:mm:ss"), CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+                    rTbl.Add("Operador", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    ' Only Movimento gets new Data, Hora and emission and stock timestamps.
+                    ' MovimentoNFE gets DataNFE. The other tables only get DataAlt and
+                    ' OperadorAlt.
+                    dbCupomLite.Execute("UPDATE Movimento " & rTbl.Update(False) & " WHERE Controle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataNFE", Today, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoNFE " & rTbl.Update(False) & " WHERE Controle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    ' The child tables are matched on different columns (ItemControle,
+                    ' ControleOrigem, MovimentoControle), so check the key column when copying a
+                    ' block.
+                    dbCupomLite.Execute("UPDATE MovimentoCondicaoPgto " & rTbl.Update(False) & " WHERE ItemControle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoItem " & rTbl.Update(False) & " WHERE ItemControle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoItemExcluido " & rTbl.Update(False) & " WHERE ControleOrigem = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoParcelas " & rTbl.Update(False) & " WHERE ItemControle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoSacola " & rTbl.Update(False) & " WHERE MovimentoControle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE MovimentoTexto " & rTbl.Update(False) & " WHERE ItemControle = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE TEFTransacao " & rTbl.Update(False) & " WHERE ControleOrigem = " & vNotas(i))
+
+                    rTbl.Add("", Nothing, Nothing)
+                    rTbl.Add("DataAlt", Today & " " & TimeOfDay, CentralCompumate.Net.Recordset.TP.DateTimeHB)
+                    rTbl.Add("OperadorAlt", glCodigoOperador, CentralCompumate.Net.Recordset.TP.Texto)
+
+                    dbCupomLite.Execute("UPDATE NFE " & rTbl.Update(False) & " WHERE Controle = " & vNotas(i))
+
+                End If
+
+            End If
+
+        Next
+
+        ' The selection is cleared after the loop, so rows must be selected again before repeating
+        ' the action.
+        SelecionaNenhum()
+
+    End Sub
+
+    Private Sub cmdBuscarCupomRetaguarda_Click(sender As Object, e As EventArgs)
+        frmBuscaCuponsRetaguarda.ShowDialog()
+    End Sub
+
+    Private Sub mnGerarDanfe_Click(sender As Object, e As EventArgs)
+
+        If grd.RowCount = 0 Then Exit Sub
+
+        grd.EndEdit()
+        Dim f As New NFCe
+
+        f.MontaImpressaoCupom(grd.SelectedRows(0).Cells("ControleNFE").Value.ToString, False, False)
+
+    End Sub
+
+    Private Sub cmdImprimirCupom_Click(sender As Object, e As EventArgs)
+
+        Dim c As New NFCe
+
+        ' Single quotes are stripped from the selection before it is passed for printing.
+        c.MontaImpressaoCupom(Replace(getSelecao(False), "'", ""), False, True)
+
+        MsgBox("Novas impressões foram geradas", MsgBoxStyle.OkCancel, "Mensagem Administrador")
+
+    End Sub
+
+    Private Sub cmdSair_Click(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub mnConsultaGTIN_Click(sender As Object, e As EventArgs)
+
+        If grd.RowCount = 0 Then Exit Sub
+
+        If VerificaConexaoONLINE() = False Then
+            MsgBox("Não é possivel consultar GTIN." & vbCrLf & "Motivo: Não foi possível se conectar com o servidor.", vbInformation, "Atenção")
+            Exit Sub
+        Else
+            ' The value is wrapped in single quotes before it is handed to the dialog.
+            frmConsultaGTIN.pbControleMovimentos = "'" & grd.SelectedRows(0).Cells("ControleNFE").Value.ToString & "'"
+            frmConsultaGTIN.ShowDialog()
+        End If
+    End Sub
+
+    Private Sub ComprovantePresenteToolStripMenuItem_Click(sender As Object, e As EventArgs)
+
+        If grd.RowCount = 0 Then Exit Sub
+
+        glFiscal.ecf_ImprimirComprovantePresente(grd.SelectedRows(0).Cells("ControleNFE").Value.ToString)
+    End Sub
+
+    Private Sub GerarCupomTEFToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        ' Receipts cannot be created from card transactions while a sale is still open.
+        If PDV.glEmVenda Then
+            MsgBoxNovo("Somente é possível gerar cupom após finalizar a venda em aberto!", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
+            Exit Sub
+        End If
+
+
+        Dim f As New frmUtilizaDadosTransacaoAnterior
+        f.pbGerarCupomCFOP5949 = True
+        f.ShowDialog()
+
+    End Sub
+
+    Private Sub cmdGerarCupomTEFTransacao_Click(sender As Object, e As EventArgs)
+        Dim pControle As String = ""
+
+        Dim Sql As String = ""
+
+        Dim r As New SQLiteData.RecordsetSQLite
+
+
+        pControle = InputBox("Informe o controle do TEFTransacao: ", "Mensagem", "")
+
+        ' An empty entry or a cancelled InputBox both return "", so both end here.
+        If pControle = "" Then Exit Sub
+
+        Sql = "SELECT TEFTransacao.ControleOrigem"
+        Sql += " FROM TEFTransacao"
+        ' Doubling single quotes keeps the typed value inside the SQL string literal.
+        Sql += " WHERE Controle = '" & Replace(pControle, "'", "''") & "'"
+
+        r.Open(Sql, dbCupomLite, True, 0, 10, 0)
+
+        If r.EOF Then
+            MsgBoxNovo("Operação no TEF não encontrada", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
+            Exit Sub
+        End If
+
+        ' Only a transaction whose ControleOrigem is one of these two values may become a receipt.
+        ' Any other value is refused as already linked.
+        If r("ControleOrigem") <> "999999999" And r("ControleOrigem") <> "999999998" Then
+            MsgBoxNovo("Operação no TEF já vinculada com cupom.", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
+            Exit Sub
+        End If
+
+        GerarCupomTEFTransacao(pControle)
+    End Sub
+
+    Private Sub cmdTeste_Click(sender As Object, e As EventArgs)
+        ' This global stays set to 1 after the test dialog closes.
+        glTerminalSelfCheckout = 1
+
+
+        Dim f As New frmTEF(frmTEF.TEFAcao.Teste, "", "", False)
+        f.ShowDialog()
+    End Sub
+
+    Private Sub txtDataI_Click(sender As Object, e As EventArgs)
+        PDV.AbrirTecladoVirtual()
+    End Sub
+
+    Private Sub txtDataF_Click(sender As Object, e As EventArgs)
+        PDV.AbrirTecladoVirtual()
+    End Sub
+
+    Private Sub txtCliente_Click(sender As Object, e As EventArgs)
+        AbrirTecladoNumerico(False, "Digite o código do cliente", txtCliente)
+        ' A code of "0" skips the customer lookup.
+        If txtCliente.Text <> "0" Then
+            txtCliente.ProcuraCadastro()
+        End If
+
+    End Sub
+
+    Private Sub txtNota_Click(sender As Object, e As EventArgs)
+        AbrirTecladoNumerico(False, "Digite o nº da nota", txtNota)
+    End Sub
+
+    Private Sub txtSegundosEsperaEntreComprovantes_LostFocus(sender As Object, e As EventArgs)
+
+        ' The text is saved exactly as typed each time the field loses focus.
+        GravaEntradaPadraoSQLite(glCommander, "SegundosEsperaEntreComprovantes", txtSegundosEsperaEntreComprovantes.Text, dbLocalLite, 0)
+
+    End Sub
+
+End Class

@@ -1,0 +1,105 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmTEFMonitorCliente
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblTitulo = New System.Windows.Forms.Label()
+        Me.lblMensagem = New System.Windows.Forms.Label()
+        Me.pnImagem = New System.Windows.Forms.Panel()
+        Me.pbImagem = New System.Windows.Forms.PictureBox()
+        Me.pnImagem.SuspendLayout()
+        CType(Me.pbImagem, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'lblTitulo
+        '
+        Me.lblTitulo.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblTitulo.BackColor = System.Drawing.Color.DarkSlateBlue
+        Me.lblTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTitulo.ForeColor = System.Drawing.Color.White
+        Me.lblTitulo.Location = New System.Drawing.Point(0, 0)
+        Me.lblTitulo.Name = "lblTitulo"
+        Me.lblTitulo.Size = New System.Drawing.Size(546, 44)
+        Me.lblTitulo.TabIndex = 120
+        Me.lblTitulo.Text = "TEF"
+        Me.lblTitulo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblMensagem
+        '
+        Me.lblMensagem.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblMensagem.BackColor = System.Drawing.Color.White
+        Me.lblMensagem.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMensagem.ForeColor = System.Drawing.Color.DarkSlateBlue
+        Me.lblMensagem.Location = New System.Drawing.Point(1, 44)
+        Me.lblMensagem.Name = "lblMensagem"
+        Me.lblMensagem.Size = New System.Drawing.Size(544, 135)
+        Me.lblMensagem.TabIndex = 121
+        Me.lblMensagem.Text = "Aguarde..."
+        Me.lblMensagem.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'pnImagem
+        '
+        Me.pnImagem.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.pnImagem.BackColor = System.Drawing.Color.White
+        Me.pnImagem.Controls.Add(Me.pbImagem)
+        Me.pnImagem.Location = New System.Drawing.Point(1, 180)
+        Me.pnImagem.Name = "pnImagem"
+        Me.pnImagem.Size = New System.Drawing.Size(544, 0)
+        Me.pnImagem.TabIndex = 122
+        '
+        'pbImagem
+        '
+        Me.pbImagem.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.pbImagem.Location = New System.Drawing.Point(178, 1)
+        Me.pbImagem.Name = "pbImagem"
+        Me.pbImagem.Size = New System.Drawing.Size(188, 384)
+        Me.pbImagem.TabIndex = 54
+        Me.pbImagem.TabStop = False
+        '
+        'frmMonitorCliente
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.DarkSlateBlue
+        Me.ClientSize = New System.Drawing.Size(546, 179)
+        Me.Controls.Add(Me.pnImagem)
+        Me.Controls.Add(Me.lblTitulo)
+        Me.Controls.Add(Me.lblMensagem)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmMonitorCliente"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "TEF Cliente"
+        Me.pnImagem.ResumeLayout(False)
+        CType(Me.pbImagem, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents lblTitulo As Label
+    Friend WithEvents lblMensagem As Label
+    Friend WithEvents pnImagem As Panel
+    Friend WithEvents pbImagem As PictureBox
+End Class
