@@ -21,6 +21,8 @@ Module Basico
 
     Sub main()
         frmLogin.ShowDialog()
+        ' After a login the sale screen stays open: the program runs until it calls Application.Exit.
+        If Application.OpenForms.Count > 0 Then Application.Run()
     End Sub
 
     Public Function ValidaOperador(byOperador As String, bySenha As String) As Boolean

@@ -1,7 +1,7 @@
 Imports SQLite
 Public Class Versao
     <PrimaryKey>
-    Public Property ce As Integer
+    Public Property Versao As Integer
 
 End Class
 Public Class VersaoCarga
@@ -45,5 +45,12 @@ Public Class ConfigRelatorio
     <PrimaryKey, MaxLength(200)> Public Property Chave As String
 
     Public Property Dado As String
+
+End Class
+Public Class Textos
+    <PrimaryKey>
+    Public Property Codigo As Integer
+
+    Public Property Nome As String
 
 End Class

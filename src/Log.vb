@@ -450,4 +450,8 @@ Module Log
 
     End Function
 
+    Public Sub Alerta(ByVal byMensagem As String, Optional ByVal byEstilo As MsgBoxStyle = MsgBoxStyle.Exclamation, Optional ByVal byTitulo As String = "Atenção")
+        MsgBox(byMensagem, byEstilo, byTitulo)
+    End Sub
+
 End Module

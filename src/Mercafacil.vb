@@ -148,3 +148,10 @@ Public Class Mercafacil_Response
     Public Property requestId As String
     Public Property token As String
 End Class
+Public Class Mercafacil_Operador
+    Public Property id As String
+    Public Property name As String
+    Public Property birth_date As String
+    Public Property document_no As String
+    Public Property gender As String
+End Class

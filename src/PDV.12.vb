@@ -458,7 +458,7 @@ Partial Module PDV
 
         ' Text already starting with < and ending with > is treated as plain XML and returned as
         ' it is.
-        If Left(byZipBase64, 1) = "<" And Right(byZipBase64, 1) = ">" Then
+        If Strings.Left(byZipBase64, 1) = "<" And Strings.Right(byZipBase64, 1) = ">" Then
             Return byZipBase64
 
         End If
@@ -573,3 +573,11 @@ Partial Module PDV
     End Function
 
 End Module
+
+''' <summary>
+''' One payment condition used in a sale, as PontosFidelizacao sends it to the back office.
+''' </summary>
+Public Class CondicaoPgto
+    Public Property Codigo As String
+    Public Property Valor As Decimal
+End Class

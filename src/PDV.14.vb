@@ -21,9 +21,6 @@ Module PDV
     Public glLayoutImpresaoNFe As String
 
     Public glControleNFe As Double
-    Public glTblMovimento As SQLiteData.RecordsetSQLite
-
-    Public glCommander As CentralCompumate.Net.Commander
 
 
     ''' <summary>
@@ -264,5 +261,54 @@ Module PDV
         End If
     End Sub
 
+    ' Members that the other parts of Module PDV call. Their jobs come with the issues that
+    ' follow; until then each one names its job.
+    Public Function ValNull(ByVal byValor As Object, ByVal byPadrao As Object) As Object
+        Return glCommander.ValNull(byValor, byPadrao)
+    End Function
+
+    Public Function CancelarMovimentoItem(ByVal byControleItem As String) As Boolean
+        Throw New NotImplementedException("Venda: cancelar item (CancelarMovimentoItem)")
+    End Function
+
+    Public Function CancelarMovimentoNFCe(ByVal byFilial As Integer) As Boolean
+        Throw New NotImplementedException("Venda: cancelar cupom (CancelarMovimentoNFCe)")
+    End Function
+
+    Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
+        Throw New NotImplementedException("TEF: gerar cupom da transação (GerarCupomTEFTransacao)")
+    End Sub
+
+    Public Sub RatearDesconto(ByVal byMovimentoControle As String)
+        Throw New NotImplementedException("Pagamento: ratear desconto (RatearDesconto)")
+    End Sub
+
+    Public Sub RatearAcrescimo(ByVal byMovimentoControle As String)
+        Throw New NotImplementedException("Pagamento: ratear acréscimo (RatearAcrescimo)")
+    End Sub
+
+    Public Function GravaDescontoDranolix(ByVal byMovimento_Controle As String, ByVal byMovimentoItem_Controle As String, ByVal byRsPromocao As SQLiteData.RecordsetSQLite, ByVal byCondicaoPgto As String) As Boolean
+        Throw New NotImplementedException("Venda: desconto promocional (GravaDescontoDranolix)")
+    End Function
+
+    Public Sub GravarValorOutros(ByVal byMovimento_Controle As String, ByVal byMovimentoItem_Controle As String)
+        Throw New NotImplementedException("Venda: valor outros (GravarValorOutros)")
+    End Sub
+
+    Public Sub ImprimirPontosFidelizacao(ByVal byControleMovimento As String, ByVal byForcli As Long, ByVal byNome As Object, ByVal byPontosCompra As Object, ByVal bySaldoPontos As Object)
+        Throw New NotImplementedException("Fidelização: imprimir pontos (ImprimirPontosFidelizacao)")
+    End Sub
+
+    Public Function RetornaValorInformado(ByVal byFilial As Integer, ByVal byTerminal As Integer, ByVal byDataI As String, ByVal byDataF As String, ByVal byDescricao As String, ByVal byOperador As Integer) As Object
+        Throw New NotImplementedException("Fechamento de caixa: valor informado (RetornaValorInformado)")
+    End Function
+
+    Public Function RetornaObservacaoInformada(ByVal byFilial As Integer, ByVal byTerminal As Integer, ByVal byDataI As String, ByVal byDataF As String, ByVal byDescricao As String, ByVal byOperador As Integer) As Object
+        Throw New NotImplementedException("Fechamento de caixa: observação informada (RetornaObservacaoInformada)")
+    End Function
+
+    Public Function FechamentoCaixaTempTotal(ByVal byOperacao As String) As Decimal
+        Throw New NotImplementedException("Fechamento de caixa: total (FechamentoCaixaTempTotal)")
+    End Function
 
 End Module

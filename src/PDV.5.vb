@@ -4,7 +4,6 @@ Imports CentralDranolix.Net
 Imports SQLiteData
 Imports TextBox.Net
 
-Imports MessagingToolkit.Barcode
 Imports System.IO.Ports
 Imports CentralNFe.Net
 Imports System.Text.RegularExpressions.Regex
@@ -17,7 +16,6 @@ Imports System.Windows.Forms.LinkLabel
 
 Partial Module PDV
 
-    Public Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
     ''' <summary>
     ''' Undoes any earlier agreement discount on this sale, then applies the one for the sale's
     ''' current client, so running it again never stacks discounts.

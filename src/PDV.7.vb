@@ -4,7 +4,6 @@ Imports System.Security.Cryptography.X509Certificates
 Imports CentralCompumate.Net.CRM
 Imports CentralCompumate.Net.Movimento
 Imports EnvioWhatsApp
-Imports MessagingToolkit.Barcode
 Imports Namtuk
 Imports RestSharp
 Imports System.ServiceModel
@@ -75,7 +74,7 @@ Partial Module PDV
             LDataVcto = Format(LData.Day, "00") & "/" & Format(LData.Month, "00") & "/" & Format(LData.Year, "0000")
         Else
             LTableCondicao.Open("SELECT Dias1, DATETIME('now','localtime') AS Hoje FROM CondicoesPgto WHERE Dias1 > 0 AND Codigo = " & byCondicao, dbGeralLite, True, 0, 10, 0)
-            If Not LTableCondicao.EOF Then LDataVcto = DateAdd(DateInterval.Day, LTableCondicao("Dias1"), Format(CDate(LTableCondicao("Hoje")), "yyyy/MM/dd"))
+            If Not LTableCondicao.EOF Then LDataVcto = DateAdd(DateInterval.Day, CDbl(LTableCondicao("Dias1")), CDate(Format(CDate(LTableCondicao("Hoje")), "yyyy/MM/dd")))
         End If
 
         If IsDate(LDataVcto) Then

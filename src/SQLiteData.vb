@@ -237,6 +237,15 @@ Public Class SQLiteData
             _EOF = False
         End Sub
 
+        Public Property Item(Column As String) As Object
+            Get
+                Return Fields(Column)
+            End Get
+            Set(value As Object)
+                Fields(Column) = value
+            End Set
+        End Property
+
         Default Public Property Fields(Column As String) As Object
             Get
                 ' While a new row is pending, reads go to the detached _Row and DBNull is returned

@@ -343,7 +343,7 @@ Module SQLiteFunctions
             If lRst.EOF Then
                 EstruturaSQLiteLocal()
             Else
-                If lRst.Fields("Versao") <> fVersaoCupom Then
+                If lRst.Fields("Versao") <> fVersaoLocal Then
                     EstruturaSQLiteLocal()
                 End If
             End If

@@ -140,13 +140,13 @@ Module TEF
         glTEFDiscadoRealizado = 0
 
         If byCancelamento Then
-            Call MsgBoxNovo("Transação não foi efetuada.", "TEF")
+            Call MsgBoxNovo("Transação não foi efetuada.", "TEF", frmMensagem.TipoMensagem.MensagemOk)
         End If
     End Sub
 
     Public Sub TEFDedicadoVerificaArquivo()
         Dim obj As TEFDedicado = New TEFDedicado()
-        obj.TEFDedicadoVerificaArquivo()
+        obj.TEFDedicadoVerificaArquivo(False)
     End Sub
 
     Public Sub TEFDedicadoRemoveArquivoFimTemp()
@@ -265,7 +265,7 @@ Module TEF
                         ' The loop repeats until the terminal accepts or the operator declines.
                         ' Declining aborts every transaction of the sale so far, not only this
                         ' row.
-                        While Not objTefFunction.TEFDedicadoComando(bytTefCartao, rsTefCond.Item("valor"), strNumeroNota, strDataFiscal, strHoraFiscal, glNomeOperador, , rsTefCond.Item("controle"), byForm)
+                        While Not objTefFunction.TEFDedicadoComando(bytTefCartao, rsTefCond.Item("valor"), strNumeroNota, strDataFiscal, strHoraFiscal, glNomeOperador, "", rsTefCond.Item("controle"), byForm)
 
                             If MsgBoxNovo("Operação com CARTÃO/PIX NÃO REALIZADA, tentar novamente?", "TEF", frmMensagem.TipoMensagem.MensagemYesNo) = DialogResult.No Then
                                 Call TEFAbortar()
@@ -423,7 +423,7 @@ Module TEF
                             End If
 
                             While True
-                                If objTefFunction.TEFDedicadoComando(bytTefCartao, rsTefCond.Item("valor"), strNumeroNota, strDataFiscal, strHoraFiscal, glNomeOperador, , rsTefCond.Item("controle"), byForm) Then
+                                If objTefFunction.TEFDedicadoComando(bytTefCartao, rsTefCond.Item("valor"), strNumeroNota, strDataFiscal, strHoraFiscal, glNomeOperador, "", rsTefCond.Item("controle"), byForm) Then
                                     glTEFs.Add(objTefFunction, rsTefCond.Item("controle"))
                                     bRetornoFalse = True
                                     bolTipoTEFDedicado = True
@@ -578,7 +578,7 @@ Module TEF
         End If
 
         If glTEF = TEFTipo.TEFNaoConfigurado Then
-            MsgBoxNovo("Nenhuma operadora de cartão foi selecionada. Processo abortado.", "TEF")
+            MsgBoxNovo("Nenhuma operadora de cartão foi selecionada. Processo abortado.", "TEF", frmMensagem.TipoMensagem.MensagemOk)
             Return False
         End If
 
@@ -594,7 +594,7 @@ Module TEF
                         & "Multiplos cartões só no modo (TEF DEDICADO)." & vbCrLf _
                         & vbCrLf _
                         & "SOLUÇÃO: " & vbCrLf _
-                        & "Transação já iniciada será cancelada e condição de pagamento poderá ser alterada.", "TEF")
+                        & "Transação já iniciada será cancelada e condição de pagamento poderá ser alterada.", "TEF", frmMensagem.TipoMensagem.MensagemOk)
             glTEF = TEFTipo.TEFNaoConfigurado
             Return False
         End If

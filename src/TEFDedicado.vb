@@ -187,7 +187,7 @@ Public Class TEFDedicado
 
                 ' This only warns. Processing continues with whatever is in columns 35 onward.
                 If Not IsNumeric(Trim(Mid(mBuffer1, 35, 20))) Then
-                    MsgBoxNovo("Erro ao carregar TEF." & vbNewLine & "Limpe os arquivos temporarios da pasta " & glCommander.Path & "\TefDedicado\")
+                    MsgBoxNovo("Erro ao carregar TEF." & vbNewLine & "Limpe os arquivos temporarios da pasta " & glCommander.Path & "\TefDedicado\", "TEF", frmMensagem.TipoMensagem.MensagemOk)
                 End If
 
                 glTEFControle = Trim(Mid(mBuffer1, 35, 36))

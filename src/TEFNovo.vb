@@ -7,7 +7,7 @@ Imports CentralPix.Net.PixParametros
 ''' </summary>
 Module TEFNovo
 
-    Public glTEFNovo As New TEF.TEF
+    Public glTEFNovo As New Global.TEF.TEF
 
 
     Public Sub TEFNovoCarrega()
@@ -54,9 +54,9 @@ Module TEFNovo
     ''' Returns True when the sale may continue after card, instant or handheld payment.
     ''' </summary>
     Public Function TEFNovoEfetuarOperacao(ByVal byControle As String, Optional ByVal byMovimentoCondicaoPgtoControle As String = "") As Boolean
-        Dim byTEFCondicaoPgto() As TEF.TEFCondicaoPgto = Nothing
+        Dim byTEFCondicaoPgto() As Global.TEF.TEFCondicaoPgto = Nothing
         Dim I As Integer = -1
-        Dim byTEFCondicaoPgtos As TEF.TEFCondicaoPgto
+        Dim byTEFCondicaoPgtos As Global.TEF.TEFCondicaoPgto
         Dim bySQL As String
         Dim byRec As New SQLiteData.RecordsetSQLite
         Dim byRetryParam As DialogResult
@@ -104,7 +104,7 @@ Module TEFNovo
                 byPixParametros = New PixParametros With {.banco = byRec("PixBanco"), .certificadoBase64 = byRec("PixCertificadoBase64"), .certificadoBase64Senha = byRec("PixCertificadoSenha"), .clientID = byRec("PixClientID"), .clientSecret = byRec("PixClientSecret"), .chavePix = byRec("PixChavePix")}
             End If
 
-            byTEFCondicaoPgtos = New TEF.TEFCondicaoPgto()
+            byTEFCondicaoPgtos = New Global.TEF.TEFCondicaoPgto()
             byTEFCondicaoPgtos.Controle = byRec("Controle")
             byTEFCondicaoPgtos.Codigo = byRec("Codigo")
             byTEFCondicaoPgtos.Nome = byRec("Nome")
@@ -202,7 +202,7 @@ Module TEFNovo
         Dim i As Integer
         Dim byTEF As Boolean
         Dim byTipoTEF As String = "C O M P R O V A N T E   T E F"
-        Dim byDadosTransacao() As TEF.TEFDadosTransacao
+        Dim byDadosTransacao() As Global.TEF.TEFDadosTransacao
 
         byDadosTransacao = glTEFNovo.DadosTransacaoRetorna()
         glCommander.GravarLog("TEFNovoImprimir 1", True)
@@ -322,7 +322,7 @@ Module TEFNovo
     Private Sub GravaTransacao(Optional ByRef byRetornaControleTEFTransacao As String = "")
         glCommander.GravarLog("TEFNovoGravaTransacao " & Now, True)
 
-        Dim byDadosTransacao() As TEF.TEFDadosTransacao
+        Dim byDadosTransacao() As Global.TEF.TEFDadosTransacao
         Dim bySQL As String
         Dim byControleTEFTransacao As String
         Dim byRec As New SQLiteData.RecordsetSQLite

@@ -60,3 +60,63 @@ Module Threads
     Private fTimerGeral As System.Threading.Timer
     Private fVerificarGeral As ThreadsSerializadas
 End Module
+
+''' <summary>
+''' Every 60 s: looks for a newer carga version released by the back office.
+''' pbPausarThread: 0 run, 1 pause asked, 2 paused (see PausarThreads).
+''' </summary>
+Public Class VerificarVersaoCarga
+    Public pbRodando As Boolean
+    Public pbPausarThread As Integer
+
+    Public Sub Processar(state As Object)
+        If pbRodando Then Exit Sub
+        If pbPausarThread <> 0 Then
+            pbPausarThread = 2
+            Exit Sub
+        End If
+        pbRodando = True
+        Try
+            Verificar()
+        Catch ex As Exception
+            glCommander.GravarLog("VerificarVersaoCarga: " & ex.Message, True, "", "")
+        Finally
+            If pbPausarThread = 1 Then pbPausarThread = 2
+            pbRodando = False
+        End Try
+    End Sub
+
+    Private Sub Verificar()
+        Throw New NotImplementedException("Carga: nova versão (VerificarVersaoCarga)")
+    End Sub
+End Class
+
+''' <summary>
+''' Every 10 s: sends the terminal's pending sales, TEF and cash records to the back office.
+''' pbPausarThread: 0 run, 1 pause asked, 2 paused (see PausarThreads).
+''' </summary>
+Public Class ThreadsSerializadas
+    Public pbRodando As Boolean
+    Public pbPausarThread As Integer
+
+    Public Sub Processar(state As Object)
+        If pbRodando Then Exit Sub
+        If pbPausarThread <> 0 Then
+            pbPausarThread = 2
+            Exit Sub
+        End If
+        pbRodando = True
+        Try
+            Sincronizar()
+        Catch ex As Exception
+            glCommander.GravarLog("ThreadsSerializadas: " & ex.Message, True, "", "")
+        Finally
+            If pbPausarThread = 1 Then pbPausarThread = 2
+            pbRodando = False
+        End Try
+    End Sub
+
+    Private Sub Sincronizar()
+        Throw New NotImplementedException("Sincronização de vendas com a retaguarda (ThreadsSerializadas)")
+    End Sub
+End Class

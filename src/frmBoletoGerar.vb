@@ -241,7 +241,9 @@ Public Class frmBoletoGerar
 
             For i = 0 To UBound(fArquivos)
                 Dim Reader As New iTextSharp.text.pdf.PdfReader(fArquivos(i))
-                Copy.AddDocument(Reader)
+                For p As Integer = 1 To Reader.NumberOfPages
+                    Copy.AddPage(Copy.GetImportedPage(Reader, p))
+                Next
                 Reader.Close()
             Next
             Document.Close()

@@ -4,7 +4,6 @@ Imports CentralCompumate.Net.clsCentralCompumate
 
 Imports CentralNFe.Net
 Imports CentralNFe.Services
-Imports MessagingToolkit.Barcode
 
 Imports System.Windows.Forms.Control
 
@@ -106,5 +105,21 @@ Partial Public Class frmCliente
         Me.Dispose()
 
     End Sub
+
+    ''' <summary>
+    ''' The form's key dispatcher (key codes, as frmMotivo.ProcessaEvento). Activated sends 113
+    ''' (F2) to load the record when another form opened this one.
+    ''' </summary>
+    Public Sub ProcessaEvento(ByVal KeyCode As Integer)
+        Throw New NotImplementedException("Cliente: ProcessaEvento")
+    End Sub
+
+    ''' <summary>
+    ''' Puts the customer on the current sale; frmOutrosDados calls it on the default instance with
+    ''' (txtCliente.Text, 0) and stops when it returns False.
+    ''' </summary>
+    Public Function AtribuirCodigoCliente(ByVal byCodigo As String, ByVal byOpcao As Integer) As Boolean
+        Throw New NotImplementedException("Cliente: AtribuirCodigoCliente")
+    End Function
 
 End Class

@@ -306,5 +306,22 @@ Partial Public Class frmComanda
         Next
     End Sub
 
+    ''' <summary>
+    ''' Reloads this terminal's ComandaTemp rows for one tab. Called on the default instance by the
+    ''' self-checkout sale screen with (tab, False) before ImprimirComanda.
+    ''' </summary>
+    Public Sub AtualizaTemp(ByVal byComanda As Double, ByVal byOpcao As Boolean)
+        Throw New NotImplementedException("Comanda: AtualizaTemp")
+    End Sub
+
+    ''' <summary>Called by BaixarComanda with (tab, False) once a tab is settled.</summary>
+    Private Sub RemoveClienteComandaCadastro(ByVal byComanda As Double, ByVal byOpcao As Boolean)
+        Throw New NotImplementedException("Comanda: RemoveClienteComandaCadastro")
+    End Sub
+
+    ''' <summary>Called by BaixarComanda for a delivery tab that is not finalised yet.</summary>
+    Private Sub AtualizaStatusEntrega(ByVal byComanda As Double)
+        Throw New NotImplementedException("Comanda: AtualizaStatusEntrega")
+    End Sub
 
 End Class

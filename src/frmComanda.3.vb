@@ -380,4 +380,9 @@ IGNORA:
         End If
     End Sub
 
+    ''' <summary>Prints the tab loaded by AtualizaTemp (self-checkout sale screen).</summary>
+    Public Sub ImprimirComanda()
+        Throw New NotImplementedException("Comanda: ImprimirComanda")
+    End Sub
+
 End Class

@@ -359,4 +359,19 @@ Partial Public Class frmComanda
         End If
     End Sub
 
+    ''' <summary>Reloads the grid; frmComandaAdicionarItem and frmComandaTransferencia call it on the default instance.</summary>
+    Public Sub AtualizaGrid()
+        Throw New NotImplementedException("Comanda: AtualizaGrid")
+    End Sub
+
+    ''' <summary>AtualizaTotal adds the results for 0 and for 1 into pbValorDescontoKGLivre.</summary>
+    Private Function CalculaDescontoBalancaRefeicao(ByVal byTipo As Integer) As Decimal
+        Throw New NotImplementedException("Comanda: CalculaDescontoBalancaRefeicao")
+    End Function
+
+    ''' <summary>AtualizaTotal calls it when the KG/Livre discount exceeds the total.</summary>
+    Private Sub RemoverDescontoKGLivre()
+        Throw New NotImplementedException("Comanda: RemoverDescontoKGLivre")
+    End Sub
+
 End Class

@@ -36,7 +36,7 @@ Partial Public Class frmComanda
 
     Private Sub ValidKeyPress(sender As Object, e As KeyPressEventArgs)
         ' Assumes the editing control of these columns is a TextBox.
-        Dim txt As TextBox = sender
+        Dim txt As System.Windows.Forms.TextBox = sender
         Dim coluna As Integer
         coluna = grd.CurrentCell.ColumnIndex
         ' The handler stays on the reused text box when other columns are edited later, so only

@@ -97,4 +97,15 @@ Partial Class frmDocumentoSelfCheckout
     ''' </summary>
     Private fDocumentoDesconto As Boolean
     Private fSomenteDocumento As Boolean
+
+    ''' <summary>
+    ''' The only caller (frmInicarVendaSelf.InformarDocumento) passes (True, True), so the order of
+    ''' the two flags is assumed to follow the fields above.
+    ''' </summary>
+    Public Sub New(ByVal byDocumentoDesconto As Boolean, ByVal bySomenteDocumento As Boolean)
+        InitializeComponent()
+
+        fDocumentoDesconto = byDocumentoDesconto
+        fSomenteDocumento = bySomenteDocumento
+    End Sub
 End Class

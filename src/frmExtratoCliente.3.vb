@@ -453,4 +453,48 @@ Partial Public Class frmExtratoCliente
 
     End Function
 
+    ''' <summary>
+    ''' The ExtratoCliente permissions VerificaPermissao checks; it concatenates the value into
+    ''' "codigopermissao = ", so each value must be the back office's permission id
+    ''' (FormularioPermissao.CodigoPermissao of form ExtratoCliente). Those ids are not known here:
+    ''' the implicit values below are placeholders until they are.
+    ''' </summary>
+    Public Enum PermissaoUsuario
+        Bloquear_Liquidação
+        Permitir_liquidar_títulos_mesmo_que_o_operador_não_tenha_permissão_de_acessar_a_filial
+    End Enum
+
+    ''' <summary>
+    ''' Reads the customer's statement into the grid. Also called on the default instance by
+    ''' frmLiquidacaoManutencao after a settlement.
+    ''' </summary>
+    Public Sub Consultar()
+        Throw New NotImplementedException("Extrato do cliente: Consultar")
+    End Sub
+
+    ''' <summary>Refreshes the grid from the last query (chkSomenteAberto).</summary>
+    Private Sub AtualizaGrid()
+        Throw New NotImplementedException("Extrato do cliente: AtualizaGrid")
+    End Sub
+
+    ''' <summary>cmdLiquidar runs it instead of frmLiquidacao when LiquidacaoMultiplaDeTitulos is 1.</summary>
+    Private Sub LiquidacaoMultipla()
+        Throw New NotImplementedException("Extrato do cliente: LiquidacaoMultipla")
+    End Sub
+
+    ''' <summary>cmdLiquidar stops when this returns False.</summary>
+    Private Function VerificaPermissoesForcli() As Boolean
+        Throw New NotImplementedException("Extrato do cliente: VerificaPermissoesForcli")
+    End Function
+
+    ''' <summary>Whether the operator may reach the branch (frmLiquidacaoManutencao, per title row).</summary>
+    Public Function OperadorPermissaoFilial(ByVal byOperador As Long, ByVal byFilial As Integer) As Boolean
+        Throw New NotImplementedException("Extrato do cliente: OperadorPermissaoFilial")
+    End Function
+
+    ''' <summary>The open amount of one instalment (frmLiquidacaoManutencao compares it with 0).</summary>
+    Public Function ValorTituloEmAberto(ByVal byControleTitulo As Double, ByVal byParcela As Integer) As Decimal
+        Throw New NotImplementedException("Extrato do cliente: ValorTituloEmAberto")
+    End Function
+
 End Class

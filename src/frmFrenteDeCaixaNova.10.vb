@@ -86,21 +86,21 @@ Partial Public Class frmFrenteDeCaixaNova
     End Sub
 
     Private Sub cmdFinalizar_Click(sender As Object, e As EventArgs) Handles cmdFinalizar.Click
-        ProcessaEvento(vbKeyF4)
+        ProcessaEvento(Keys.F4)
     End Sub
 
     Private Sub cmdCancelarCompra_Click(sender As Object, e As EventArgs) Handles cmdCancelarCompra.Click
-        ProcessaEvento(vbKeyF10)
+        ProcessaEvento(Keys.F10)
         txtCodigo.Focus()
     End Sub
 
     Private Sub cmdCancelarItem_Click(sender As Object, e As EventArgs) Handles cmdCancelarItem.Click
-        ProcessaEvento(vbKeyF6)
+        ProcessaEvento(Keys.F6)
         txtCodigo.Focus()
     End Sub
 
     Private Sub cmdAjuda_Click(sender As Object, e As EventArgs) Handles cmdAjuda.Click
-        ProcessaEvento(vbKeyF1)
+        ProcessaEvento(Keys.F1)
 
         txtCodigo.Focus()
     End Sub

@@ -62,6 +62,14 @@ Partial Public Class frmFrenteDeCaixaNova
         End If
     End Sub
 
+    ''' <summary>
+    ''' The sale screen's key dispatcher (key codes; the buttons send F1 help, F4 payment,
+    ''' F6 cancel item, F10 cancel sale).
+    ''' </summary>
+    Public Sub ProcessaEvento(ByVal KeyCode As Integer)
+        Throw New NotImplementedException("Venda: teclas de função (ProcessaEvento)")
+    End Sub
+
     Public Sub IniciarVenda()
 
         ' Reconnection runs only once background threads report paused; if they do not pause, the

@@ -7,7 +7,6 @@ Imports NFSELibNET
 Imports CentralCompumate.NFe.NotaEnvioLoteRPS
 Imports CentralCompumate.NFe.RetornoEnvioLoteRPS
 Imports PAFNFce.PafNFCe
-Imports MessagingToolkit.Barcode
 Imports System.ServiceModel
 Imports CentralNFe.Net
 

@@ -28,6 +28,11 @@ Partial Public Class frmFrenteDeCaixaNova
         LimpaCamposItem()
     End Sub
 
+    ''' <summary>Shows the shop logo in pbLogo; LimpaCampos calls it with 0 when pbLogo.Tag is empty.</summary>
+    Public Sub ExibeLogo(ByVal byPosicionar As Integer)
+        Throw New NotImplementedException("Venda: logo (ExibeLogo)")
+    End Sub
+
     Public Sub LimpaTabelaComandaTemp()
         Dim lGuid As Guid
 

@@ -264,6 +264,34 @@ MsgNFCe65:
 
     End Function
 
+    ''' <summary>
+    ''' Writes the item held in the PDV.glItem* globals to MovimentoItem and returns the new row's
+    ''' Controle, or "" when it could not be written (AdicionarItemX then undoes glItemContador).
+    ''' </summary>
+    Public Function GravarMovimentoItem() As String
+        Throw New NotImplementedException("Venda: incluir item (GravarMovimentoItem)")
+    End Function
+
+    ''' <summary>Shows the picture of the product just added (AdicionarItemX passes glItemProduto).</summary>
+    Public Sub ExibirImagemProduto(ByVal byProduto As String)
+        Throw New NotImplementedException("Venda: imagem do produto (ExibirImagemProduto)")
+    End Sub
+
+    ''' <summary>Called by AdicionarItemX with txtCodigo.Text after the grid is refreshed.</summary>
+    Public Sub MostraImagemProduto(ByVal byCodigo As String)
+        Throw New NotImplementedException("Venda: imagem do produto (MostraImagemProduto)")
+    End Sub
+
+    ''' <summary>Starts the scanner animation (animatedImage, My.Resources.BarcodeGIF) while the screen waits for an item.</summary>
+    Public Sub StartGif()
+        Throw New NotImplementedException("Venda: animação de espera (StartGif)")
+    End Sub
+
+    ''' <summary>Stops the scanner animation while an item is being added.</summary>
+    Public Sub StopGif()
+        Throw New NotImplementedException("Venda: animação de espera (StopGif)")
+    End Sub
+
     Private Sub txtCodigo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo.KeyPress
         ' A dot becomes a comma, so quantities follow the comma decimal separator.
         If CStr(e.KeyChar) = "." Then

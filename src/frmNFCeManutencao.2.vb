@@ -422,4 +422,17 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
+    ''' <summary>
+    ''' The keys of the selected notes, comma-separated (callers Split it on ","); with
+    ''' bySomenteMarcados only the checked rows.
+    ''' </summary>
+    Private Function getSelecao(Optional ByVal bySomenteMarcados As Boolean = False) As String
+        Throw New NotImplementedException("NFC-e manutenção: getSelecao")
+    End Function
+
+    ''' <summary>Unchecks every row of the grid.</summary>
+    Private Sub SelecionaNenhum()
+        Throw New NotImplementedException("NFC-e manutenção: SelecionaNenhum")
+    End Sub
+
 End Class

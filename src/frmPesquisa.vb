@@ -1,7 +1,6 @@
 Imports Namtuk
 Imports TextBox
 Imports SQLiteData
-Imports CaldaRio.PDV.Pesquisar
 
 Public Class frmPesquisa
 
@@ -41,7 +40,7 @@ Public Class frmPesquisa
         If e.KeyCode = Keys.F9 Then CampoProcura = 9
         If CampoProcura > 0 Then
             For I As Byte = 0 To 9
-                If wsColLargura(I) > 0 Then
+                If Pesquisar.wsColLargura(I) > 0 Then
                     FuncaoApertada += 1
                     If CampoProcura = FuncaoApertada Then
                         Combo1.SelectedIndex = I
@@ -55,14 +54,14 @@ Public Class frmPesquisa
     End Sub
     Public Sub CarregaGrid()
 
-        If wsCaption <> "" Then
-            mnuListaGrande.Checked = GetSetting("SISTEMAS DRANOLIX", "PESQUISA", wsCaption, False)
+        If Pesquisar.wsCaption <> "" Then
+            mnuListaGrande.Checked = GetSetting("SISTEMAS DRANOLIX", "PESQUISA", Pesquisar.wsCaption, False)
         End If
 
         If mnuListaGrande.Checked = True Then
-            glListaGrande = 1
+            Pesquisar.glListaGrande = 1
         Else
-            glListaGrande = 0
+            Pesquisar.glListaGrande = 0
         End If
 
         Dim I As Short
@@ -72,7 +71,7 @@ Public Class frmPesquisa
         Conta = 0
 
         Combo1.Items.Clear()
-        Me.Text = wsCaption
+        Me.Text = Pesquisar.wsCaption
         If gltblFilial("UF") = "SC" Then
             Me.Text &= " - MENU FISCAL INACESSÍVEL NESTA TELA"
         End If
@@ -92,29 +91,29 @@ Public Class frmPesquisa
         grdGrid.RowHeadersVisible = False
         grdGrid.MultiSelect = False
 
-        Array.Clear(wsColHeadDecimal, 0, wsColHeadDecimal.Length)
+        Array.Clear(Pesquisar.wsColHeadDecimal, 0, Pesquisar.wsColHeadDecimal.Length)
 
         I = 0
         For I = 0 To 19
-            If wsColHead(I) <> "" Then
-                grdGrid.Columns.Add(wsColField(I), Mid(wsColHead(I), 2, Len(wsColHead(I))))
+            If Pesquisar.wsColHead(I) <> "" Then
+                grdGrid.Columns.Add(Pesquisar.wsColField(I), Mid(Pesquisar.wsColHead(I), 2, Len(Pesquisar.wsColHead(I))))
                 With grdGrid.Columns(I)
                     .ReadOnly = True
-                    .DataPropertyName = wsColField(I)
-                    .Width = wsColLargura(I) / 15
-                    If IsNumeric(Left(wsColHead(I), 1)) Then
+                    .DataPropertyName = Pesquisar.wsColField(I)
+                    .Width = Pesquisar.wsColLargura(I) / 15
+                    If IsNumeric(Strings.Left(Pesquisar.wsColHead(I), 1)) Then
                         .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                        If Left(wsColHead(I), 1) > 0 Then
-                            .DefaultCellStyle.Format = WsFormat & StrDup(CShort(Left(wsColHead(I), 1)), "0")
+                        If Strings.Left(Pesquisar.wsColHead(I), 1) > 0 Then
+                            .DefaultCellStyle.Format = WsFormat & StrDup(CShort(Strings.Left(Pesquisar.wsColHead(I), 1)), "0")
                         End If
-                        wsColHeadDecimal(I) = Left(wsColHead(I), 1)
-                        wsColHead(I) = Mid(wsColHead(I), 2, Len(wsColHead(I)))
+                        Pesquisar.wsColHeadDecimal(I) = Strings.Left(Pesquisar.wsColHead(I), 1)
+                        Pesquisar.wsColHead(I) = Mid(Pesquisar.wsColHead(I), 2, Len(Pesquisar.wsColHead(I)))
                     End If
-                    .HeaderText = wsColHead(I)
+                    .HeaderText = Pesquisar.wsColHead(I)
                 End With
-                Combo1.Items.Add(wsColHead(I))
-                Conta += wsColLargura(I)
-                If wsNameField(I) = glPesquisarPor Then
+                Combo1.Items.Add(Pesquisar.wsColHead(I))
+                Conta += Pesquisar.wsColLargura(I)
+                If Pesquisar.wsNameField(I) = Pesquisar.glPesquisarPor Then
                     Combo1.SelectedIndex = I
                 End If
             End If
@@ -125,12 +124,12 @@ Public Class frmPesquisa
             Combo1.SelectedIndex = 0
         End If
 
-        glCodigo = ""
+        Pesquisar.glCodigo = ""
 
-        If wsSelecao(0, 0) <> "" Then
+        If Pesquisar.wsSelecao(0, 0) <> "" Then
             I = 0
-            Do While wsSelecao(I, 0) <> ""
-                If IsNumeric(Mid(wsSelecao(I, 0), 1, 1)) Then
+            Do While Pesquisar.wsSelecao(I, 0) <> ""
+                If IsNumeric(Mid(Pesquisar.wsSelecao(I, 0), 1, 1)) Then
                 Else
                 End If
                 I += 1
@@ -146,10 +145,10 @@ Public Class frmPesquisa
         Dim rsPesquisa As New RecordsetSQLite
 
 
-        If glWebService Then
-            rsPesquisa.OpenService(mSelect & " where 1 = 0 ", "ListaPesquisa", glBase, False, True)
+        If Pesquisar.glWebService Then
+            rsPesquisa.OpenService(Pesquisar.mSelect & " where 1 = 0 ", "ListaPesquisa", Pesquisar.glBase, False, True)
         Else
-            rsPesquisa.Open(mSelect & " where 1 = 0 ", dbGeralLite, True, 0, 10, 0)
+            rsPesquisa.Open(Pesquisar.mSelect & " where 1 = 0 ", dbGeralLite, True, 0, 10, 0)
         End If
 
         grdGrid.DataSource = rsPesquisa.DataTable
@@ -157,13 +156,13 @@ Public Class frmPesquisa
         On Error GoTo 0
 
 
-        AtualizaGrid(mSelect & glSql2 & glSql3)
+        AtualizaGrid(Pesquisar.mSelect & Pesquisar.glSql2 & Pesquisar.glSql3)
 
-        If Trim(glPesquisarPor) = "" Then
-            If wsNameField(1) <> "" Then
-                Combo1.Text = wsColHead(1)
+        If Trim(Pesquisar.glPesquisarPor) = "" Then
+            If Pesquisar.wsNameField(1) <> "" Then
+                Combo1.Text = Pesquisar.wsColHead(1)
             Else
-                Combo1.Text = wsColHead(0)
+                Combo1.Text = Pesquisar.wsColHead(0)
             End If
 
         End If
@@ -177,8 +176,8 @@ Public Class frmPesquisa
             Me.Width = (Conta + 450) / 15
         End If
 
-        If glPesquisa <> "" Then
-            Text1.Text = glPesquisa
+        If Pesquisar.glPesquisa <> "" Then
+            Text1.Text = Pesquisar.glPesquisa
             MONTA_TEXTO(0)
 
         Else
@@ -190,7 +189,7 @@ Public Class frmPesquisa
 
 
         If Text1.Text = "" Then
-            If glListaGrande = 1 Then
+            If Pesquisar.glListaGrande = 1 Then
                 cmdAguarde.Visible = False
                 Cursor.Current = Cursors.Default
                 txtRegistros.Text = ""
@@ -206,8 +205,8 @@ Public Class frmPesquisa
         On Error GoTo ErrHand
         Dim rsPesquisa As New RecordsetSQLite
 
-        If glWebService Then
-            rsPesquisa.OpenService(bySQL, "ListaPesquisa", glBase, False, True)
+        If Pesquisar.glWebService Then
+            rsPesquisa.OpenService(bySQL, "ListaPesquisa", Pesquisar.glBase, False, True)
         Else
             rsPesquisa.Open(bySQL, dbGeralLite, True, 0, 10, 0)
         End If
@@ -240,7 +239,7 @@ ErrHand:
         End If
         If wsCodChar = 8 Then ' Backspace
             If Len(Text1.Text) > 0 Then
-                Text1.Text = Left(Text1.Text, Len(Text1.Text) - 1)
+                Text1.Text = Strings.Left(Text1.Text, Len(Text1.Text) - 1)
             End If
         Else
             If wsCodChar <> 0 Then
@@ -248,8 +247,8 @@ ErrHand:
             End If
         End If
 
-        If Left(Text1.Text, 1) = "%" Then
-            If Right(Text1.Text, 1) <> "%" Or Len(Text1.Text) = 1 Then
+        If Strings.Left(Text1.Text, 1) = "%" Then
+            If Strings.Right(Text1.Text, 1) <> "%" Or Len(Text1.Text) = 1 Then
                 Exit Sub
             End If
         End If
@@ -270,44 +269,44 @@ ErrHand:
                 WsTipo = grdGrid.Columns(Combo1.SelectedIndex).ValueType.Name
             End If
 
-            If Len(Trim(glSql2)) > 0 Then
+            If Len(Trim(Pesquisar.glSql2)) > 0 Then
                 Select Case WsTipo
                     Case "String"
-                        Condicao = " and " & wsNameField(Combo1.SelectedIndex) & " like '" & WsTexto & "%'"
+                        Condicao = " and " & Pesquisar.wsNameField(Combo1.SelectedIndex) & " like '" & WsTexto & "%'"
                         Condicao = Replace(Condicao, "like", "collate Latin1_General_CI_AI like")
                     Case "DateTime"
-                        Condicao = " and convert(nvarchar(10)," & wsNameField(Combo1.SelectedIndex) & ",103) like '" & WsTexto & "%'"
+                        Condicao = " and convert(nvarchar(10)," & Pesquisar.wsNameField(Combo1.SelectedIndex) & ",103) like '" & WsTexto & "%'"
                     Case "Decimal"
                         WsTexto = Replace(WsTexto, ".", "")
                         WsTexto = Replace(WsTexto, ",", ".")
-                        Condicao = " and cast(CAST(" & wsNameField(Combo1.SelectedIndex) & " AS money) as nvarchar(50)) like '" & WsTexto & "%'"
+                        Condicao = " and cast(CAST(" & Pesquisar.wsNameField(Combo1.SelectedIndex) & " AS money) as nvarchar(50)) like '" & WsTexto & "%'"
                     Case Else
-                        If glWebService Then
-                            Condicao = " and convert(nvarchar(100)," & wsNameField(Combo1.SelectedIndex) & ") like '" & WsTexto & "%'"
+                        If Pesquisar.glWebService Then
+                            Condicao = " and convert(nvarchar(100)," & Pesquisar.wsNameField(Combo1.SelectedIndex) & ") like '" & WsTexto & "%'"
                             Condicao = Replace(Condicao, "like", "collate Latin1_General_CI_AI like")
                         Else
-                            Condicao = " and cast(" & wsNameField(Combo1.SelectedIndex) & " as text) like '" & WsTexto & "%'"
+                            Condicao = " and cast(" & Pesquisar.wsNameField(Combo1.SelectedIndex) & " as text) like '" & WsTexto & "%'"
                         End If
                 End Select
             Else
                 Select Case WsTipo
                     Case "String"
                         Condicao = " where cast(" &
-                        "REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(" & wsNameField(Combo1.SelectedIndex) & ", 'ç', 'c'), 'Ç', 'C'), 'á', 'a'), 'Á', 'A'), 'é', 'e'), 'É', 'E'), 'í', 'i'), 'Í', 'I'), 'ó', 'o'), 'Ó', 'O'), 'ú', 'u'), 'Ú', 'U'), 'â', 'a'), 'Â', 'A'), 'ê', 'e'), 'Ê', 'E'), 'î', 'i'), 'Î', 'I'), 'ô', 'o'), 'Ô', 'O'), 'û', 'u'), 'Û', 'U'), 'ã', 'a'), 'Ã', 'A'), 'õ', 'o'), 'Õ', 'O')"
+                        "REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(" & Pesquisar.wsNameField(Combo1.SelectedIndex) & ", 'ç', 'c'), 'Ç', 'C'), 'á', 'a'), 'Á', 'A'), 'é', 'e'), 'É', 'E'), 'í', 'i'), 'Í', 'I'), 'ó', 'o'), 'Ó', 'O'), 'ú', 'u'), 'Ú', 'U'), 'â', 'a'), 'Â', 'A'), 'ê', 'e'), 'Ê', 'E'), 'î', 'i'), 'Î', 'I'), 'ô', 'o'), 'Ô', 'O'), 'û', 'u'), 'Û', 'U'), 'ã', 'a'), 'Ã', 'A'), 'õ', 'o'), 'Õ', 'O')"
                         Condicao &= " as text)"
                         Condicao &= " like '"
                         Condicao &= WsTexto.Replace("ç", "Ç").Replace("Ç", "C").Replace("á", "Á").Replace("Á", "A").Replace("é", "É").Replace("É", "E").Replace("í", "Í").Replace("Í", "I").Replace("ó", "Ó").Replace("Ó", "O").Replace("ú", "Ú").Replace("Ú", "U").Replace("â", "Â").Replace("Â", "A").Replace("ê", "Ê").Replace("Ê", "E").Replace("î", "Î").Replace("Î", "I").Replace("ô", "Ô").Replace("Ô", "O").Replace("û", "Û").Replace("Û", "U").Replace("ã", "Ã").Replace("Ã", "A").Replace("õ", "Õ").Replace("Õ", "O")
                         Condicao &= "%'"
                         Condicao = Replace(Condicao, "like", "collate Latin1_General_CI_AI like")
                     Case "DateTime"
-                        Condicao = " where convert(nvarchar(10)," & wsNameField(Combo1.SelectedIndex) & ",103) like '" & WsTexto & "%'"
+                        Condicao = " where convert(nvarchar(10)," & Pesquisar.wsNameField(Combo1.SelectedIndex) & ",103) like '" & WsTexto & "%'"
                     Case "Decimal"
                         WsTexto = Replace(WsTexto, ".", "")
                         WsTexto = Replace(WsTexto, ",", ".")
-                        Condicao = " where cast(CAST(" & wsNameField(Combo1.SelectedIndex) & " AS money) as nvarchar(50)) like '" & WsTexto & "%'"
+                        Condicao = " where cast(CAST(" & Pesquisar.wsNameField(Combo1.SelectedIndex) & " AS money) as nvarchar(50)) like '" & WsTexto & "%'"
                     Case Else
                         Condicao = " where cast(" &
-                        "REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(" & wsNameField(Combo1.SelectedIndex) & ", 'ç', 'c'), 'Ç', 'C'), 'á', 'a'), 'Á', 'A'), 'é', 'e'), 'É', 'E'), 'í', 'i'), 'Í', 'I'), 'ó', 'o'), 'Ó', 'O'), 'ú', 'u'), 'Ú', 'U'), 'â', 'a'), 'Â', 'A'), 'ê', 'e'), 'Ê', 'E'), 'î', 'i'), 'Î', 'I'), 'ô', 'o'), 'Ô', 'O'), 'û', 'u'), 'Û', 'U'), 'ã', 'a'), 'Ã', 'A'), 'õ', 'o'), 'Õ', 'O')"
+                        "REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(" & Pesquisar.wsNameField(Combo1.SelectedIndex) & ", 'ç', 'c'), 'Ç', 'C'), 'á', 'a'), 'Á', 'A'), 'é', 'e'), 'É', 'E'), 'í', 'i'), 'Í', 'I'), 'ó', 'o'), 'Ó', 'O'), 'ú', 'u'), 'Ú', 'U'), 'â', 'a'), 'Â', 'A'), 'ê', 'e'), 'Ê', 'E'), 'î', 'i'), 'Î', 'I'), 'ô', 'o'), 'Ô', 'O'), 'û', 'u'), 'Û', 'U'), 'ã', 'a'), 'Ã', 'A'), 'õ', 'o'), 'Õ', 'O')"
                         Condicao &= " as text)"
                         Condicao &= " like '"
                         Condicao &= WsTexto.Replace("ç", "Ç").Replace("á", "Á").Replace("é", "É").Replace("í", "Í").Replace("ó", "Ó").Replace("ú", "Ú").Replace("â", "Â").Replace("ê", "Ê").Replace("î", "Î").Replace("ô", "Ô").Replace("û", "Û").Replace("ã", "Ã").Replace("õ", "Õ")
@@ -318,7 +317,7 @@ ErrHand:
             Condicao = ""
         End If
 
-        If glListaGrande = 1 Then
+        If Pesquisar.glListaGrande = 1 Then
             If Text1.Text <> "%" Then
                 Timer1.Enabled = False
                 Timer1.Enabled = True
@@ -334,8 +333,8 @@ ErrHand:
     Public Function ExecutarFiltro() As Boolean
         ExecutarFiltro = False
 
-        If glListaGrande = 1 Then
-            If Len(Text1.Text) > 0 And Len(Text1.Text) < nDigitosPesquisa Then
+        If Pesquisar.glListaGrande = 1 Then
+            If Len(Text1.Text) > 0 And Len(Text1.Text) < Pesquisar.nDigitosPesquisa Then
                 'Se existir caractere digitado tem que ser maior que numero de digitos para pesquisa
                 Exit Function
             End If
@@ -343,14 +342,14 @@ ErrHand:
 
 
         If Len(frmPesquisaComando.txtProcura.Text) = 0 Then
-            frmPesquisaComando.txtProcura.Text = mSelect & glSql2 & Condicao & glSql3
+            frmPesquisaComando.txtProcura.Text = Pesquisar.mSelect & Pesquisar.glSql2 & Condicao & Pesquisar.glSql3
         Else
         End If
         frmPesquisaComando.txtProcura.Text = Trim(frmPesquisaComando.txtProcura.Text)
         Cursor.Current = Cursors.WaitCursor
         On Error GoTo ErrHand
 
-        If UCase(Left(frmPesquisaComando.txtProcura.Text, 6)) = "SELECT" Then
+        If UCase(Strings.Left(frmPesquisaComando.txtProcura.Text, 6)) = "SELECT" Then
             AtualizaGrid(frmPesquisaComando.txtProcura.Text)
         Else
         End If
@@ -384,7 +383,7 @@ ErrHand:
     Private Sub grdGrid_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles grdGrid.ColumnHeaderMouseClick
 
         On Error Resume Next   ' Clicks durante o processo são ignorados
-        Combo1.Text = wsColHead(e.ColumnIndex)
+        Combo1.Text = Pesquisar.wsColHead(e.ColumnIndex)
         On Error GoTo 0
     End Sub
 
@@ -448,11 +447,11 @@ ErrHand:
 
     Private Sub mnuListaGrande_Click(sender As Object, e As EventArgs) Handles mnuListaGrande.Click
         mnuListaGrande.Checked = Not mnuListaGrande.Checked
-        SaveSetting("SISTEMAS DRANOLIX", "PESQUISA", wsCaption, mnuListaGrande.Checked)
+        SaveSetting("SISTEMAS DRANOLIX", "PESQUISA", Pesquisar.wsCaption, mnuListaGrande.Checked)
         If mnuListaGrande.Checked = True Then
-            glListaGrande = 1
+            Pesquisar.glListaGrande = 1
         Else
-            glListaGrande = 0
+            Pesquisar.glListaGrande = 0
         End If
 
 
@@ -473,12 +472,12 @@ ErrHand:
     End Sub
 
     Private Sub MostrarTodosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MostrarTodosToolStripMenuItem.Click
-        glListaGrande = 0
+        Pesquisar.glListaGrande = 0
 
         Condicao = ""
         frmPesquisaComando.txtProcura.Text = ""
         Text1.Text = ""
-        glSql2 = " "
+        Pesquisar.glSql2 = " "
         Call ExecutarFiltro()
 
     End Sub
@@ -497,7 +496,7 @@ ErrHand:
 
         Text1.Text = ""
         If frmPesquisaComando.txtProcura.Text.Length = 0 Then
-            frmPesquisaComando.txtProcura.Text = mSelect & glSql2 & Condicao & glSql3
+            frmPesquisaComando.txtProcura.Text = Pesquisar.mSelect & Pesquisar.glSql2 & Condicao & Pesquisar.glSql3
         End If
         frmPesquisaComando.ShowDialog()
 
@@ -511,7 +510,7 @@ ErrHand:
         If grdGrid.RowCount > 0 Then
             If grdGrid.SelectedRows(0).Cells(0).Value.ToString <> "" Then
                 Call GravaUltimaPesquisa()
-                glCodigo = grdGrid.SelectedRows(0).Cells(0).Value
+                Pesquisar.glCodigo = grdGrid.SelectedRows(0).Cells(0).Value
                 Call Fechar()
 
             End If

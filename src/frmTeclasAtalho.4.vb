@@ -429,4 +429,13 @@ Partial Public Class frmTeclasAtalho
     Private Sub cmd16B_LostFocus(sender As Object, e As EventArgs) Handles cmd16B.LostFocus
         InverteCorBotao(cmd16B)
     End Sub
+
+    ''' <summary>
+    ''' Runs the action of a shortcut on the screen fNomeTela: the buttons pass their
+    ''' AccessibleName (e.g. "F2", "Y"), the KeyDown handler the key code as text (e.g. "112").
+    ''' </summary>
+    Public Sub ProcessaEvento(ByVal byTecla As String)
+        Throw New NotImplementedException("Teclas de atalho: ProcessaEvento")
+    End Sub
+
 End Class

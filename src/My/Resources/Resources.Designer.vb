@@ -158,6 +158,13 @@ Namespace My.Resources
             End Get
         End Property
         
+        Public ReadOnly Property DranolixBranco() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("DranolixBranco", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
         Public ReadOnly Property Email_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Email_16", resourceCulture)

@@ -1,0 +1,1 @@
+-- Parte do substituto do serviço central da retaguarda: semente da base CUPOMSMART (vendas enviadas; sem tabelas nesta etapa).

@@ -1,0 +1,1 @@
+-- Parte do substituto do serviço central da retaguarda: semente da base LMC0001 (livro de combustíveis; sem tabelas nesta etapa).

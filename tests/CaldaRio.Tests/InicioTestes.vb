@@ -1,0 +1,28 @@
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+Public Class InicioTestes
+
+    Private Function Versao(byConn As ConnectionSQLite) As Integer
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open("SELECT Versao FROM Versao", byConn, True, 0, 10, 0)
+        Return CInt(vpRs("Versao"))
+    End Function
+
+    <Fact>
+    Public Sub CriarBasesLocalECupomComTabelasEVersao()
+        Using New PastaTemporaria()
+            CriarBaseSQliteLocal()
+            CriarBaseSQliteCupom()
+
+            Assert.Equal(23, Versao(dbLocalLite))
+            Assert.Equal(68, Versao(dbCupomLite))
+            Dim vpRs As New RecordsetSQLite
+            vpRs.Open("SELECT name FROM sqlite_master WHERE type = 'table' AND name IN ('VersaoCarga', 'ConfigRelatorio')", dbLocalLite, True, 0, 10, 0)
+            Assert.Equal(2, vpRs.RecordCount)
+            vpRs.Open("SELECT name FROM sqlite_master WHERE type = 'table' AND name IN ('Movimento', 'MovimentoItem', 'MovimentoNFe')", dbCupomLite, True, 0, 10, 0)
+            Assert.Equal(3, vpRs.RecordCount)
+        End Using
+    End Sub
+
+End Class
