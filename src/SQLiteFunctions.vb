@@ -38,6 +38,7 @@ Module SQLiteFunctions
     Public Function ConectarBaseMaisRecente(Optional ByRef byMsg As String = "") As Boolean
 
         Dim lRst As New RecordsetSQLite
+        Dim lRstVersao As New RecordsetSQLite
 
         glCommander.GravarLog("ConectarBaseMaisRecente - Inicio", True, "", "")
 
@@ -61,9 +62,9 @@ Module SQLiteFunctions
                 If System.IO.File.Exists(glCommander.Path & "\SQlite\PDV" & glVersaoCarga & ".SQlite") Then
                     dbGeralLite.DataSource = glCommander.Path & "\SQlite\PDV" & glVersaoCarga & ".SQlite"
                     dbGeralLite.Open(0, False, False)
-                    lRst.Open("SELECT Versao from Versao", dbGeralLite, True, 0, 10, 0)
-                    If Not lRst.EOF Then
-                        If lRst.Fields("Versao") <> fVersaoGeral Then
+                    lRstVersao.Open("SELECT Versao from Versao", dbGeralLite, True, 0, 10, 0)
+                    If Not lRstVersao.EOF Then
+                        If lRstVersao.Fields("Versao") <> fVersaoGeral Then
                             EstruturaSQLiteGeral(dbGeralLite, True)
                             dbGeralLite.Execute("Update Versao set Versao = " & fVersaoGeral)
                         End If
@@ -75,8 +76,9 @@ Module SQLiteFunctions
                     End If
                 End If
             Catch ex As Exception
-                glVersaoCarga = 0
             End Try
+            ' A candidate that could not be used is not the version in use.
+            glVersaoCarga = 0
             lRst.MoveNext()
         End While
 
