@@ -77,17 +77,15 @@ Public Class VerificarVersaoCarga
         End If
         pbRodando = True
         Try
-            Verificar()
+            ' Builds the new PDV<n>.SQlite when the back office released a newer version; the sale
+            ' screen switches to it at IniciarVenda (ConectarBaseMaisRecente).
+            CriarBaseSQliteGeral()
         Catch ex As Exception
             glCommander.GravarLog("VerificarVersaoCarga: " & ex.Message, True, "", "")
         Finally
             If pbPausarThread = 1 Then pbPausarThread = 2
             pbRodando = False
         End Try
-    End Sub
-
-    Private Sub Verificar()
-        Throw New NotImplementedException("Carga: nova versão (VerificarVersaoCarga)")
     End Sub
 End Class
 

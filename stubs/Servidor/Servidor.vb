@@ -31,15 +31,25 @@ Public Module Servidor
         Return vHost
     End Function
 
-    ''' <summary>Servidor.exe [porta] [pasta]: roda até Enter (ou até ser terminado; com a entrada fechada, para sempre).</summary>
+    ''' <summary>
+    ''' Servidor.exe [porta] [pasta]: num terminal, roda até Enter (ou fim da entrada); com a entrada redirecionada
+    ''' ou fechada (segundo plano, &lt; /dev/null) segue até ser terminado (SIGTERM).
+    ''' </summary>
     Sub Main(ByVal args As String())
         Dim vPorta = If(args.Length > 0, CInt(args(0)), 8733)
         Dim vPasta = If(args.Length > 1, args(1), "dados")
         Servico.Registrar = True
+        ' Com --terminal, aponta o CaldaRio deste usuário para este serviço e lhe dá a chave do terminal 1 da semente.
+        If args.Contains("--terminal") Then
+            SaveSetting("CaldaRio", "Conexao", "URL", "http://127.0.0.1:" & vPorta)
+            SaveSetting("CaldaRio", "Registro", "Chave", "00000000-0000-0000-0000-000000000001")
+        End If
         Dim vHost = Iniciar(vPorta, vPasta)
         Console.WriteLine("Servidor pronto em http://127.0.0.1:" & vPorta & "/servico.svc (bases em " & Path.GetFullPath(vPasta) & ")")
-        If Console.In.ReadLine() Is Nothing AndAlso Console.IsInputRedirected Then
+        If Console.IsInputRedirected Then
             Call New ManualResetEvent(False).WaitOne()
+        Else
+            Console.ReadLine()
         End If
         vHost.Close()
     End Sub

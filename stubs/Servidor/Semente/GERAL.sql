@@ -121,18 +121,18 @@ CREATE TABLE Produto (Codigo INT PRIMARY KEY, Nome VARCHAR(120) COLLATE NOCASE, 
   ToleranciaInf MONEY DEFAULT 0, ToleranciaSup MONEY DEFAULT 0, GrupoPreco INT DEFAULT 0, Ipi MONEY DEFAULT 0,
   IpiUnidade MONEY DEFAULT 0, EXPrecoVenda MONEY DEFAULT 0, PesoBruto MONEY DEFAULT 0, CodigoCombustivelAnp INT DEFAULT 0,
   BalancaTara INT DEFAULT 0, pFundoReserva MONEY DEFAULT 0, Texto INT DEFAULT 0);
-INSERT INTO Produto (Codigo, Nome, Unidade, BalancaTipo, NCM, Grupo, PesoBruto) VALUES
-  (1, 'ARROZ TIPO 1 5KG', 'UN', '', '10063021', 1, 5),
-  (2, 'FEIJAO CARIOCA 1KG', 'UN', '', '07133319', 1, 1),
-  (3, 'REFRIGERANTE COLA 2L', 'UN', '', '22021000', 2, 2),
-  (4, 'BANANA PRATA KG', 'KG', 'P', '08039000', 3, 1),
-  (5, 'SABONETE 90G', 'UN', '', '34011190', 4, 0.09);
+INSERT INTO Produto (Codigo, Nome, Unidade, BalancaTipo, NCM, Grupo, PesoBruto, ClassificacaoPIS, ClassificacaoCOFINS) VALUES
+  (1, 'ARROZ TIPO 1 5KG', 'UN', '', '10063021', 1, 5, 1, 1),
+  (2, 'FEIJAO CARIOCA 1KG', 'UN', '', '07133319', 1, 1, 1, 1),
+  (3, 'REFRIGERANTE COLA 2L', 'UN', '', '22021000', 2, 2, 1, 1),
+  (4, 'BANANA PRATA KG', 'KG', 'P', '08039000', 3, 1, 6, 6),
+  (5, 'SABONETE 90G', 'UN', '', '34011190', 4, 0.09, 1, 1);
 CREATE TABLE ProdutoFilial (Produto INT, Filial INT, CustoReposicao MONEY DEFAULT 0, CustoCompraInformado MONEY DEFAULT 0,
   CustoCompra MONEY DEFAULT 0, CustoMedio MONEY DEFAULT 0, PIS MONEY DEFAULT 0, COFINS MONEY DEFAULT 0,
   PisValorUnidade MONEY DEFAULT 0, CofinsValorUnidade MONEY DEFAULT 0, PercICMSefet MONEY DEFAULT 0, PercRedICMSefet MONEY DEFAULT 0,
   PRIMARY KEY (Produto, Filial));
-INSERT INTO ProdutoFilial (Produto, Filial, CustoCompra, CustoMedio) VALUES (1, 1, 18, 18), (2, 1, 6, 6), (3, 1, 6.5, 6.5),
-  (4, 1, 3.2, 3.2), (5, 1, 1.5, 1.5);
+INSERT INTO ProdutoFilial (Produto, Filial, CustoCompra, CustoMedio, PIS, COFINS) VALUES (1, 1, 18, 18, 0.65, 3),
+  (2, 1, 6, 6, 0.65, 3), (3, 1, 6.5, 6.5, 0.65, 3), (4, 1, 3.2, 3.2, 0, 0), (5, 1, 1.5, 1.5, 0.65, 3);
 CREATE TABLE ProdutoAux (Produto INT PRIMARY KEY, VendaComBarra TINYINT DEFAULT 0, ReceitaAgronomica SMALLINT DEFAULT 0);
 CREATE TABLE ProdutoUnidade (Produto INT, UN VARCHAR(6) COLLATE NOCASE, Quantidade MONEY DEFAULT 1, QtdMinVenda MONEY DEFAULT 0,
   QtdMaxVenda MONEY DEFAULT 0, QtdMultiploVenda MONEY DEFAULT 0, PlataformaMinVenda TINYINT DEFAULT 0,
