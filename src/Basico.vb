@@ -20,6 +20,9 @@ Module Basico
     Public glFiscal As New Fiscal
 
     Sub main()
+        ' Under Mono the web service's synchronous calls finish through the current
+        ' SynchronizationContext; the UI thread's own would wait on itself.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         frmLogin.ShowDialog()
         ' After a login the sale screen stays open: the program runs until it calls Application.Exit.
         If Application.OpenForms.Count > 0 Then Application.Run()
