@@ -18,10 +18,15 @@ Public Class PastaTemporaria
         CaldaRio.PDV.glCommander.Path = "c:\DranolixCaldaRio"
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Sub FecharBases()
         For Each vpConn In {dbLocalLite, dbCupomLite, dbGeralLite}
             If vpConn.State = 1 Then vpConn.Close()
         Next
+        GC.Collect() : GC.WaitForPendingFinalizers()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        FecharBases()
         Environment.CurrentDirectory = fPastaAnterior
         Try
             Directory.Delete(Pasta, True)

@@ -1,0 +1,43 @@
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' A terminal logged in as operator 1, as frmLogin.Login leaves it: the bases of one carga from
+''' the stand-in back office (made once per run and copied into each test's folder), CUPOM, the
+''' operator and the terminal's configuration. The back office is not running.
+''' </summary>
+Public Class Caixa
+    Implements IDisposable
+
+    Private Shared fModelo As String
+    Public ReadOnly Pasta As PastaTemporaria
+
+    Public Sub New()
+        If fModelo Is Nothing Then
+            Using vpPasta As New PastaTemporaria(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+                glListaPrecoCarga = 0
+                CriarBaseSQlite(True)
+                vpPasta.FecharBases()
+                fModelo = Path.Combine(Path.GetTempPath(), "CaldaRio.Carga." & Guid.NewGuid.ToString("N"))
+                Directory.CreateDirectory(fModelo)
+                For Each vpArquivo In Directory.GetFiles(vpPasta.Pasta)
+                    File.Copy(vpArquivo, Path.Combine(fModelo, Path.GetFileName(vpArquivo)))
+                Next
+            End Using
+        End If
+        Pasta = New PastaTemporaria()
+        For Each vpArquivo In Directory.GetFiles(fModelo)
+            File.Copy(vpArquivo, Path.Combine(Pasta.Pasta, Path.GetFileName(vpArquivo)))
+        Next
+        glON = False
+        CriarBaseSQlite(False)
+        Dim vpMsg As String = ""
+        If Not ConectarBaseMaisRecente(vpMsg) Then Throw New InvalidOperationException(vpMsg)
+        If Not Basico.ValidaOperador("1", "1") Then Throw New InvalidOperationException("ValidaOperador")
+        PDV.glCommander.Operador = PDV.glCodigoOperador
+        If Not PDV.CarregaConfiguracaoECF() OrElse Not PDV.CarregaConfiguracaoTerminal() Then Throw New InvalidOperationException("Terminal")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Pasta.Dispose()
+    End Sub
+End Class
