@@ -267,12 +267,72 @@ Module PDV
         Return glCommander.ValNull(byValor, byPadrao)
     End Function
 
+    ''' <summary>
+    ''' Cancels one item of the open sale. The grid, the totals, the promotions and the note read
+    ''' every MovimentoItem row of the sale, so the row is copied into MovimentoItemExcluido
+    ''' (ControleOrigem = the sale, as the cash conference and frmNFCeManutencao match it) and
+    ''' deleted. The promotional prices and promotions of the sale are then worked out again
+    ''' without it. False when the item is not found or cannot be written.
+    ''' </summary>
     Public Function CancelarMovimentoItem(ByVal byControleItem As String) As Boolean
-        Throw New NotImplementedException("Venda: cancelar item (CancelarMovimentoItem)")
+        Dim vpMovimento As String
+        Dim vpProduto As Double
+
+        Try
+            Using vpCmd As New SQLiteCommand("SELECT ItemControle, Produto FROM MovimentoItem WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                vpCmd.Parameters.AddWithValue("@Controle", byControleItem)
+                Using vpLeitor = vpCmd.ExecuteReader()
+                    If Not vpLeitor.Read() Then Return False
+                    vpMovimento = vpLeitor("ItemControle").ToString
+                    vpProduto = vpLeitor("Produto")
+                End Using
+            End Using
+
+            Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoItemExcluido (Controle, TipoExclusao, Filial, Data, Terminal, Produto, Descricao, Quantidade, UN, ValorUnitario, TotalItem, ControleOrigem, TerminalSequencia, Status, DataAlt, OperadorAlt)" &
+                                             " SELECT @ControleExcluido, 'ITEM', Movimento.Filial, Movimento.Data, Movimento.Terminal, MovimentoItem.Produto, MovimentoItem.Descricao, MovimentoItem.Quantidade, MovimentoItem.UN, MovimentoItem.ValorUnitario, MovimentoItem.TotalItem, MovimentoItem.ItemControle, Movimento.TerminalSequencia, 0, @DataAlt, @OperadorAlt" &
+                                             " FROM MovimentoItem INNER JOIN Movimento ON Movimento.Controle = MovimentoItem.ItemControle WHERE MovimentoItem.Controle = @Controle;" &
+                                             " DELETE FROM MovimentoItem WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                vpCmd.Parameters.AddWithValue("@ControleExcluido", Guid.NewGuid.ToString)
+                vpCmd.Parameters.AddWithValue("@DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+                vpCmd.Parameters.AddWithValue("@OperadorAlt", glCodigoOperador)
+                vpCmd.Parameters.AddWithValue("@Controle", byControleItem)
+                vpCmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            glCommander.GravarLog("CancelarMovimentoItem: " & ex.Message, True, "", "")
+            Return False
+        End Try
+
+        ' As AdicionarItemX does after a new item, here with byExcluirItem so that rows no longer
+        ' reaching a tier go back to their sale price.
+        If glUtilizarPrecoDiferenciado Then GravaPrecoPromocional(vpMovimento, vpProduto, True)
+        GravaDescontoScanntech(vpMovimento, "", "", "")
+
+        Return True
     End Function
 
+    ''' <summary>
+    ''' Cancels the open sale (glTblMovimento) of the branch: ECFStatus 1, which the conference
+    ''' reports as CANCELADO and every total, the resumed sale (ECFStatus 0) and the CPF receipts
+    ''' leave out. The sale ends, so the next item opens a new one.
+    ''' </summary>
     Public Function CancelarMovimentoNFCe(ByVal byFilial As Integer) As Boolean
-        Throw New NotImplementedException("Venda: cancelar cupom (CancelarMovimentoNFCe)")
+        Try
+            Using vpCmd As New SQLiteCommand("UPDATE Movimento SET ECFStatus = 1, DataAlt = @DataAlt, OperadorAlt = @OperadorAlt WHERE Controle = @Controle AND Filial = @Filial", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                vpCmd.Parameters.AddWithValue("@DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+                vpCmd.Parameters.AddWithValue("@OperadorAlt", glCodigoOperador)
+                vpCmd.Parameters.AddWithValue("@Controle", glTblMovimento("Controle").ToString)
+                vpCmd.Parameters.AddWithValue("@Filial", byFilial)
+                If vpCmd.ExecuteNonQuery() = 0 Then Return False
+            End Using
+        Catch ex As Exception
+            glCommander.GravarLog("CancelarMovimentoNFCe: " & ex.Message, True, "", "")
+            Return False
+        End Try
+
+        glEmVenda = False
+
+        Return True
     End Function
 
     Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
@@ -291,8 +351,16 @@ Module PDV
         Throw New NotImplementedException("Venda: desconto promocional (GravaDescontoDranolix)")
     End Function
 
+    ''' <summary>
+    ''' Runs after item rows were rewritten (byMovimentoItem_Controle names the row, "" means the
+    ''' whole sale): the sale's ValorOutros, which LerMovimento adds into TotalNotaCalc, is made the
+    ''' sum of its items' ValorOutrosItem again.
+    ''' </summary>
     Public Sub GravarValorOutros(ByVal byMovimento_Controle As String, ByVal byMovimentoItem_Controle As String)
-        Throw New NotImplementedException("Venda: valor outros (GravarValorOutros)")
+        Using vpCmd As New SQLiteCommand("UPDATE Movimento SET ValorOutros = (SELECT IFNULL(SUM(ValorOutrosItem), 0) FROM MovimentoItem WHERE ItemControle = @Controle AND IFNULL(ECFStatusItem, 0) = 0) WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Controle", byMovimento_Controle)
+            vpCmd.ExecuteNonQuery()
+        End Using
     End Sub
 
     Public Sub ImprimirPontosFidelizacao(ByVal byControleMovimento As String, ByVal byForcli As Long, ByVal byNome As Object, ByVal byPontosCompra As Object, ByVal bySaldoPontos As Object)
@@ -307,8 +375,17 @@ Module PDV
         Throw New NotImplementedException("Fechamento de caixa: observação informada (RetornaObservacaoInformada)")
     End Function
 
+    ''' <summary>
+    ''' The cash of the rows FechamentoCaixaTempCarrega left in TempFechamentoCaixa: each Valor counts
+    ''' with the sign held in its byOperacao column ("Operacao" or "OperacaoVenda"), "+" adding and
+    ''' "-" taking off; a row with no sign does not count.
+    ''' </summary>
     Public Function FechamentoCaixaTempTotal(ByVal byOperacao As String) As Decimal
-        Throw New NotImplementedException("Fechamento de caixa: total (FechamentoCaixaTempTotal)")
+        Dim vpTotal As New SQLiteData.RecordsetSQLite
+
+        vpTotal.Open("SELECT SUM(CASE " & byOperacao & " WHEN '+' THEN Valor WHEN '-' THEN -Valor ELSE 0 END) AS Total FROM TempFechamentoCaixa", dbCupomLite, True, 0, 10, 0)
+
+        Return glCommander.ValNull(vpTotal("Total"), "**")
     End Function
 
 End Module

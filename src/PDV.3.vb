@@ -289,6 +289,8 @@ Partial Module PDV
         vSql += " WHERE Filial.Codigo = " & glTblPDVTerminal("Filial")
         gltblFilial.Open(vSql, dbGeralLite, True, 0, 10)
 
+        glTerminalSelfCheckout = glCommander.ValNull(glTblPDVTerminal("SelfCheckout"), "**")
+
         'Busca a numeração
         Call UltimaNumeracaoBusca()
 

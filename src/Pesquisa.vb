@@ -39,7 +39,7 @@ Public Class Pesquisa
 		glWebService = byWebService
 		' The nDigitosPesquisa column may be missing. If it is, the previous value is kept.
 		On Error Resume Next
-		nDigitosPesquisa = rs("nDigitosPesquisa").Value
+		nDigitosPesquisa = rs("nDigitosPesquisa")
 
 		On Error GoTo 0
 

@@ -46,6 +46,12 @@ Partial Public Class frmFrenteDeCaixaNova
 
     End Sub
 
+    Private Sub frmFrenteDeCaixaNova_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' The customer monitor mirrors the items and totals (AtualizaGrid, MostraDados); its Load
+        ' moves it to the second screen.
+        If glTemMonitorCliente Then frmMonitorCliente.Show()
+    End Sub
+
     Private Sub frmFrenteDeCaixaNova_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If glCommander.ValNull(glTblPDVTerminal("UsarLeitorBarrasSerial"), CStr(0)) = 1 And Not LeitorSerialTimer.Enabled Then
             LeitorSerialTimer.Enabled = True

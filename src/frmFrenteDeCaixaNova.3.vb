@@ -1,4 +1,5 @@
 Imports CaldaRio.PDV
+Imports System.Data.SQLite
 Imports CentralPix.Net.CentralPix
 Imports TEF.Comunicacao
 
@@ -62,12 +63,253 @@ Partial Public Class frmFrenteDeCaixaNova
         End If
     End Sub
 
+    Private Sub frmFrenteDeCaixaNova_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If glTecladoBloqueado = True Then
+            e.Handled = True
+            Exit Sub
+        End If
+
+        ' While the payment panel is shown its own keys apply (txtCodigo_LostFocus does the same).
+        If pnPagamento.Visible Then Exit Sub
+
+        ' KeyPreview is set in the designer, so the keys arrive while txtCodigo has the focus. Ctrl
+        ' and Alt stay with the key (CTRL+L is not L, Alt+F4 is not F4); Shift is dropped.
+        ProcessaEvento(e.KeyCode Or (e.Modifiers And Not Keys.Shift))
+    End Sub
+
     ''' <summary>
     ''' The sale screen's key dispatcher (key codes; the buttons send F1 help, F4 payment,
-    ''' F6 cancel item, F10 cancel sale).
+    ''' F6 cancel item, F10 cancel sale; frmTeclasAtalho sends the key chosen in the help, Ç as
+    ''' Keys.Oem1, the key of Ç on the ABNT2 keyboard). F9 (economy bag), F12 (price check),
+    ''' D (cash conference) and Q (store orders) have no screen or routine in the program.
     ''' </summary>
     Public Sub ProcessaEvento(ByVal KeyCode As Integer)
-        Throw New NotImplementedException("Venda: teclas de função (ProcessaEvento)")
+
+        Select Case KeyCode
+            Case Keys.F1
+                Dim frmTeclado As New frmTeclasAtalho(Me.Name)
+                frmTeclado.ShowDialog()
+
+            Case Keys.F2
+                ' F2 is disabled with a customer monitor, as in frmTeclasAtalho.
+                If glTemMonitorCliente Then Exit Sub
+
+                ' Fuel dispenses or order tabs, as IniciarVenda opens them.
+                If gltblFilial("TipoEmpresaConfiguracao") = 13 Then
+                    If VerificaConexaoONLINE() Then
+                        frmAbastecimento.ShowDialog()
+                    Else
+                        MsgBox("Não é possivel acessar os abastecimentos." & vbNewLine & "Motivo: Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+                    End If
+                ElseIf glComandaHabilitada Then
+                    If VerificaConexaoONLINE() Then frmComanda.ShowDialog()
+                End If
+
+            Case Keys.F3
+                ' LogPedirSenha always asks the password for GAVETA.
+                If Not Log.LogPedirSenha("GAVETA", "Senha para ABRIR GAVETA", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") Then Exit Sub
+                glFiscal.ecf_AbrirGaveta(False)
+
+            Case Keys.F4
+                ExibePagamento()
+
+            Case Keys.F5
+                ' F5, F8 and G are read by ProcurarProduto for the next item; lbl shows which is pending.
+                fSolicitarDesconto = True
+                lbl.Text = "Desconto Item"
+                lbl.Visible = True
+
+            Case Keys.F6
+                CancelarItem()
+
+            Case Keys.F7
+                ListarProdutos()
+
+            Case Keys.F8
+                pbAlteracaoPreco = True
+                lbl.Text = "Alteração R$"
+                lbl.Visible = True
+
+            Case Keys.F10
+                CancelarCupom()
+
+            Case Keys.F11
+                frmCliente.ShowDialog()
+
+            Case Keys.Control Or Keys.L
+                TrocarOperador()
+
+            Case Keys.Escape
+                ' FormClosing shuts the devices down and ends the application.
+                Me.Close()
+
+            Case Keys.R
+                Dim frmReferencia As New frmIncluiProdutoPorReferencia
+                frmReferencia.ShowDialog()
+
+            Case Keys.A, Keys.B
+                ' 1 = suprimento (A), 2 = sangria (B).
+                Dim frmNumerario As New frmESNumerario
+                frmNumerario.pbTipo = If(KeyCode = Keys.A, 1, 2)
+                frmNumerario.ShowDialog()
+
+            Case Keys.C
+                frmCalculadora.ShowDialog()
+
+            Case Keys.Oem1
+                ' Ç: the customer document; O below is the document on the note only.
+                Dim frmDoc As New frmDocumento("", True)
+                frmDoc.ShowDialog()
+                MostraDados()
+
+            Case Keys.E
+                If Not Log.LogPedirSenha("LIBERAR EXTRATO CLIENTE", "Senha para EXTRATO CLIENTE", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") Then Exit Sub
+                frmExtratoCliente.ShowDialog()
+
+            Case Keys.F
+                frmTEFTransacaoGerencial.ShowDialog()
+
+            Case Keys.G
+                pbGelado = True
+                lbl.Text = "Gelado/Acréscimo"
+                lbl.Visible = True
+
+            Case Keys.I
+                ' The same screen prints pending NFC-e or reprints the last one (frmTeclasAtalho
+                ' only changes the label).
+                frmImprimirCupom.pbSomenteComDocumento = False
+                frmImprimirCupom.ShowDialog()
+
+            Case Keys.M
+                frmCopiarMovimento.ShowDialog()
+
+            Case Keys.N
+                frmNFCeManutencao.ShowDialog()
+
+            Case Keys.O
+                InformarCPFNaNota()
+
+            Case Keys.S
+                ' A new carga is fetched now; a sale in progress keeps its base until the next
+                ' IniciarVenda connects the most recent one.
+                SQLiteFunctions.CriarBaseSQliteGeral()
+                If Not glON Then MsgBox("Não foi possível sincronizar a carga." & vbNewLine & "Motivo: Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+                If Not glEmVenda Then IniciarVenda()
+
+            Case Keys.T
+                frmNFCeContingencia.ShowDialog()
+
+            Case Keys.Y
+                If glCodigoOperador = 0 Then frmAlterarPeso.ShowDialog()
+
+        End Select
+
+    End Sub
+
+    ''' <summary>
+    ''' F4: hands the sale over to the payment panel of the terminal in pnPagamento.
+    ''' </summary>
+    Private Sub ExibePagamento()
+        If Not glEmVenda Then Exit Sub
+
+        PromocaoScanntechFormaPgto()
+
+        pnPagamento.Controls.Clear()
+        If glTerminalSelfCheckout = 0 Then
+            pnPagamento.Controls.Add(New LayPagamento)
+        Else
+            pnPagamento.Controls.Add(pbLayPagamento)
+        End If
+        pnPagamento.Visible = True
+        pnPagamento.Controls(0).Focus()
+    End Sub
+
+    ''' <summary>
+    ''' F7: the product list; the chosen code is added as if typed.
+    ''' </summary>
+    Private Sub ListarProdutos()
+        ' Operator 0 and operators allowed the list open it without a password.
+        If glCodigoOperador <> 0 And Not Log.LogValidarOperacao("LISTA PRODUTOS", glCodigoOperador, True) Then
+            If Not Log.LogPedirSenha("LISTA PRODUTOS", "Senha para LISTA PRODUTOS", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") Then Exit Sub
+        End If
+
+        If Not Pesquisar.MontaListaSQL("CALDARIOPRODUTO", "", "", False) Then Exit Sub
+        txtCodigo.Text = Pesquisar.glCodigo
+        AdicionarItem()
+    End Sub
+
+    ''' <summary>
+    ''' Asks the reason when the terminal demands one and Motivo has rows; "" when none is needed,
+    ''' Nothing when the operator gave up.
+    ''' </summary>
+    Private Function PedirMotivoCancelamento() As String
+        If glObrigatorioMotivoCancelamento = 0 Or Not glObrigatorioMotivoCancelamentoTemMotivo Then Return ""
+
+        Dim frmMot As New frmMotivo(frmMotivo.Tipo.Cancelado)
+        If frmMot.ShowDialog() <> DialogResult.OK Then Return Nothing
+        Return frmMot.pbMotivoSelecionado
+    End Function
+
+    ''' <summary>
+    ''' F6: cancels the item whose number is typed in txtCodigo, or the last item when nothing is
+    ''' typed.
+    ''' </summary>
+    Private Sub CancelarItem()
+        Dim vpNFCe As New NFCe
+        Dim lItem As Long
+        Dim lControleItem As String
+        Dim lMotivo As String
+
+        If Not glEmVenda Then Exit Sub
+
+        If IsNumeric(txtCodigo.Text) Then
+            lItem = CLng(txtCodigo.Text)
+        Else
+            lItem = vpNFCe.LerUltimoItem()
+        End If
+
+        Using vpCmd As New SQLiteCommand("SELECT Controle FROM MovimentoItem WHERE ItemControle = @ItemControle AND Item = @Item", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@ItemControle", glTblMovimento("Controle").ToString)
+            vpCmd.Parameters.AddWithValue("@Item", lItem)
+            lControleItem = Convert.ToString(vpCmd.ExecuteScalar())
+        End Using
+
+        If lControleItem = "" Then
+            MsgBoxNovo("Item " & lItem & " não encontrado!", "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
+            Exit Sub
+        End If
+
+        lMotivo = PedirMotivoCancelamento()
+        If lMotivo Is Nothing Then Exit Sub
+
+        If Not Log.LogPedirSenha("CANCELAR ITEM", "Senha para Cancelamento do Item", glTerminal_UltimaSequencia, glCodigoTerminal, "", glTblMovimento("Controle").ToString, lControleItem, lItem, 0, False, "", lMotivo) Then Exit Sub
+
+        vpNFCe.CancelarItem(lControleItem)
+
+        txtCodigo.Text = ""
+        LerMovimento("")
+        AtualizaGrid(True)
+        MostraDados()
+    End Sub
+
+    ''' <summary>
+    ''' F10: cancels the open sale and starts a fresh one.
+    ''' </summary>
+    Private Sub CancelarCupom()
+        Dim vpNFCe As New NFCe
+        Dim lMotivo As String
+
+        If Not glEmVenda Then Exit Sub
+
+        lMotivo = PedirMotivoCancelamento()
+        If lMotivo Is Nothing Then Exit Sub
+
+        If Not Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", glTblMovimento("Controle").ToString, "", 0, 0, False, "", lMotivo) Then Exit Sub
+
+        If vpNFCe.CancelarCupom(glTblPDVTerminal("Filial")) Then
+            LimpaCampos()
+            IniciarVenda()
+        End If
     End Sub
 
     Public Sub IniciarVenda()

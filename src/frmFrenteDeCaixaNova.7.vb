@@ -739,6 +739,10 @@ Partial Public Class frmFrenteDeCaixaNova
 
             End If
 
+            ' The discount asked for with F5 serves this one item, as pbGelado does above.
+            fSolicitarDesconto = False
+            lbl.Visible = False
+
         Else
 
             If PDV.glTblMovimento("Convenio") > 0 And rsItem("Promocao") = "" Then

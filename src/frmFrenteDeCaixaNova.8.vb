@@ -30,7 +30,25 @@ Partial Public Class frmFrenteDeCaixaNova
 
     ''' <summary>Shows the shop logo in pbLogo; LimpaCampos calls it with 0 when pbLogo.Tag is empty.</summary>
     Public Sub ExibeLogo(ByVal byPosicionar As Integer)
-        Throw New NotImplementedException("Venda: logo (ExibeLogo)")
+        Dim logo As String = ""
+
+        ' The terminal's own logo takes priority over the branch logo. Both are stored as Base64
+        ' text.
+        If glCommander.ValNull(glTblPDVTerminal("SelfCheckoutLogoIniciarVendas"), "") <> "" Then
+            logo = glTblPDVTerminal("SelfCheckoutLogoIniciarVendas")
+        Else
+            logo = glCommander.ValNull(gltblFilial("CaldaRioLogoTelaBase64"), "")
+        End If
+
+        ' When neither logo is set, the picture box and the paint handler are left unchanged.
+        If logo <> "" Then
+            pbLogo.Image = Image.FromStream(New System.IO.MemoryStream(Convert.FromBase64String(logo)))
+            pbLogo.Tag = "Logo"
+            pbLogo.SizeMode = PictureBoxSizeMode.Zoom
+
+            RemoveHandler pbLogo.Paint, AddressOf pbLogo_Paint
+            fGifAtivo = False
+        End If
     End Sub
 
     Public Sub LimpaTabelaComandaTemp()

@@ -1,4 +1,5 @@
 Imports CentralCompumate.Net
+Imports System.Data.SQLite
 
 Partial Public Class frmFrenteDeCaixaNova
     Inherits System.Windows.Forms.Form
@@ -248,7 +249,7 @@ MsgNFCe65:
         End If
         MostraDados()
         AtualizaGrid(False)
-        MostraImagemProduto(txtCodigo.Text)
+        MostraImagemProduto(glItemProduto)
         LimpaCamposItem()
         If glCodigoOperador = 0 Then
             glCommander.GravarLog("Fim atualizando informações tela " & Now, True, "", "")
@@ -269,27 +270,138 @@ MsgNFCe65:
     ''' Controle, or "" when it could not be written (AdicionarItemX then undoes glItemContador).
     ''' </summary>
     Public Function GravarMovimentoItem() As String
-        Throw New NotImplementedException("Venda: incluir item (GravarMovimentoItem)")
+        Dim lsControle As String = Guid.NewGuid.ToString
+        Dim ldTotalItem As Decimal
+        Dim ldValorUnitario As Decimal
+        Dim ldAliqIssqn As Decimal = 0
+
+        Try
+            ldTotalItem = CDec(glItemTotalItem) - CDec(glDescontoItem)
+            ldValorUnitario = CDec(glItemUnitario)
+            ' TotalItem is the net value and ValorDesconto what was taken off, so a discounted item
+            ' keeps its net unit price: unit x quantity + discount gives the gross total again, as
+            ' layItens and the promotion routines read it back.
+            If CDec(glDescontoItem) <> 0 Then ldValorUnitario = ldTotalItem / CDec(glItemQuantidade)
+            ' A service ("S", or "NS", "FS", "IS") carries its rate as ISSQN and is Tipo 65, the way
+            ' frmCopiarMovimento works Tipo out again.
+            If Strings.Right(glItemTipoTributacao, 1) = "S" Then ldAliqIssqn = CDec(glItemAliquota)
+
+            ' ValorUnitarioAux is the price of one QuantidadeCaixa unit (a box of 6 at 2,50 gives
+            ' 15,00). ValorUnitarioInformado keeps the price typed in frmAlteracaoPreco.
+            Dim lCampos As New Dictionary(Of String, Object) From {
+                {"Controle", lsControle}, {"ItemControle", glTblMovimento("Controle").ToString}, {"Item", glItemContador},
+                {"Produto", CDbl(glItemProduto)}, {"Tipo", If(ldAliqIssqn > 0, 65, 60)}, {"Descricao", glItemDescricao},
+                {"Quantidade", CDbl(glItemQuantidade)}, {"QuantidadeCaixa", CDbl(glItemQuantidadeCaixa)},
+                {"ValorUnitario", CDbl(ldValorUnitario)}, {"ValorUnitarioAux", CDbl(ldValorUnitario * CDec(glItemQuantidade) / CDec(glItemQuantidadeCaixa))},
+                {"ValorUnitarioInformado", If(glItemAlterouPreco = 1, CDbl(glItemUnitario), 0)}, {"TotalItem", CDbl(ldTotalItem)},
+                {"ValorCustoRepos", glItemCustoReposicao}, {"ValorCustoCompra", glItemCustoCompra}, {"ValorCustoMedio", glItemCustoMedio},
+                {"ValorCustoCompraInfo", glItemCustoCompraInformado}, {"PrecoVenda", CDbl(glItemPrecoVenda)}, {"ValorDesconto", CDbl(glDescontoItem)},
+                {"ValorDescontoRateio", 0}, {"ValorAcrescimoRateio", 0}, {"AliqIcm", CDbl(glItemAliquota)}, {"AliqIcmRed", CDbl(glItemAliquotaRed)},
+                {"UN", glItemUnidade}, {"NCM", glItemNCM}, {"CodAliq", glItemCodigoAliquota}, {"NaoPermitirDesconto", glItemNaoPermitirDesconto},
+                {"TributacaoICMS", glItemTributacaoICMS}, {"RefProduto", glItemRefProduto}, {"NaturezaItem", glItemNatureza},
+                {"ECFStatusItem", 0}, {"BarraItem", glItemProdutoEAN}, {"Loteamento", 0}, {"ValorAdicional", glItemValorAdicional},
+                {"AliqIssqn", CDbl(ldAliqIssqn)}, {"ValorOutrosItem", 0}, {"ControleOrigemItem", glControleOrigemItem},
+                {"DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff")}, {"OperadorAlt", glCodigoOperador}}
+
+            Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoItem (" & String.Join(", ", lCampos.Keys) & ") VALUES (@" & String.Join(", @", lCampos.Keys) & ")", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                For Each vpCampo In lCampos
+                    vpCmd.Parameters.AddWithValue("@" & vpCampo.Key, If(vpCampo.Value, ""))
+                Next
+                vpCmd.ExecuteNonQuery()
+            End Using
+        Catch ex As Exception
+            glCommander.GravarLog("GravarMovimentoItem: " & ex.Message, True, "", "")
+            Return ""
+        End Try
+
+        Return lsControle
     End Function
 
-    ''' <summary>Shows the picture of the product just added (AdicionarItemX passes glItemProduto).</summary>
+    ''' <summary>
+    ''' The thumbnail the carga keeps for the product (Path\ProdutoArquivo\tn_Arquivo), or Nothing
+    ''' when it has none.
+    ''' </summary>
+    Private Function ImagemProduto(ByVal byProduto As String) As Image
+        Dim vpArquivo As Object
+
+        Using vpCmd As New SQLiteCommand("SELECT Arquivo FROM ProdutoArquivo WHERE Codigo = @Codigo", dbGeralLite.NetConnection, dbGeralLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Codigo", Val(byProduto))
+            vpArquivo = vpCmd.ExecuteScalar()
+        End Using
+        If vpArquivo Is Nothing OrElse IsDBNull(vpArquivo) Then Return Nothing
+        If System.IO.File.Exists(glCommander.Path & "\ProdutoArquivo\tn_" & vpArquivo) = False Then Return Nothing
+
+        Try
+            Return Image.FromFile(glCommander.Path & "\ProdutoArquivo\tn_" & vpArquivo)
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Shows the picture of the product just added (AdicionarItemX passes glItemProduto) in place of
+    ''' the logo or the scanner animation. Tag "" makes LimpaCampos bring the logo back.
+    ''' </summary>
     Public Sub ExibirImagemProduto(ByVal byProduto As String)
-        Throw New NotImplementedException("Venda: imagem do produto (ExibirImagemProduto)")
+        If glTerminalSelfCheckout = 1 Then Exit Sub
+
+        Dim vpImagem As Image = ImagemProduto(byProduto)
+        If vpImagem Is Nothing Then Exit Sub
+
+        pbLogo.Image = vpImagem
+        pbLogo.Tag = ""
+        pbLogo.SizeMode = PictureBoxSizeMode.CenterImage
+
+        RemoveHandler pbLogo.Paint, AddressOf pbLogo_Paint
+        fGifAtivo = False
     End Sub
 
-    ''' <summary>Called by AdicionarItemX with txtCodigo.Text after the grid is refreshed.</summary>
-    Public Sub MostraImagemProduto(ByVal byCodigo As String)
-        Throw New NotImplementedException("Venda: imagem do produto (MostraImagemProduto)")
+    ''' <summary>
+    ''' Shows the picture of the product just added on the customer monitor, which MostraDados and
+    ''' AtualizaGrid mirror in the same way.
+    ''' </summary>
+    Public Sub MostraImagemProduto(ByVal byProduto As String)
+        If Not glTemMonitorCliente Then Exit Sub
+
+        Dim vpImagem As Image = ImagemProduto(byProduto)
+        If vpImagem Is Nothing Then Exit Sub
+
+        frmMonitorCliente.pbLogo.Image = vpImagem
+    End Sub
+
+    Private Sub pbLogo_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        AnimateImage()
+        ImageAnimator.UpdateFrames()
+        ' Draws the current GIF frame centred in the box.
+        e.Graphics.DrawImage(animatedImage, CType((pbLogo.Width - animatedImage.Width) / 2, Single),
+        CType((pbLogo.Height - animatedImage.Height) / 2, Single), CType(animatedImage.Width, Single), CType(animatedImage.Height, Single))
+    End Sub
+
+    Public Sub AnimateImage()
+        ' The flag makes sure repeated Paint events register the frame callback only once.
+        If Not currentlyAnimating Then
+            ImageAnimator.Animate(animatedImage, AddressOf OnFrameChanged)
+            currentlyAnimating = True
+        End If
+    End Sub
+
+    Private Sub OnFrameChanged(ByVal sender As Object, ByVal e As EventArgs)
+        ' Force a call to the Paint event handler.
+        pbLogo.Invalidate()
     End Sub
 
     ''' <summary>Starts the scanner animation (animatedImage, My.Resources.BarcodeGIF) while the screen waits for an item.</summary>
     Public Sub StartGif()
-        Throw New NotImplementedException("Venda: animação de espera (StartGif)")
+        If fGifAtivo Then
+            ImageAnimator.Animate(animatedImage, AddressOf OnFrameChanged)
+        End If
     End Sub
 
     ''' <summary>Stops the scanner animation while an item is being added.</summary>
     Public Sub StopGif()
-        Throw New NotImplementedException("Venda: animação de espera (StopGif)")
+        If fGifAtivo Then
+            ImageAnimator.StopAnimate(animatedImage, AddressOf OnFrameChanged)
+        End If
     End Sub
 
     Private Sub txtCodigo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtCodigo.KeyPress

@@ -266,7 +266,8 @@ ErrHand:
             If grdGrid.Columns(Combo1.SelectedIndex).IsDataBound = False Then
                 WsTipo = ""
             Else
-                WsTipo = grdGrid.Columns(Combo1.SelectedIndex).ValueType.Name
+                ' Mono leaves ValueType empty on a bound column; its DataTable column has the type.
+                WsTipo = CType(grdGrid.DataSource, DataTable).Columns(grdGrid.Columns(Combo1.SelectedIndex).DataPropertyName).DataType.Name
             End If
 
             If Len(Trim(Pesquisar.glSql2)) > 0 Then

@@ -23,6 +23,7 @@ Partial Class frmPesquisaComando
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.txtProcura = New System.Windows.Forms.TextBox()
+        Me.cmdExecutar = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'txtProcura
@@ -34,11 +35,20 @@ Partial Class frmPesquisaComando
         Me.txtProcura.Size = New System.Drawing.Size(576, 276)
         Me.txtProcura.TabIndex = 0
         '
+        'cmdExecutar
+        '
+        Me.cmdExecutar.Location = New System.Drawing.Point(488, 294)
+        Me.cmdExecutar.Name = "cmdExecutar"
+        Me.cmdExecutar.Size = New System.Drawing.Size(100, 28)
+        Me.cmdExecutar.TabIndex = 1
+        Me.cmdExecutar.Text = "Executar"
+        '
         'frmPesquisaComando
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(600, 300)
+        Me.ClientSize = New System.Drawing.Size(600, 334)
+        Me.Controls.Add(Me.cmdExecutar)
         Me.Controls.Add(Me.txtProcura)
         Me.Name = "frmPesquisaComando"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -48,4 +58,5 @@ Partial Class frmPesquisaComando
 
     End Sub
     Friend WithEvents txtProcura As System.Windows.Forms.TextBox
+    Friend WithEvents cmdExecutar As System.Windows.Forms.Button
 End Class

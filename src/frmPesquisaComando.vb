@@ -1,14 +1,14 @@
 Option Explicit On
 
 ''' <summary>
-''' The SQL command behind frmPesquisa, opened by the database administrator. frmPesquisa reads
-''' and writes txtProcura on the default instance without showing it. Shell for now: the job
-''' belongs to a later issue.
+''' The SQL command behind frmPesquisa, opened by the database administrator (mnuComandoSQL).
+''' frmPesquisa also reads and writes txtProcura on the default instance without showing it:
+''' ExecutarFiltro runs whatever SELECT txtProcura holds.
 ''' </summary>
 Public Class frmPesquisaComando
 
-    Private Sub frmPesquisaComando_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Throw New NotImplementedException("Pesquisa: comando SQL")
+    Private Sub cmdExecutar_Click(sender As Object, e As EventArgs) Handles cmdExecutar.Click
+        If frmPesquisa.ExecutaComando() Then Me.Close()
     End Sub
 
 End Class

@@ -435,7 +435,48 @@ Partial Public Class frmTeclasAtalho
     ''' AccessibleName (e.g. "F2", "Y"), the KeyDown handler the key code as text (e.g. "112").
     ''' </summary>
     Public Sub ProcessaEvento(ByVal byTecla As String)
-        Throw New NotImplementedException("Teclas de atalho: ProcessaEvento")
+        Dim vpTecla As Integer
+
+        If IsNumeric(byTecla) Then
+            ' KeyDown passes only the key code, so Ctrl is read here (CTRL+L).
+            vpTecla = CInt(byTecla) Or (ModifierKeys And Keys.Control)
+
+            ' Only a key the help lists acts; Down, Enter on a button or Ctrl alone leave it open.
+            If Not pnItens.Controls.OfType(Of Namtuk.MyCommandButtonNET).Any(Function(vpBotao) vpBotao.AccessibleName <> "" AndAlso CodigoTecla(vpBotao.AccessibleName) = vpTecla) Then Exit Sub
+        Else
+            vpTecla = CodigoTecla(byTecla)
+        End If
+
+        Me.Close()
+
+        If byTecla = "FecharCaldaRio" Then
+            ' The sale screen's FormClosing shuts the devices down and ends the application.
+            frmFrenteDeCaixaNova.Close()
+        ElseIf fNomeTela = frmFrenteDeCaixaNova.Name Then
+            frmFrenteDeCaixaNova.ProcessaEvento(vpTecla)
+        ElseIf fNomeTela = frmAbastecimento.Name Then
+            frmAbastecimento.ProcessaEvento(vpTecla, Nothing)
+        ElseIf fNomeTela = frmCliente.Name Then
+            frmCliente.ProcessaEvento(vpTecla)
+        ElseIf fNomeTela = frmValeTroco.Name Then
+            frmValeTroco.ProcessaEvento(vpTecla)
+        End If
     End Sub
+
+    ''' <summary>
+    ''' The key code of a button's AccessibleName: "F1" to "F12" and the letters by name, Ç as
+    ''' Keys.Oem1 (its key on the ABNT2 keyboard); 0 for "FecharCaldaRio", which is no key.
+    ''' </summary>
+    Private Function CodigoTecla(ByVal byNome As String) As Integer
+        Select Case byNome
+            Case "CTRL+L" : Return Keys.Control Or Keys.L
+            Case "ESC" : Return Keys.Escape
+            Case "DEL" : Return Keys.Delete
+            Case "+" : Return Keys.Add
+            Case "Ç" : Return Keys.Oem1
+            Case "FecharCaldaRio" : Return 0
+            Case Else : Return [Enum].Parse(GetType(Keys), byNome)
+        End Select
+    End Function
 
 End Class

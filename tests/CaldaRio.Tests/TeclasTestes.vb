@@ -1,0 +1,97 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' The sale screen's key dispatcher (frmFrenteDeCaixaNova.ProcessaEvento) and the help's
+''' (frmTeclasAtalho.ProcessaEvento), on the default instance of the sale screen.
+''' </summary>
+Public Class TeclasTestes
+
+    Private ReadOnly Property Venda As CaldaRio.frmFrenteDeCaixaNova
+        Get
+            ' The designer enables TimerLoad, which would load the screen in the first message loop
+            ' (a dialog's); the screen is used here without being shown.
+            CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova.TimerLoad.Stop()
+            Return CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub F8MarcaAlteracaoDePrecoParaOProximoItem()
+        Using vpCaixa As New Caixa()
+            Try
+                Venda.ProcessaEvento(Keys.F8)
+
+                Assert.True(Venda.pbAlteracaoPreco)
+                Assert.Equal("Alteração R$", Venda.lbl.Text)
+            Finally
+                CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F3AbreAGavetaPelaImpressoraComSenha()
+        Using vpCaixa As New Caixa(), vpSenha As New ConfirmarSenha("1", "1")
+            Try
+                Venda.CarregaConfiguracoes()
+                Venda.ProcessaEvento(Keys.F3)
+
+                Dim vpSpool = Directory.GetFiles(Path.Combine(vpCaixa.Pasta.Pasta, "spool")).OrderBy(Function(vpArquivo) vpArquivo).ToList()
+                Assert.Equal(1, vpSenha.Vezes)
+                Assert.Equal(Chr(27) & "v" & Chr(140), File.ReadAllText(vpSpool(0), Text.Encoding.Default))
+            Finally
+                CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AjudaPassaATeclaOuOBotaoATelaDeVenda()
+        Using vpCaixa As New Caixa()
+            Try
+                Dim vpAjuda As New CaldaRio.frmTeclasAtalho(Venda.Name)
+                vpAjuda.ProcessaEvento("119")
+                Dim vpBotao As New CaldaRio.frmTeclasAtalho(Venda.Name)
+                vpBotao.ProcessaEvento("G")
+
+                Assert.True(vpAjuda.IsDisposed)
+                Assert.True(Venda.pbAlteracaoPreco)
+                Assert.True(Venda.pbGelado)
+            Finally
+                CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
+            End Try
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Answers the password dialog the program opens (frmLogin in mode 1, LogPedirSenha) with an
+''' operator and password, counting how often it was asked.
+''' </summary>
+Public Class ConfirmarSenha
+    Implements IDisposable
+
+    Public Vezes As Integer
+    Private ReadOnly fOperador As String, fSenha As String
+    Private WithEvents fTimer As New System.Windows.Forms.Timer With {.Interval = 200}
+
+    Public Sub New(byOperador As String, bySenha As String)
+        fOperador = byOperador
+        fSenha = bySenha
+        fTimer.Start()
+    End Sub
+
+    Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
+        For Each vpLogin In Application.OpenForms.OfType(Of CaldaRio.frmLogin).Where(Function(vpForm) vpForm.Modal).ToList()
+            Vezes += 1
+            vpLogin.txtOperador.Text = fOperador
+            vpLogin.txtSenha.Text = fSenha
+            vpLogin.cmdOK.PerformClick()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fTimer.Dispose()
+    End Sub
+End Class

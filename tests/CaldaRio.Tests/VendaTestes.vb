@@ -1,0 +1,94 @@
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' Items and the customer document typed at the sale screen, through its default instance as
+''' frmLogin leaves it.
+''' </summary>
+Public Class VendaTestes
+
+    ''' <summary>
+    ''' TimerLoad, on from the designer, prepares the screen on its first tick of the message loop,
+    ''' as after the login.
+    ''' </summary>
+    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        Do While vpTela.TimerLoad.Enabled
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+        Return vpTela
+    End Function
+
+    Private Function Ler(bySql As String) As RecordsetSQLite
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
+    Private Sub Digitar(byTela As CaldaRio.frmFrenteDeCaixaNova, byCodigo As String)
+        byTela.txtCodigo.Text = byCodigo
+        byTela.IncluirProduto()
+    End Sub
+
+    <Fact>
+    Public Sub ItemPelaBarraAbreAVendaEGravaOPrecoDaListaDoTerminal()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            Digitar(vpTela, "7891000100103")
+
+            Assert.Equal(1, Ler("SELECT COUNT(*) FROM Movimento WHERE ECFStatus = 0")(0))
+            Dim vpItem = Ler("SELECT * FROM MovimentoItem")
+            Assert.Equal(1, vpItem.RecordCount)
+            Assert.Equal(1D, CDec(vpItem("Produto")))
+            Assert.Equal("7891000100103", vpItem("BarraItem"))
+            Assert.Equal(24.9D, CDec(vpItem("ValorUnitario")))
+            Assert.Equal(24.9D, CDec(vpItem("TotalItem")))
+            Assert.Equal("24,90", vpTela.txtTotal.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TresVezesEOItemDaoQuantidadeTres()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            vpTela.txtCodigo.Text = "3"
+            vpTela.AlteraQuantidade()
+            Assert.Equal("3 x", vpTela.lblQuantidade.Text)
+            Digitar(vpTela, "7891000200209")
+
+            Dim vpItem = Ler("SELECT Quantidade, TotalItem FROM MovimentoItem")
+            Assert.Equal(3D, CDec(vpItem("Quantidade")))
+            Assert.Equal(25.47D, CDec(vpItem("TotalItem")))
+            Assert.Equal("1 x", vpTela.lblQuantidade.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EtiquetaDaBalancaDaOPesoDoProdutoVendidoAoQuilo()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens()
+            ' Labels of 4 product digits: "2", product 0004, 10,47 in cents, EAN check digit 8.
+            dbGeralLite.Execute("UPDATE PDVTerminal SET DigitosProdutoBalanca = 4")
+            PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = Tela()
+                Digitar(vpTela, "2000400010478")
+
+                Dim vpItem = Ler("SELECT Produto, Quantidade, TotalItem FROM MovimentoItem")
+                Assert.Equal(4D, CDec(vpItem("Produto")))
+                Assert.Equal(1.5D, CDec(vpItem("Quantidade")))
+                Assert.Equal(10.47D, CDec(vpItem("TotalItem")))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CPFDigitadoVaiParaODocumentoDaVenda()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            Digitar(vpTela, "7891000500507")
+            Digitar(vpTela, "12345678909")
+
+            Dim vpMovimento = Ler("SELECT DocumentoECF, DocumentoDesconto FROM Movimento")
+            Assert.Equal("123.456.789-09", vpMovimento("DocumentoDesconto"))
+            Assert.Equal("123.456.789-09", vpMovimento("DocumentoECF"))
+            Assert.Equal(1, Ler("SELECT COUNT(*) FROM MovimentoItem")(0))
+        End Using
+    End Sub
+
+End Class
