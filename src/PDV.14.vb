@@ -271,8 +271,8 @@ Module PDV
     ''' Cancels one item of the open sale. The grid, the totals, the promotions and the note read
     ''' every MovimentoItem row of the sale, so the row is copied into MovimentoItemExcluido
     ''' (ControleOrigem = the sale, as the cash conference and frmNFCeManutencao match it) and
-    ''' deleted. The promotional prices and promotions of the sale are then worked out again
-    ''' without it. False when the item is not found or cannot be written.
+    ''' deleted. ValorOutros, the promotional prices and the promotions of the sale are then
+    ''' worked out again without it. False when the item is not found or cannot be written.
     ''' </summary>
     Public Function CancelarMovimentoItem(ByVal byControleItem As String) As Boolean
         Dim vpMovimento As String
@@ -303,6 +303,7 @@ Module PDV
             Return False
         End Try
 
+        GravarValorOutros(vpMovimento, "")
         ' As AdicionarItemX does after a new item, here with byExcluirItem so that rows no longer
         ' reaching a tier go back to their sale price.
         If glUtilizarPrecoDiferenciado Then GravaPrecoPromocional(vpMovimento, vpProduto, True)
@@ -312,9 +313,10 @@ Module PDV
     End Function
 
     ''' <summary>
-    ''' Cancels the open sale (glTblMovimento) of the branch: ECFStatus 1, which the conference
-    ''' reports as CANCELADO and every total, the resumed sale (ECFStatus 0) and the CPF receipts
-    ''' leave out. The sale ends, so the next item opens a new one.
+    ''' Cancels the open sale (glTblMovimento) of the branch with ECFStatus 1: the cash conference
+    ''' counts its payments as CANCELADO, and the totals, the resume of an open sale (ECFStatus 0)
+    ''' and the unprinted CPF receipts leave it out. The sale ends, so the next item opens a new
+    ''' one.
     ''' </summary>
     Public Function CancelarMovimentoNFCe(ByVal byFilial As Integer) As Boolean
         Try

@@ -68,6 +68,10 @@ Partial Public Class frmFrenteDeCaixaNova
 
     Private Sub frmFrenteDeCaixaNova_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
+        ' Under Mono the Application.Exit at the end raises FormClosing again on this form; the
+        ' close that called it does the work.
+        If e.CloseReason = CloseReason.ApplicationExitCall Then Exit Sub
+
         ' The unprinted-receipt check runs only when fTerminouTimer is True and the setting equals
         ' 0. If the check returns False, closing is cancelled before any device is shut down, so
         ' everything stays open.

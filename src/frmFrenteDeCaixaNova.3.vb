@@ -89,6 +89,8 @@ Partial Public Class frmFrenteDeCaixaNova
             Case Keys.F1
                 Dim frmTeclado As New frmTeclasAtalho(Me.Name)
                 frmTeclado.ShowDialog()
+                ' The key chosen in the help runs once the help has ended.
+                If frmTeclado.pbTecla <> 0 Then ProcessaEvento(frmTeclado.pbTecla)
 
             Case Keys.F2
                 ' F2 is disabled with a customer monitor, as in frmTeclasAtalho.

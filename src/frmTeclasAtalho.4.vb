@@ -447,13 +447,14 @@ Partial Public Class frmTeclasAtalho
             vpTecla = CodigoTecla(byTecla)
         End If
 
-        Me.Close()
+        ' Hidden while the key's job runs and closed after it: a dialog the job opens from inside
+        ' this handler after Close (FormClosing disposes the help) returns at once under Mono.
+        Me.Hide()
 
-        If byTecla = "FecharCaldaRio" Then
-            ' The sale screen's FormClosing shuts the devices down and ends the application.
-            frmFrenteDeCaixaNova.Close()
-        ElseIf fNomeTela = frmFrenteDeCaixaNova.Name Then
-            frmFrenteDeCaixaNova.ProcessaEvento(vpTecla)
+        If fNomeTela = frmFrenteDeCaixaNova.Name Then
+            ' The sale screen runs the key once this dialog has ended (its F1), so that leaving
+            ' (ESC) is not started inside this dialog's loop, where Mono ignores it.
+            pbTecla = vpTecla
         ElseIf fNomeTela = frmAbastecimento.Name Then
             frmAbastecimento.ProcessaEvento(vpTecla, Nothing)
         ElseIf fNomeTela = frmCliente.Name Then
@@ -461,20 +462,22 @@ Partial Public Class frmTeclasAtalho
         ElseIf fNomeTela = frmValeTroco.Name Then
             frmValeTroco.ProcessaEvento(vpTecla)
         End If
+
+        Me.Close()
     End Sub
 
     ''' <summary>
     ''' The key code of a button's AccessibleName: "F1" to "F12" and the letters by name, Ç as
-    ''' Keys.Oem1 (its key on the ABNT2 keyboard); 0 for "FecharCaldaRio", which is no key.
+    ''' Keys.Oem1 (its key on the ABNT2 keyboard); "FecharCaldaRio" (self-checkout or customer
+    ''' monitor) leaves the sale screen as ESC does.
     ''' </summary>
     Private Function CodigoTecla(ByVal byNome As String) As Integer
         Select Case byNome
             Case "CTRL+L" : Return Keys.Control Or Keys.L
-            Case "ESC" : Return Keys.Escape
+            Case "ESC", "FecharCaldaRio" : Return Keys.Escape
             Case "DEL" : Return Keys.Delete
             Case "+" : Return Keys.Add
             Case "Ç" : Return Keys.Oem1
-            Case "FecharCaldaRio" : Return 0
             Case Else : Return [Enum].Parse(GetType(Keys), byNome)
         End Select
     End Function

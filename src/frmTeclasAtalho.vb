@@ -31,4 +31,9 @@ Partial Public Class frmTeclasAtalho
 
     Private fNomeTela As String
 
+    ''' <summary>
+    ''' The key chosen in the help of the sale screen (0 when none), which runs it after ShowDialog.
+    ''' </summary>
+    Public pbTecla As Integer
+
 End Class

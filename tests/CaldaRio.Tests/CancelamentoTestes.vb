@@ -3,15 +3,21 @@ Imports CaldaRio.SQLiteFunctions
 
 Public Class CancelamentoTestes
 
-    ' The sale screen as TimerLoad leaves it, with the items typed into txtCodigo one by one;
-    ' returns the Controle of each item.
-    Private Function Vender(ByVal byFrente As CaldaRio.frmFrenteDeCaixaNova, ParamArray byBarras() As String) As List(Of String)
+    ' The sale screen as TimerLoad leaves it after the login.
+    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        Do While vpTela.TimerLoad.Enabled
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+        Return vpTela
+    End Function
+
+    ' The items typed into txtCodigo one by one; returns the Controle of each.
+    Private Function Vender(ByVal byTela As CaldaRio.frmFrenteDeCaixaNova, ParamArray byBarras() As String) As List(Of String)
         Dim vpItens As New List(Of String)
-        byFrente.CarregaConfiguracoes()
-        byFrente.LimpaCampos()
         For Each vpBarra In byBarras
-            byFrente.txtCodigo.Text = vpBarra
-            vpItens.Add(byFrente.AdicionarItem())
+            byTela.txtCodigo.Text = vpBarra
+            vpItens.Add(byTela.AdicionarItem())
         Next
         Return vpItens
     End Function
@@ -24,8 +30,8 @@ Public Class CancelamentoTestes
 
     <Fact>
     Public Sub CancelarItemGravaExcluidoEBaixaOTotal()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpFrente As New CaldaRio.frmFrenteDeCaixaNova()
-            Dim vpItens = Vender(vpFrente, "7891000100103", "7891000200209")
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            Dim vpItens = Vender(vpTela, "7891000100103", "7891000200209")
             Assert.Equal(24.9 + 8.49, CDbl(CaldaRio.PDV.glTblMovimento("TotalNotaCalc")), 2)
 
             Assert.True(New CaldaRio.NFCe().CancelarItem(vpItens(0)))
@@ -44,8 +50,8 @@ Public Class CancelamentoTestes
 
     <Fact>
     Public Sub CancelarCupomNaoDeixaVendaAberta()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpFrente As New CaldaRio.frmFrenteDeCaixaNova()
-            Vender(vpFrente, "7891000100103")
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            Vender(vpTela, "7891000100103")
             Assert.Equal(1, Contar("SELECT COUNT(*) AS N FROM Movimento WHERE ECFStatus = 0"))
 
             Assert.True(New CaldaRio.NFCe().CancelarCupom(CaldaRio.PDV.glTblPDVTerminal("Filial")))

@@ -16,13 +16,13 @@ Public Class TeclasTestes
     End Property
 
     <Fact>
-    Public Sub F8MarcaAlteracaoDePrecoParaOProximoItem()
+    Public Sub GMarcaGeladoParaOProximoItem()
         Using vpCaixa As New Caixa()
             Try
-                Venda.ProcessaEvento(Keys.F8)
+                Venda.ProcessaEvento(Keys.G)
 
-                Assert.True(Venda.pbAlteracaoPreco)
-                Assert.Equal("Alteração R$", Venda.lbl.Text)
+                Assert.True(Venda.pbGelado)
+                Assert.Equal("Gelado/Acréscimo", Venda.lbl.Text)
             Finally
                 CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
             End Try
@@ -46,17 +46,13 @@ Public Class TeclasTestes
     End Sub
 
     <Fact>
-    Public Sub AjudaPassaATeclaOuOBotaoATelaDeVenda()
-        Using vpCaixa As New Caixa()
+    Public Sub F1AbreAAjudaQuePassaATeclaATelaDeVenda()
+        Using vpCaixa As New Caixa(), vpAjuda As New EscolherNaAjuda("119")
             Try
-                Dim vpAjuda As New CaldaRio.frmTeclasAtalho(Venda.Name)
-                vpAjuda.ProcessaEvento("119")
-                Dim vpBotao As New CaldaRio.frmTeclasAtalho(Venda.Name)
-                vpBotao.ProcessaEvento("G")
+                Venda.ProcessaEvento(Keys.F1)
 
-                Assert.True(vpAjuda.IsDisposed)
+                Assert.True(vpAjuda.Escolheu)
                 Assert.True(Venda.pbAlteracaoPreco)
-                Assert.True(Venda.pbGelado)
             Finally
                 CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
             End Try
@@ -88,6 +84,33 @@ Public Class ConfirmarSenha
             vpLogin.txtOperador.Text = fOperador
             vpLogin.txtSenha.Text = fSenha
             vpLogin.cmdOK.PerformClick()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fTimer.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' Chooses a key in the help the program opens (frmTeclasAtalho), as its KeyDown or a button does.
+''' </summary>
+Public Class EscolherNaAjuda
+    Implements IDisposable
+
+    Public Escolheu As Boolean
+    Private ReadOnly fTecla As String
+    Private WithEvents fTimer As New System.Windows.Forms.Timer With {.Interval = 200}
+
+    Public Sub New(byTecla As String)
+        fTecla = byTecla
+        fTimer.Start()
+    End Sub
+
+    Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
+        For Each vpAjuda In Application.OpenForms.OfType(Of CaldaRio.frmTeclasAtalho).Where(Function(vpForm) vpForm.Modal).ToList()
+            Escolheu = True
+            vpAjuda.ProcessaEvento(fTecla)
         Next
     End Sub
 
