@@ -190,7 +190,7 @@ Partial Class frmDocumento
         Me.lblTitulo.Name = "lblTitulo"
         Me.lblTitulo.Size = New System.Drawing.Size(418, 44)
         Me.lblTitulo.TabIndex = 58
-        Me.lblTitulo.Text = "CPF/CNPJ na Nota"
+        Me.lblTitulo.Text = "CPF/CNPJ do Cliente"
         Me.lblTitulo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lblMensagem

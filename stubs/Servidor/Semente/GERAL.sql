@@ -78,6 +78,10 @@ CREATE TABLE ListaPesquisa (Codigo INT PRIMARY KEY, NomeLista VARCHAR(50) COLLAT
   [GROUP] VARCHAR(200) COLLATE NOCASE);
 CREATE TABLE ListaPesquisaItem (CodigoLista INT, Campo VARCHAR(50) COLLATE NOCASE, Descricao VARCHAR(50) COLLATE NOCASE,
   Numero TINYINT DEFAULT 0, Decimais TINYINT DEFAULT 0, Tamanho INT DEFAULT 0, Ordem INT DEFAULT 0);
+INSERT INTO ListaPesquisa (Codigo, NomeLista, Titulo, Base, Tabela, [FROM], [WHERE], WhereParam, Observacao, [ORDER], PesquisarPor, ListaGrande, FROMSQL, NDigitosPesquisa, [GROUP]) VALUES
+  (1, 'CALDARIOPRODUTO', 'Produtos', 'GERAL', 'Produto', 'Produto', 'Produto.Inativo = 0', '', '', 'Produto.Nome', 'Produto.Nome', 0, '', 0, '');
+INSERT INTO ListaPesquisaItem (CodigoLista, Campo, Descricao, Numero, Decimais, Tamanho, Ordem) VALUES
+  (1, 'Produto.Codigo', 'Código', 1, 0, 1000, 1), (1, 'Produto.Nome', 'Descrição', 2, 0, 5000, 2);
 
 CREATE TABLE OperacoesFiscais (Codigo VARCHAR(10) COLLATE NOCASE PRIMARY KEY, Nome VARCHAR(100) COLLATE NOCASE, CodTipoES INT,
   SubtrairICMSBasePisCofins TINYINT DEFAULT 0);
