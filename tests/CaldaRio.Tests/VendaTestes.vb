@@ -64,9 +64,7 @@ Public Class VendaTestes
     <Fact>
     Public Sub EtiquetaDaBalancaDaOPesoDoProdutoVendidoAoQuilo()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens()
-            ' Labels of 4 product digits: "2", product 0004, 10,47 in cents, EAN check digit 8.
-            dbGeralLite.Execute("UPDATE PDVTerminal SET DigitosProdutoBalanca = 4")
-            PDV.CarregaConfiguracaoTerminal()
+            ' Labels of 4 product digits (the seed's terminal): "2", product 0004, 10,47 in cents, EAN check digit 8.
             Using vpTela = Tela()
                 Digitar(vpTela, "2000400010478")
 

@@ -56,8 +56,8 @@ CREATE TABLE PDVTerminal (Codigo INT PRIMARY KEY, Filial INT, Nome VARCHAR(50) C
   PermiteFinalizarVendaPosteriormente TINYINT DEFAULT 0, TipoImpressaoBoleto TINYINT DEFAULT 0,
   DataInicioSincronizacao DATETIME, offlinedataultimasincronizacaoCarga DATETIME, OfflineVersaoCarga INT,
   DataPrimeroCupomComProblema DATETIME, Framework48 SMALLINT, DataAlt DATETIME, OperadorAlt INT, DataTransmissao DATETIME, id FLOAT);
-INSERT INTO PDVTerminal (Codigo, Filial, Nome, ListaPreco, ChaveRegistro, NFCeSerie, NFCeNota)
-  VALUES (1, 1, 'CAIXA 01', 1, '00000000-0000-0000-0000-000000000001', '1', 0);
+INSERT INTO PDVTerminal (Codigo, Filial, Nome, ListaPreco, ChaveRegistro, NFCeSerie, NFCeNota, DigitosProdutoBalanca)
+  VALUES (1, 1, 'CAIXA 01', 1, '00000000-0000-0000-0000-000000000001', '1', 0, 4);
 
 CREATE TABLE Terminal (Controle INT PRIMARY KEY, usuariosql VARCHAR(100) COLLATE NOCASE, Terminal VARCHAR(100) COLLATE NOCASE,
   Filial INT, Contador VARCHAR(20) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT, DataTransmissao DATETIME);
@@ -104,7 +104,10 @@ INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF) VALUES 
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro, Cidade, CodigoCidade, CEP, UF, DDDFone, Fone,
   Documento, TipoDocumento, LimiteCredito, DiaDoVcto, DataNasc)
   VALUES (2, 'MARIA DA SILVA', 'MARIA DA SILVA', 'RUA DAS FLORES', '10', 'CENTRO', 'SAO PAULO', 3550308, '01001000', 'SP', 11,
-  '999990000', '12345678909', 1, 1000, 10, '1980/05/20 00:00:00.000');
+  '999990000', '123.456.789-09', 1, 1000, 10, '1980/05/20 00:00:00.000');
+CREATE TABLE ValeTroco (NumVale INT PRIMARY KEY, Data DATETIME, Filial INT, Caixa INT, Terminal INT, Forcli INT, Valor MONEY,
+  Obs VARCHAR(200) COLLATE NOCASE, GeradoPor VARCHAR(50) COLLATE NOCASE, OperadorEmissao INT, GuidNotaEmissao VARCHAR(40) COLLATE NOCASE,
+  GuidNotaRetorno VARCHAR(40) COLLATE NOCASE, ControleNotaRetorno INT DEFAULT 0);
 CREATE TABLE ForcliAux (Forcli INT PRIMARY KEY, TipoDescontoSocial TINYINT DEFAULT 0, MesRefVcto TINYINT DEFAULT 0,
   ForcliToleranciaAtraso TINYINT DEFAULT 0);
 INSERT INTO ForcliAux VALUES (2, 0, 0, 0);
@@ -124,7 +127,7 @@ CREATE TABLE Produto (Codigo INT PRIMARY KEY, Nome VARCHAR(120) COLLATE NOCASE, 
   TipoProduto INT DEFAULT 0, Grupo INT DEFAULT 0, Referencia VARCHAR(30) COLLATE NOCASE DEFAULT '', Fornecedor INT DEFAULT 0,
   ToleranciaInf MONEY DEFAULT 0, ToleranciaSup MONEY DEFAULT 0, GrupoPreco INT DEFAULT 0, Ipi MONEY DEFAULT 0,
   IpiUnidade MONEY DEFAULT 0, EXPrecoVenda MONEY DEFAULT 0, PesoBruto MONEY DEFAULT 0, CodigoCombustivelAnp INT DEFAULT 0,
-  BalancaTara INT DEFAULT 0, pFundoReserva MONEY DEFAULT 0, Texto INT DEFAULT 0);
+  BalancaTara INT DEFAULT 0, pFundoReserva MONEY DEFAULT 0, Texto INT DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
 INSERT INTO Produto (Codigo, Nome, Unidade, BalancaTipo, NCM, Grupo, PesoBruto, ClassificacaoPIS, ClassificacaoCOFINS) VALUES
   (1, 'ARROZ TIPO 1 5KG', 'UN', '', '10063021', 1, 5, 1, 1),
   (2, 'FEIJAO CARIOCA 1KG', 'UN', '', '07133319', 1, 1, 1, 1),
