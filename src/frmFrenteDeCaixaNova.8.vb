@@ -64,6 +64,8 @@ Partial Public Class frmFrenteDeCaixaNova
 
     Public Sub LimpaCamposItem()
         pbPrecoAlterado = 0
+        ' F8's price change is for the next item only, like F5 and G.
+        pbAlteracaoPreco = False
         glItemProduto = ""
         glItemProdutoEAN = ""
         glItemGrupoPreco = 0
