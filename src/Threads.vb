@@ -62,10 +62,10 @@ Module Threads
 End Module
 
 ''' <summary>
-''' Every 60 s: looks for a newer carga version released by the back office.
-''' pbPausarThread: 0 run, 1 pause asked, 2 paused (see PausarThreads).
+''' A worker driven by one of the timers of IniciarThreads. pbPausarThread: 0 run, 1 pause asked,
+''' 2 paused (see PausarThreads).
 ''' </summary>
-Public Class VerificarVersaoCarga
+Public MustInherit Class ThreadPausavel
     Public pbRodando As Boolean
     Public pbPausarThread As Integer
 
@@ -77,44 +77,37 @@ Public Class VerificarVersaoCarga
         End If
         pbRodando = True
         Try
-            ' Builds the new PDV<n>.SQlite when the back office released a newer version; the sale
-            ' screen switches to it at IniciarVenda (ConectarBaseMaisRecente).
-            CriarBaseSQliteGeral()
+            Executar()
         Catch ex As Exception
-            glCommander.GravarLog("VerificarVersaoCarga: " & ex.Message, True, "", "")
+            glCommander.GravarLog(Me.GetType().Name & ": " & ex.Message, True, "", "")
         Finally
             If pbPausarThread = 1 Then pbPausarThread = 2
             pbRodando = False
         End Try
+    End Sub
+
+    Protected MustOverride Sub Executar()
+End Class
+
+''' <summary>
+''' Every 60 s: builds the new PDV<n>.SQlite when the back office released a newer carga version;
+''' the sale screen switches to it at IniciarVenda (ConectarBaseMaisRecente).
+''' </summary>
+Public Class VerificarVersaoCarga
+    Inherits ThreadPausavel
+
+    Protected Overrides Sub Executar()
+        CriarBaseSQliteGeral()
     End Sub
 End Class
 
 ''' <summary>
 ''' Every 10 s: sends the terminal's pending sales, TEF and cash records to the back office.
-''' pbPausarThread: 0 run, 1 pause asked, 2 paused (see PausarThreads).
 ''' </summary>
 Public Class ThreadsSerializadas
-    Public pbRodando As Boolean
-    Public pbPausarThread As Integer
+    Inherits ThreadPausavel
 
-    Public Sub Processar(state As Object)
-        If pbRodando Then Exit Sub
-        If pbPausarThread <> 0 Then
-            pbPausarThread = 2
-            Exit Sub
-        End If
-        pbRodando = True
-        Try
-            Sincronizar()
-        Catch ex As Exception
-            glCommander.GravarLog("ThreadsSerializadas: " & ex.Message, True, "", "")
-        Finally
-            If pbPausarThread = 1 Then pbPausarThread = 2
-            pbRodando = False
-        End Try
-    End Sub
-
-    Private Sub Sincronizar()
+    Protected Overrides Sub Executar()
         Throw New NotImplementedException("Sincronização de vendas com a retaguarda (ThreadsSerializadas)")
     End Sub
 End Class
