@@ -261,8 +261,8 @@ Module PDV
         End If
     End Sub
 
-    ' Members that the other parts of Module PDV call. Their jobs come with the issues that
-    ' follow; until then each one names its job.
+    ' Members that the other parts of Module PDV call; those whose jobs come with later issues
+    ' name their job.
     Public Function ValNull(ByVal byValor As Object, ByVal byPadrao As Object) As Object
         Return glCommander.ValNull(byValor, byPadrao)
     End Function
