@@ -1,24 +1,263 @@
 Option Explicit On
 
+Imports System.Data.SQLite
+Imports CaldaRio.PDV
+Imports CaldaRio.SQLiteFunctions
+
 ''' <summary>
 ''' The payment panel of the sale, hosted in frmFrenteDeCaixaNova.pnPagamento. Its child panel
 ''' pnPagamento holds one layPagamentoItens per payment line (frmAcrescimoDesconto and
-''' PDV.CondicaoPgto* read them). Shell for now: the job belongs to a later issue.
+''' PDV.CondicaoPgto* read them); its keys are those frmTeclasAtalho lists for it.
 ''' </summary>
 Public Class LayPagamento
 
     ''' <summary>Index in pnPagamento.Controls of the payment line that has the focus.</summary>
     Public Property pbPagamentoFocoPosicao As Integer
     Public Property pbTotalAPagar As Decimal
+    ''' <summary>Paid less the total: the change when above zero, what is missing when below.</summary>
     Public Property pbTrocoFalta As Decimal
 
-    ''' <summary>Redraws the totals; frmAcrescimoDesconto calls it with True after a discount or surcharge.</summary>
+    ''' <summary>
+    ''' Redraws the totals; with byRecalcular the sale is read again first, as frmAcrescimoDesconto
+    ''' needs after a discount or surcharge.
+    ''' </summary>
     Public Sub MostraDados(ByVal byRecalcular As Boolean)
-        Throw New NotImplementedException("Pagamento: MostraDados")
+        If byRecalcular Then LerMovimento("")
+
+        For Each vpLinha As layPagamentoItens In pnPagamento.Controls
+            If Not IsNumeric(vpLinha.txtValor.Text) Then vpLinha.SetValor(0, False, "")
+        Next
+
+        pbTotalAPagar = glTblMovimento("TotalNotaCalc") + CondicaoPgtoGetAcrescimo(pnPagamento)
+        pbTrocoFalta = CondicaoPgtoGetTotalPago(pnPagamento) - pbTotalAPagar
+
+        lblTotal.Text = "Total R$ " & Format(pbTotalAPagar, "#,###,##0.00")
+        lblPago.Text = "Pago R$ " & Format(pbTotalAPagar + pbTrocoFalta, "#,###,##0.00")
+        If pbTrocoFalta < 0 Then
+            lblTrocoFalta.Text = "Falta R$ " & Format(-pbTrocoFalta, "#,###,##0.00")
+            lblTrocoFalta.ForeColor = Color.Red
+        Else
+            lblTrocoFalta.Text = "Troco R$ " & Format(pbTrocoFalta, "#,###,##0.00")
+            lblTrocoFalta.ForeColor = Color.Blue
+        End If
+
+        frmFrenteDeCaixaNova.MostraDados()
     End Sub
 
+    ''' <summary>
+    ''' One line per condition shown at the terminal (ExibirNoPDV), in PDVOrdem; the first takes
+    ''' the whole total.
+    ''' </summary>
     Private Sub LayPagamento_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Throw New NotImplementedException("Pagamento")
+        Dim vpCondicoes As New SQLiteData.RecordsetSQLite
+
+        Me.BackColor = Color.White
+        lblTotal.ForeColor = glCaldaRioCor
+        lblPago.ForeColor = glCaldaRioCorItens
+
+        Pagamento_Load()
+
+        vpCondicoes.Open("SELECT Codigo, Nome, IndiceFormaPgto, PDVTeclaAtalho, JuroPrecoVenda FROM CondicoesPgto WHERE ExibirNoPDV = 1 ORDER BY PDVOrdem, Codigo", dbGeralLite, True, 0, 10, 0)
+        Do While Not vpCondicoes.EOF
+            Dim vpLinha As New layPagamentoItens
+            vpLinha.pbCondicaoPgto = vpCondicoes("Codigo")
+            vpLinha.pbIndiceFormaPgto = vpCondicoes("IndiceFormaPgto")
+            vpLinha.pbTeclaAtalho = glCommander.ValNull(vpCondicoes("PDVTeclaAtalho"), "")
+            vpLinha.pbJuroPrecoVenda = glCommander.ValNull(vpCondicoes("JuroPrecoVenda"), "**")
+            vpLinha.lblNome.Text = If(vpLinha.pbTeclaAtalho <> "", vpLinha.pbTeclaAtalho & " - ", "") & vpCondicoes("Nome")
+            vpLinha.lblNome.ForeColor = glCaldaRioCorItens
+            pnPagamento.Controls.Add(vpLinha)
+            vpCondicoes.MoveNext()
+        Loop
+        PosicionaLinhas()
+
+        MostraDados(True)
+        If pnPagamento.Controls.Count > 0 Then
+            CType(pnPagamento.Controls(0), layPagamentoItens).SetValor(pbTotalAPagar, True, "")
+            MostraDados(False)
+            FocaLinha(0)
+        End If
+    End Sub
+
+    Private Sub PosicionaLinhas()
+        For i = 0 To pnPagamento.Controls.Count - 1
+            pnPagamento.Controls(i).Top = i * pnPagamento.Controls(i).Height
+        Next
+    End Sub
+
+    Private Sub FocaLinha(ByVal byPosicao As Integer)
+        pbPagamentoFocoPosicao = Math.Max(0, Math.Min(byPosicao, pnPagamento.Controls.Count - 1))
+        CType(pnPagamento.Controls(pbPagamentoFocoPosicao), layPagamentoItens).txtValor.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The payment screen's keys (frmTeclasAtalho's second block); the key of a condition
+    ''' (CondicoesPgto.PDVTeclaAtalho) goes to its line. False when the key is not one of them.
+    ''' E (deliver) has no code in the program.
+    ''' </summary>
+    Public Function ProcessaEvento(ByVal KeyCode As Integer) As Boolean
+        Dim vpLinha As layPagamentoItens = pnPagamento.Controls(pbPagamentoFocoPosicao)
+
+        Select Case KeyCode
+            Case Keys.F1
+                Dim frmTeclado As New frmTeclasAtalho(Me.Name)
+                frmTeclado.ShowDialog()
+                If frmTeclado.pbTecla <> 0 Then ProcessaEvento(frmTeclado.pbTecla)
+
+            Case Keys.F2
+                Dim frmOutros As New frmOutrosDados
+                frmOutros.pbMovimentoControle = glTblMovimento("Controle").ToString
+                frmOutros.ShowDialog()
+                MostraDados(True)
+
+            Case Keys.F4
+                Finalizar(True, "65")
+
+            Case Keys.F8
+                ' As frmTeclasAtalho lists it; PgtosDiferenteCartaoPix and, with TEF on the
+                ' terminal, PgtosSemIntegracaoTefSmartPos leave card and PIX out.
+                Dim vpPermite As Integer = glCommander.ValNull(glTblPDVTerminal.Item("PermiteFinalizarVendaPosteriormente"), "**")
+                If vpPermite = PermiteFinalizarVendaPosteriormente.Nao Or glCodigoOperador <> 0 Then Return True
+                If vpPermite = PermiteFinalizarVendaPosteriormente.PgtosDiferenteCartaoPix Or (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosSemIntegracaoTefSmartPos And glTblPDVTerminal.Item("TEFDedicado") > 0) Then
+                    For Each vpPgto As layPagamentoItens In pnPagamento.Controls
+                        If vpPgto.GetValor() > 0 And (vpPgto.pbIndiceFormaPgto = 8 Or vpPgto.pbIndiceFormaPgto = 10) Then
+                            MsgBoxNovo("Venda com cartão ou PIX não pode ser finalizada posteriormente!", "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
+                            Return True
+                        End If
+                    Next
+                End If
+                Finalizar(False, "65")
+
+            Case Keys.F9
+                Finalizar(True, "55")
+
+            Case Keys.F10, Keys.F12
+                Dim frmAcrDesc As New frmAcrescimoDesconto
+                frmAcrDesc.pbDesconto = (KeyCode = Keys.F12)
+                frmAcrDesc.ShowDialog()
+
+            Case Keys.F11
+                frmCliente.ShowDialog()
+                MostraDados(True)
+
+            Case Keys.Oem1
+                Dim frmDoc As New frmDocumento("", True)
+                frmDoc.ShowDialog()
+                MostraDados(True)
+
+            Case Keys.O
+                frmFrenteDeCaixaNova.InformarCPFNaNota()
+
+            Case Keys.Add, Keys.Oemplus
+                ' A second line of the focused condition, with what is still missing.
+                Dim vpNova As New layPagamentoItens
+                vpNova.pbCondicaoPgto = vpLinha.pbCondicaoPgto
+                vpNova.pbIndiceFormaPgto = vpLinha.pbIndiceFormaPgto
+                vpNova.pbTeclaAtalho = vpLinha.pbTeclaAtalho
+                vpNova.pbJuroPrecoVenda = vpLinha.pbJuroPrecoVenda
+                vpNova.lblNome.Text = vpLinha.lblNome.Text
+                vpNova.lblNome.ForeColor = vpLinha.lblNome.ForeColor
+                pnPagamento.Controls.Add(vpNova)
+                pnPagamento.Controls.SetChildIndex(vpNova, pbPagamentoFocoPosicao + 1)
+                vpNova.SetValor(Math.Max(-pbTrocoFalta, 0), True, "")
+                PosicionaLinhas()
+                MostraDados(False)
+                FocaLinha(pbPagamentoFocoPosicao + 1)
+
+            Case Keys.Delete
+                If pnPagamento.Controls.Count > 1 Then
+                    pnPagamento.Controls.Remove(vpLinha)
+                    vpLinha.Dispose()
+                    PosicionaLinhas()
+                    MostraDados(False)
+                    FocaLinha(pbPagamentoFocoPosicao)
+                End If
+
+            Case Keys.Enter, Keys.Down
+                FocaLinha(pbPagamentoFocoPosicao + 1)
+
+            Case Keys.Up
+                FocaLinha(pbPagamentoFocoPosicao - 1)
+
+            Case Keys.Escape
+                ' Back to the items: the conditions' surcharges are dropped with the panel.
+                Timer1.Stop()
+                CondicaoPgtoRemoveAcrescimo(pnPagamento)
+                frmFrenteDeCaixaNova.pnPagamento.Visible = False
+                frmFrenteDeCaixaNova.pnPagamento.Controls.Clear()
+                frmFrenteDeCaixaNova.MostraDados()
+                frmFrenteDeCaixaNova.txtCodigo.Focus()
+
+            Case Else
+                For i = 0 To pnPagamento.Controls.Count - 1
+                    If CType(pnPagamento.Controls(i), layPagamentoItens).pbTeclaAtalho = ChrW(KeyCode) Then
+                        FocaLinha(i)
+                        Return True
+                    End If
+                Next
+                Return False
+        End Select
+
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Ends the sale with the amounts typed: refused while they fall short of the total; then the
+    ''' sale's MovimentoCondicaoPgto rows, the change, the instalments and the note (byGerarNFCe
+    ''' False finishes it later, model 55 is the back office's NF-e). After it the screen is ready
+    ''' for the next sale.
+    ''' </summary>
+    Public Sub Finalizar(ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String)
+        Dim vpControle As String = glTblMovimento("Controle").ToString
+        Dim vpAcrescimo As Decimal
+
+        MostraDados(True)
+        If pbTrocoFalta < 0 Then
+            MsgBoxNovo("Valor pago menor que o total da venda!" & vbNewLine & "Falta R$ " & Format(-pbTrocoFalta, "#,###,##0.00"), "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
+            FocaLinha(pbPagamentoFocoPosicao)
+            Exit Sub
+        End If
+
+        ' The conditions' surcharges become the sale's, spread over its items like any other.
+        vpAcrescimo = CondicaoPgtoGetAcrescimo(pnPagamento)
+        If vpAcrescimo > 0 Then
+            Using vpCmd As New SQLiteCommand("UPDATE Movimento SET ValorAcrescimo = IFNULL(ValorAcrescimo, 0) + @Acrescimo WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                vpCmd.Parameters.AddWithValue("@Acrescimo", CDbl(vpAcrescimo))
+                vpCmd.Parameters.AddWithValue("@Controle", vpControle)
+                vpCmd.ExecuteNonQuery()
+            End Using
+            RatearAcrescimo(vpControle)
+        End If
+
+        dbCupomLite.Execute("DELETE FROM MovimentoCondicaoPgto WHERE ItemControle = '" & Replace(vpControle, "'", "''") & "'")
+        For Each vpLinha As layPagamentoItens In pnPagamento.Controls
+            If vpLinha.GetValor() > 0 Then
+                Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, ObsLivre, DataAlt, OperadorAlt) VALUES (@Controle, @ItemControle, @CondicaoPgto, @Valor, 0, @ValorAcrescimo, 0, @ObsLivre, @DataAlt, @OperadorAlt)", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                    vpCmd.Parameters.AddWithValue("@Controle", Guid.NewGuid.ToString)
+                    vpCmd.Parameters.AddWithValue("@ItemControle", vpControle)
+                    vpCmd.Parameters.AddWithValue("@CondicaoPgto", vpLinha.pbCondicaoPgto)
+                    vpCmd.Parameters.AddWithValue("@Valor", CDbl(vpLinha.GetValor()))
+                    vpCmd.Parameters.AddWithValue("@ValorAcrescimo", CDbl(vpLinha.GetAcrescimoCondicaoPgto()))
+                    vpCmd.Parameters.AddWithValue("@ObsLivre", vpLinha.pbObsLivre)
+                    vpCmd.Parameters.AddWithValue("@DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+                    vpCmd.Parameters.AddWithValue("@OperadorAlt", glCodigoOperador)
+                    vpCmd.ExecuteNonQuery()
+                End Using
+            End If
+        Next
+        CondicaoPgtoRemoveAcrescimo(pnPagamento)
+
+        RatearTroco(vpControle)
+        GravarParcelas()
+
+        Dim vpNFCe As New NFCe
+        If byModeloNFe = "55" Then
+            If Not RetaguardaCriarPedido(vpControle) Then Exit Sub
+        End If
+        If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Exit Sub
+
+        frmFrenteDeCaixaNova.LimpaCampos()
+        frmFrenteDeCaixaNova.IniciarVenda()
     End Sub
 
 End Class

@@ -342,11 +342,65 @@ Module PDV
     End Sub
 
     Public Sub RatearDesconto(ByVal byMovimentoControle As String)
-        Throw New NotImplementedException("Pagamento: ratear desconto (RatearDesconto)")
+        Ratear(byMovimentoControle, "ValorDesconto", "ValorDescontoRateio")
     End Sub
 
     Public Sub RatearAcrescimo(ByVal byMovimentoControle As String)
-        Throw New NotImplementedException("Pagamento: ratear acréscimo (RatearAcrescimo)")
+        Ratear(byMovimentoControle, "ValorAcrescimo", "ValorAcrescimoRateio")
+    End Sub
+
+    ''' <summary>
+    ''' Spreads the sale's byColunaMovimento over its items (ECFStatusItem 0) into byColunaItem, in
+    ''' proportion to TotalItem and rounded to cents, the smallest item first; the largest takes
+    ''' what is left, so the items add up to the sale's value (10,00 over three items of 3,33 gives
+    ''' 3,33, 3,33 and 3,34). A discount goes only to the items that allow one (NaoPermitirDesconto
+    ''' 0), as in frmAcrescimoDesconto's base, unless glUsarValorBrutoParaDesconto is set or they
+    ''' hold less than the discount.
+    ''' </summary>
+    Private Sub Ratear(ByVal byMovimentoControle As String, ByVal byColunaMovimento As String, ByVal byColunaItem As String)
+        Dim vpValor As Decimal
+        Dim vpItens As New DataTable
+        Dim vpBase As Decimal
+        Dim vpParte As Decimal
+
+        Using vpCmd As New SQLiteCommand("UPDATE MovimentoItem SET " & byColunaItem & " = 0 WHERE ItemControle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Controle", byMovimentoControle)
+            vpCmd.ExecuteNonQuery()
+            vpCmd.CommandText = "SELECT IFNULL(" & byColunaMovimento & ", 0) FROM Movimento WHERE Controle = @Controle"
+            vpValor = Convert.ToDecimal(vpCmd.ExecuteScalar())
+
+            vpCmd.CommandText = "SELECT Controle, TotalItem, IFNULL(NaoPermitirDesconto, 0) AS NaoPermitirDesconto FROM MovimentoItem WHERE ItemControle = @Controle AND IFNULL(ECFStatusItem, 0) = 0"
+            Using vpReader = vpCmd.ExecuteReader()
+                vpItens.Load(vpReader)
+            End Using
+        End Using
+        If vpValor = 0 Or vpItens.Rows.Count = 0 Then Exit Sub
+
+        If byColunaMovimento = "ValorDesconto" And glUsarValorBrutoParaDesconto = 0 Then
+            For Each vpItem As DataRow In vpItens.Select("NaoPermitirDesconto = 0")
+                vpBase += Convert.ToDecimal(vpItem("TotalItem"))
+            Next
+            If vpBase >= vpValor Then vpItens.DefaultView.RowFilter = "NaoPermitirDesconto = 0"
+        End If
+        vpItens.DefaultView.Sort = "TotalItem"
+        vpBase = 0
+        For Each vpItem As DataRowView In vpItens.DefaultView
+            vpBase += Convert.ToDecimal(vpItem("TotalItem"))
+        Next
+
+        Using vpCmd As New SQLiteCommand("UPDATE MovimentoItem SET " & byColunaItem & " = @Parte WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            For i = 0 To vpItens.DefaultView.Count - 1
+                Dim vpItem As DataRowView = vpItens.DefaultView(i)
+                ' Each item's share of what is left keeps the rounding of the earlier ones.
+                vpParte = If(i = vpItens.DefaultView.Count - 1, vpValor, Math.Round(Convert.ToDecimal(vpItem("TotalItem")) * vpValor / vpBase, 2, MidpointRounding.AwayFromZero))
+                vpCmd.Parameters.Clear()
+                vpCmd.Parameters.AddWithValue("@Parte", CDbl(vpParte))
+                vpCmd.Parameters.AddWithValue("@Controle", vpItem("Controle").ToString)
+                vpCmd.ExecuteNonQuery()
+                vpValor -= vpParte
+                vpBase -= Convert.ToDecimal(vpItem("TotalItem"))
+            Next
+        End Using
     End Sub
 
     Public Function GravaDescontoDranolix(ByVal byMovimento_Controle As String, ByVal byMovimentoItem_Controle As String, ByVal byRsPromocao As SQLiteData.RecordsetSQLite, ByVal byCondicaoPgto As String) As Boolean

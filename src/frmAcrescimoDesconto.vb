@@ -193,9 +193,9 @@ Public Class frmAcrescimoDesconto
             Else
                 rs.Add("", Nothing, Recordset.TP.Texto)
                 If Me.pbDesconto Then
-                    rs.Add("ValorDesconto", CDbl(txtValor.Text), Recordset.TP.Texto)
+                    rs.Add("ValorDesconto", CDbl(txtValor.Text), Recordset.TP.Decimal_0)
                 Else
-                    rs.Add("ValorAcrescimo", txtValor.Text, Recordset.TP.Texto)
+                    rs.Add("ValorAcrescimo", txtValor.Text, Recordset.TP.Decimal_0)
                 End If
 
                 rs.Add("DataAlt", Today & " " & TimeOfDay, Recordset.TP.Data)

@@ -22,6 +22,8 @@ Public Class frmCaminho
         PDV.SetaCorBotao(cmdCancelar)
         PDV.InverteCorBotao(cmdCancelar)
 
+        ' Before the first login the saved address is not loaded yet.
+        If PDV.glCommander.URL = "" Then PDV.glCommander.CarregarConexao("")
         txtURL.Text = If(PDV.glCommander.URL, "")
         ActiveControl = txtURL
         txtURL.SelectAll()

@@ -222,6 +222,8 @@ Partial Public Class frmFrenteDeCaixaNova
         Else
             pnPagamento.Controls.Add(pbLayPagamento)
         End If
+        ' In front of the logo, which covers the same corner.
+        pnPagamento.BringToFront()
         pnPagamento.Visible = True
         pnPagamento.Controls(0).Focus()
     End Sub

@@ -451,9 +451,9 @@ Partial Public Class frmTeclasAtalho
         ' this handler after Close (FormClosing disposes the help) returns at once under Mono.
         Me.Hide()
 
-        If fNomeTela = frmFrenteDeCaixaNova.Name Then
-            ' The sale screen runs the key once this dialog has ended (its F1), so that leaving
-            ' (ESC) is not started inside this dialog's loop, where Mono ignores it.
+        If fNomeTela = frmFrenteDeCaixaNova.Name Or fNomeTela = GetType(LayPagamento).Name Then
+            ' The sale and payment screens run the key once this dialog has ended (their F1), so
+            ' that leaving (ESC) is not started inside this dialog's loop, where Mono ignores it.
             pbTecla = vpTecla
         ElseIf fNomeTela = frmAbastecimento.Name Then
             frmAbastecimento.ProcessaEvento(vpTecla, Nothing)

@@ -59,6 +59,16 @@ Namespace TextBox.Net
             End Set
         End Property
 
+        ''' <summary>A number box given no text shows its ValorPadrao ("0"), so it always holds a number.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = If(EhNumero AndAlso _mascara = "" AndAlso String.IsNullOrEmpty(value), ValorPadrao, value)
+            End Set
+        End Property
+
         Private ReadOnly Property EhNumero As Boolean
             Get
                 Return TipoCampo >= TipoCampoConstants.Inteiro
@@ -128,9 +138,24 @@ Namespace TextBox.Net
             SelectionLength = Text.Length
         End Sub
 
-        ''' <summary>Look-up list against Sql on the central service or SQLite; fills Tabela and txtNome.</summary>
+        ''' <summary>
+        ''' Looks the typed code up with Sql (its "?" takes the code): Tabela becomes the row found, txtNome
+        ''' shows its Nome and Existe says whether one was found. Only SQLite (Base holds the connection
+        ''' string) is served here; the central service's look-up comes with a later issue.
+        ''' </summary>
         Public Sub ProcuraCadastro()
-            Throw New NotImplementedException("ProcuraCadastro (lista de pesquisa do cadastro pelo serviço central ou SQLite) - a issue posterior escreve a pesquisa.")
+            If Not SQLite Then Throw New NotImplementedException("ProcuraCadastro pelo serviço central")
+            Dim tabelaLida As New DataTable
+            Using conexao As New System.Data.SQLite.SQLiteConnection(CStr(Base)), comando As New System.Data.SQLite.SQLiteCommand(Sql, conexao)
+                comando.Parameters.AddWithValue(Nothing, Conteudo())
+                conexao.Open()
+                Using leitor = comando.ExecuteReader()
+                    tabelaLida.Load(leitor)
+                End Using
+            End Using
+            Existe = tabelaLida.Rows.Count > 0
+            Tabela = If(Existe, tabelaLida.Rows(0), Nothing)
+            If txtNome IsNot Nothing Then txtNome.Text = If(Existe AndAlso tabelaLida.Columns.Contains("Nome"), Convert.ToString(tabelaLida.Rows(0)("Nome")), "")
         End Sub
 
         Protected Overrides Sub OnEnter(e As EventArgs)

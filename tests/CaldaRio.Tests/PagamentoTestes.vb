@@ -1,0 +1,162 @@
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' The payment screen (LayPagamento) that F4 opens on the sale screen, and finishing the sale.
+''' </summary>
+Public Class PagamentoTestes
+
+    ' The sale screen shown, as after the login, with the items typed one by one.
+    Private Function Vender(ParamArray byBarras() As String) As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        vpTela.Show()
+        Do While vpTela.TimerLoad.Enabled
+            Application.DoEvents()
+        Loop
+        For Each vpBarra In byBarras
+            vpTela.txtCodigo.Text = vpBarra
+            vpTela.AdicionarItem()
+        Next
+        Return vpTela
+    End Function
+
+    ' F4 on the sale screen; the lines are D (cash), C (card), P (PIX), Q (cheque).
+    Private Function Pagamento(byTela As CaldaRio.frmFrenteDeCaixaNova) As CaldaRio.LayPagamento
+        byTela.ProcessaEvento(Keys.F4)
+        Application.DoEvents()
+        Return byTela.pnPagamento.Controls(0)
+    End Function
+
+    Private Sub Pagar(byPagamento As CaldaRio.LayPagamento, ParamArray byValores() As Decimal)
+        For i = 0 To byValores.Length - 1
+            CType(byPagamento.pnPagamento.Controls(i), CaldaRio.layPagamentoItens).SetValor(byValores(i), True, "")
+        Next
+        byPagamento.MostraDados(False)
+    End Sub
+
+    Private Function Ler(bySql As String) As RecordsetSQLite
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
+    <Fact>
+    Public Sub F4PagaEmDinheiroComTrocoENoCartaoEFechaAVenda()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103", "7891000200209")
+            Dim vpPagamento = Pagamento(vpTela)
+            Assert.Equal(33.39D, vpPagamento.pbTotalAPagar)
+            Pagar(vpPagamento, 20, 20)
+            Assert.Equal(6.61D, vpPagamento.pbTrocoFalta)
+
+            vpPagamento.ProcessaEvento(Keys.F4)
+
+            Dim vpPgto = Ler("SELECT CondicaoPgto, Valor, Troco FROM MovimentoCondicaoPgto ORDER BY CondicaoPgto")
+            Assert.Equal(2, vpPgto.RecordCount)
+            Assert.Equal({1, 20D, 6.61D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
+            vpPgto.MoveNext()
+            Assert.Equal({2, 20D, 0D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
+            Assert.Equal(20D, CDec(Ler("SELECT SUM(Valor) AS Total FROM MovimentoParcelas")("Total")))
+            Assert.Equal(3, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.False(vpTela.pnPagamento.Visible)
+            Assert.False(CaldaRio.PDV.glEmVenda)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoMenorQueOTotalNaoFechaAVenda()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103")
+            Dim vpPagamento = Pagamento(vpTela)
+            Pagar(vpPagamento, 10)
+
+            vpPagamento.ProcessaEvento(Keys.F4)
+
+            Assert.Equal(-14.9D, vpPagamento.pbTrocoFalta)
+            Assert.Equal(0, Ler("SELECT COUNT(*) FROM MovimentoCondicaoPgto")(0))
+            Assert.Equal(0, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.True(vpTela.pnPagamento.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F12DescontoNaVendaRateiaNosItensEAjustaOValorQueCobriaOTotal()
+        Using vpCaixa As New Caixa(), vpDialogo As New Responder(Of CaldaRio.frmAcrescimoDesconto)(Sub(vpForm)
+                                                                                                      vpForm.txtValor.Value = 3.39D
+                                                                                                      vpForm.cmdSalvar.PerformClick()
+                                                                                                  End Sub), vpTela = Vender("7891000100103", "7891000200209")
+            Dim vpPagamento = Pagamento(vpTela)
+            vpPagamento.ProcessaEvento(Keys.F12)
+
+            Assert.Equal(30D, vpPagamento.pbTotalAPagar)
+            Assert.Equal(30D, CType(vpPagamento.pnPagamento.Controls(0), CaldaRio.layPagamentoItens).GetValor())
+            Assert.Equal(3.39D, CDec(Ler("SELECT SUM(ValorDescontoRateio) AS Total FROM MovimentoItem")("Total")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F2GravaAPlacaEAObservacaoDaVenda()
+        Using vpCaixa As New Caixa(), vpDialogo As New Responder(Of CaldaRio.frmOutrosDados)(Sub(vpForm)
+                                                                                                vpForm.txtPlaca.Text = "ABC1D23"
+                                                                                                vpForm.txtObservacao.Text = "ENTREGAR A TARDE"
+                                                                                                vpForm.Gravacao()
+                                                                                            End Sub), vpTela = Vender("7891000100103")
+            Dim vpPagamento = Pagamento(vpTela)
+            vpPagamento.ProcessaEvento(Keys.F2)
+
+            Assert.Equal("ABC1D23", Ler("SELECT PostoPlaca FROM Movimento")("PostoPlaca"))
+            Assert.Equal("ENTREGAR A TARDE", Ler("SELECT Texto FROM MovimentoTexto WHERE OrigemDoTexto = 'Obs Manual'")("Texto"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Discount and surcharge over the items: proportional, rounded to cents, the rest on the
+    ''' largest; a discount skips the items that allow none.
+    ''' </summary>
+    <Fact>
+    Public Sub RateioDeDescontoEAcrescimoFechaNoCentavo()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103", "7891000200209", "7891000200209")
+            Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+            dbCupomLite.Execute("UPDATE Movimento SET ValorDesconto = 10, ValorAcrescimo = 1")
+
+            CaldaRio.PDV.RatearDesconto(vpControle)
+            CaldaRio.PDV.RatearAcrescimo(vpControle)
+
+            Dim vpItens = Ler("SELECT ValorDescontoRateio, ValorAcrescimoRateio FROM MovimentoItem ORDER BY Item")
+            Assert.Equal({5.94D, 0.6D}, {CDec(vpItens(0)), CDec(vpItens(1))})
+            vpItens.MoveNext()
+            Assert.Equal({2.03D, 0.2D}, {CDec(vpItens(0)), CDec(vpItens(1))})
+
+            dbCupomLite.Execute("UPDATE MovimentoItem SET NaoPermitirDesconto = 1 WHERE Item = 1")
+            CaldaRio.PDV.RatearDesconto(vpControle)
+            Assert.Equal({0D, 5D, 5D}, Ler("SELECT ValorDescontoRateio FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Answers the dialog of type T that the program opens with byAcao (which fills and saves it),
+''' then closes it; any other dialog is closed.
+''' </summary>
+Public Class Responder(Of T As Form)
+    Implements IDisposable
+
+    Private ReadOnly fAcao As Action(Of T)
+    Private WithEvents fTimer As New Timer With {.Interval = 200}
+
+    Public Sub New(byAcao As Action(Of T))
+        fAcao = byAcao
+        fTimer.Start()
+    End Sub
+
+    Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
+        For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(vpAberto) vpAberto.Modal).ToList()
+            If TypeOf vpForm Is T Then fAcao(vpForm)
+            If Not vpForm.IsDisposed Then vpForm.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fTimer.Dispose()
+    End Sub
+End Class
