@@ -75,6 +75,10 @@ Public Class PagamentoTestes
             Assert.Equal(0, Ler("SELECT COUNT(*) FROM MovimentoCondicaoPgto")(0))
             Assert.Equal(0, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
             Assert.True(vpTela.pnPagamento.Visible)
+
+            vpPagamento.ProcessaEvento(Keys.Escape)
+            Assert.False(vpTela.pnPagamento.Visible)
+            Assert.True(CaldaRio.PDV.glEmVenda)
         End Using
     End Sub
 
