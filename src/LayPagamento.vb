@@ -150,6 +150,7 @@ Public Class LayPagamento
 
             Case Keys.Add, Keys.Oemplus
                 ' A second line of the focused condition, with what is still missing.
+                MostraDados(False)
                 Dim vpNova As New layPagamentoItens
                 vpNova.pbCondicaoPgto = vpLinha.pbCondicaoPgto
                 vpNova.pbIndiceFormaPgto = vpLinha.pbIndiceFormaPgto
