@@ -4,10 +4,10 @@
 '     The values can be changed without a rebuild in CaldaRio.exe.config (<applicationSettings>,
 '     from App.config).
 '
-'     The four settings are the addresses of the SEFAZ web services that the proxies in
-'     SPNFe4StatusServico and MGNFCeRecepcaoEvento4 read in their constructors. No SEFAZ address is
-'     written anywhere in the source, so the defaults are PLACEHOLDERS on the loopback address
-'     (http://127.0.0.1:8090/...), where a stand-in can answer; they are not SEFAZ addresses.
+'     The CaldaRio_* settings are the addresses of the SEFAZ web services that the proxies read in
+'     their constructors; NFCeURLConsulta is the consultation page printed in the NFC-e's QR code.
+'     No SEFAZ address is written anywhere in the source: the MG ones point at the SEFAZ stand-in
+'     (stubs/Sefaz) on http://127.0.0.1:8090, the SP one is a placeholder.
 ' </auto-generated>
 '------------------------------------------------------------------------------
 
@@ -34,7 +34,36 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/placeholder/MG/NFeRecepcaoEvento4")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeAutorizacao4")>  _
+        Public ReadOnly Property CaldaRio_MGNFCeAutorizacao4_NFeAutorizacao4() As String
+            Get
+                Return CType(Me("CaldaRio_MGNFCeAutorizacao4_NFeAutorizacao4"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeConsultaProtocolo4")>  _
+        Public ReadOnly Property CaldaRio_MGNFCeConsultaProtocolo4_NFeConsultaProtocolo4() As String
+            Get
+                Return CType(Me("CaldaRio_MGNFCeConsultaProtocolo4_NFeConsultaProtocolo4"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/consulta")>  _
+        Public ReadOnly Property NFCeURLConsulta() As String
+            Get
+                Return CType(Me("NFCeURLConsulta"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeRecepcaoEvento4")>  _
         Public ReadOnly Property CaldaRio_MGNFCeRecepcaoEvento4_NFeRecepcaoEvento4() As String
             Get
                 Return CType(Me("CaldaRio_MGNFCeRecepcaoEvento4_NFeRecepcaoEvento4"),String)
@@ -44,7 +73,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/placeholder/MG/NFeRetAutorizacao4")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeRetAutorizacao4")>  _
         Public ReadOnly Property CaldaRio_MGNFCeRetAutorizacao4_NFeRetAutorizacao4() As String
             Get
                 Return CType(Me("CaldaRio_MGNFCeRetAutorizacao4_NFeRetAutorizacao4"),String)
@@ -54,7 +83,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/placeholder/MG/NFeStatusServico4")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeStatusServico4")>  _
         Public ReadOnly Property CaldaRio_MGNFCeStatusServico4_NFeStatusServico4() As String
             Get
                 Return CType(Me("CaldaRio_MGNFCeStatusServico4_NFeStatusServico4"),String)

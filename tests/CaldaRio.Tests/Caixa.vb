@@ -37,6 +37,18 @@ Public Class Caixa
         If Not PDV.CarregaConfiguracaoECF() OrElse Not PDV.CarregaConfiguracaoTerminal() Then Throw New InvalidOperationException("Terminal")
     End Sub
 
+    ''' <summary>
+    ''' The sale screen's default instance: TimerLoad, on from the designer, prepares it on its first
+    ''' tick of the message loop, as after the login.
+    ''' </summary>
+    Public Function Tela() As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        Do While vpTela.TimerLoad.Enabled
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+        Return vpTela
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pasta.Dispose()
     End Sub

@@ -3,15 +3,6 @@ Imports CaldaRio.SQLiteFunctions
 
 Public Class CancelamentoTestes
 
-    ' The sale screen as TimerLoad leaves it after the login.
-    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
-        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
-        Do While vpTela.TimerLoad.Enabled
-            System.Windows.Forms.Application.DoEvents()
-        Loop
-        Return vpTela
-    End Function
-
     ' The items typed into txtCodigo one by one; returns the Controle of each.
     Private Function Vender(ByVal byTela As CaldaRio.frmFrenteDeCaixaNova, ParamArray byBarras() As String) As List(Of String)
         Dim vpItens As New List(Of String)
@@ -30,7 +21,7 @@ Public Class CancelamentoTestes
 
     <Fact>
     Public Sub CancelarItemGravaExcluidoEBaixaOTotal()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             Dim vpItens = Vender(vpTela, "7891000100103", "7891000200209")
             Assert.Equal(24.9 + 8.49, CDbl(CaldaRio.PDV.glTblMovimento("TotalNotaCalc")), 2)
 
@@ -50,7 +41,7 @@ Public Class CancelamentoTestes
 
     <Fact>
     Public Sub CancelarCupomNaoDeixaVendaAberta()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             Vender(vpTela, "7891000100103")
             Assert.Equal(1, Contar("SELECT COUNT(*) AS N FROM Movimento WHERE ECFStatus = 0"))
 

@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The stand-in central service (stubs/Servidor, built beside the tests) started on a free
 ''' loopback port with its seed bases in a folder of its own; the program's client
@@ -11,31 +8,16 @@ Public Class Retaguarda
 
     Public Const ChaveTerminal As String = "00000000-0000-0000-0000-000000000001"
     Public ReadOnly Url As String
-    Private ReadOnly fPasta As String = Path.Combine(Path.GetTempPath(), "CaldaRio.Retaguarda." & Guid.NewGuid.ToString("N"))
-    Private ReadOnly fProcesso As Process
+    Private ReadOnly fServidor As New Substituto("Servidor.exe")
 
     Public Sub New()
-        Dim vpPorta As New TcpListener(IPAddress.Loopback, 0)
-        vpPorta.Start()
-        Dim vpNumero = CType(vpPorta.LocalEndpoint, IPEndPoint).Port
-        vpPorta.Stop()
-        Dim vpExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Servidor.exe")
-        fProcesso = Process.Start(New ProcessStartInfo("mono", """" & vpExe & """ " & vpNumero & " """ & fPasta & """") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
-        fProcesso.BeginErrorReadLine()
-        fProcesso.StandardOutput.ReadLine()
-        Url = "http://127.0.0.1:" & vpNumero
+        Url = "http://127.0.0.1:" & fServidor.Porta
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Not fProcesso.HasExited Then fProcesso.Kill()
-        fProcesso.WaitForExit()
-        Try
-            Directory.Delete(fPasta, True)
-        Catch
-        End Try
+        fServidor.Dispose()
     End Sub
 End Class
 

@@ -7,18 +7,6 @@ Imports CaldaRio.SQLiteFunctions
 ''' </summary>
 Public Class VendaTestes
 
-    ''' <summary>
-    ''' TimerLoad, on from the designer, prepares the screen on its first tick of the message loop,
-    ''' as after the login.
-    ''' </summary>
-    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
-        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
-        Do While vpTela.TimerLoad.Enabled
-            System.Windows.Forms.Application.DoEvents()
-        Loop
-        Return vpTela
-    End Function
-
     Private Function Ler(bySql As String) As RecordsetSQLite
         Dim vpRs As New RecordsetSQLite
         vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
@@ -32,7 +20,7 @@ Public Class VendaTestes
 
     <Fact>
     Public Sub ItemPelaBarraAbreAVendaEGravaOPrecoDaListaDoTerminal()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             Digitar(vpTela, "7891000100103")
 
             Assert.Equal(1, Ler("SELECT COUNT(*) FROM Movimento WHERE ECFStatus = 0")(0))
@@ -48,7 +36,7 @@ Public Class VendaTestes
 
     <Fact>
     Public Sub TresVezesEOItemDaoQuantidadeTres()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             vpTela.txtCodigo.Text = "3"
             vpTela.AlteraQuantidade()
             Assert.Equal("3 x", vpTela.lblQuantidade.Text)
@@ -65,7 +53,7 @@ Public Class VendaTestes
     Public Sub EtiquetaDaBalancaDaOPesoDoProdutoVendidoAoQuilo()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens()
             ' Labels of 4 product digits (the seed's terminal): "2", product 0004, 10,47 in cents, EAN check digit 8.
-            Using vpTela = Tela()
+            Using vpTela = vpCaixa.Tela()
                 Digitar(vpTela, "2000400010478")
 
                 Dim vpItem = Ler("SELECT Produto, Quantidade, TotalItem FROM MovimentoItem")
@@ -78,7 +66,7 @@ Public Class VendaTestes
 
     <Fact>
     Public Sub CPFDigitadoVaiParaODocumentoDaVenda()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             Digitar(vpTela, "7891000500507")
             Digitar(vpTela, "12345678909")
 

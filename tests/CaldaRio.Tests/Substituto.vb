@@ -1,0 +1,36 @@
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' A stand-in program built beside the tests (stubs/Servidor, stubs/Sefaz) started with mono on a
+''' free loopback port and a data folder of its own, once it has said its first line; killed and
+''' its folder removed at the end.
+''' </summary>
+Public Class Substituto
+    Implements IDisposable
+
+    Public ReadOnly Porta As Integer
+    Public ReadOnly Processo As Process
+    Private ReadOnly fPasta As String = Path.Combine(Path.GetTempPath(), "CaldaRio.Substituto." & Guid.NewGuid.ToString("N"))
+
+    Public Sub New(ByVal byPrograma As String)
+        Dim vpPorta As New TcpListener(IPAddress.Loopback, 0)
+        vpPorta.Start()
+        Porta = CType(vpPorta.LocalEndpoint, IPEndPoint).Port
+        vpPorta.Stop()
+        Dim vpExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, byPrograma)
+        Processo = Process.Start(New ProcessStartInfo("mono", """" & vpExe & """ " & Porta & " """ & fPasta & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
+        Processo.BeginErrorReadLine()
+        Processo.StandardOutput.ReadLine()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not Processo.HasExited Then Processo.Kill()
+        Processo.WaitForExit()
+        Try
+            Directory.Delete(fPasta, True)
+        Catch
+        End Try
+    End Sub
+End Class
