@@ -373,7 +373,8 @@ Public Class NFCeGera
         End Using
     End Function
 
-    Private Shared Sub Gravar(ByVal byDb As ConnectionSQLite, ByVal bySql As String, ParamArray byValores() As Object)
+    ''' <summary>Runs a statement on a local base, the values given as @p0, @p1...</summary>
+    Friend Shared Sub Gravar(ByVal byDb As ConnectionSQLite, ByVal bySql As String, ParamArray byValores() As Object)
         Using vpCmd = Comando(byDb, bySql, byValores)
             vpCmd.ExecuteNonQuery()
         End Using
