@@ -52,6 +52,10 @@ Public Class frmNFCeContingencia
                         glTblPDVTerminal("Filial"), glTblPDVTerminal("Codigo"), glNFCe_Serie, byTipoEmissao, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"), byJustificativa)
         glCommander.GravarLog("Contingência NFC-e: tpEmis " & byTipoEmissao & " " & byJustificativa, True, "", "")
         MostraSituacao()
+        ' The sale screen's header says "CONTINGÊNCIA" from glEmContingencia.
+        For Each vpTela In Application.OpenForms.OfType(Of frmFrenteDeCaixaNova)()
+            CType(vpTela.pnCabecalho.Controls(0), layCabeçalho).MostraDadosCarga()
+        Next
     End Sub
 
 End Class

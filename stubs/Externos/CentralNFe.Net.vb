@@ -73,7 +73,8 @@ Namespace CentralNFe.Net
             If troco IsNot Nothing Then t.Append(Linha(Lados("Troco R$", Valor(troco.InnerText, "0.00"))))
             Dim chave = Mid(inf.Attributes("Id").Value, 4)
             t.Append(Traco() & Centro("Consulte pela Chave de Acesso em") & Centro(v(nfe.DocumentElement.SelectSingleNode("n:infNFeSupl", Espacos(nfe)), "urlChave")))
-            t.Append(Centro(String.Join(" ", Enumerable.Range(0, 11).Select(Function(i) Mid(chave, i * 4 + 1, 4)))) & Traco())
+            Dim grupos = Enumerable.Range(0, 11).Select(Function(i) Mid(chave, i * 4 + 1, 4))
+            t.Append(Centro(String.Join(" ", grupos.Take(6))) & Centro(String.Join(" ", grupos.Skip(6))) & Traco())
             Dim dest = inf.SelectSingleNode("n:dest", Espacos(nfe))
             If dest Is Nothing Then
                 t.Append(Centro("CONSUMIDOR NÃO IDENTIFICADO"))
@@ -91,7 +92,7 @@ Namespace CentralNFe.Net
                 t.Append(Centro("Data de autorização: " & DateTimeOffset.Parse(v(infProt, "dhRecbto"), Globalization.CultureInfo.InvariantCulture).DateTime.ToString("dd/MM/yyyy HH:mm:ss")))
             End If
             If tpEmis = 9 Then t.Append(Centro(If(viaEstabelecimento, "VIA ESTABELECIMENTO", "VIA CONSUMIDOR")))
-            If v(ide, "tpAmb") = "2" Then t.Append(Centro("EMITIDA EM AMBIENTE DE HOMOLOGAÇÃO - SEM VALOR FISCAL"))
+            If v(ide, "tpAmb") = "2" Then t.Append(Centro("EMITIDA EM AMBIENTE DE HOMOLOGAÇÃO") & Centro("SEM VALOR FISCAL"))
             t.Append(Traco() & Linha(Lados("Tributos Totais Incidentes", "R$ " & Valor(v(total, "vTotTrib"), "0.00"))) & Linha("(Lei Federal 12.741/2012)"))
             Return Binario(t.ToString() & Rodape())
         End Function
