@@ -105,7 +105,7 @@ INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro,
   Documento, TipoDocumento, LimiteCredito, DiaDoVcto, DataNasc)
   VALUES (2, 'MARIA DA SILVA', 'MARIA DA SILVA', 'RUA DAS FLORES', '10', 'CENTRO', 'SAO PAULO', 3550308, '01001000', 'SP', 11,
   '999990000', '123.456.789-09', 1, 1000, 10, '1980/05/20 00:00:00.000');
-CREATE TABLE ValeTroco (NumVale INT PRIMARY KEY, Data DATETIME, Filial INT, Caixa INT, Terminal INT, Forcli INT, Valor MONEY,
+CREATE TABLE ValeTroco (NumVale BIGINT PRIMARY KEY, Data DATETIME, Filial INT, Caixa INT, Terminal INT, Forcli INT, Valor MONEY,
   Obs VARCHAR(200) COLLATE NOCASE, GeradoPor VARCHAR(50) COLLATE NOCASE, OperadorEmissao INT, GuidNotaEmissao VARCHAR(40) COLLATE NOCASE,
   GuidNotaRetorno VARCHAR(40) COLLATE NOCASE, ControleNotaRetorno INT DEFAULT 0);
 CREATE TABLE ForcliAux (Forcli INT PRIMARY KEY, TipoDescontoSocial TINYINT DEFAULT 0, MesRefVcto TINYINT DEFAULT 0,
