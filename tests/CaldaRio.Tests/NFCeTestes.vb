@@ -99,7 +99,7 @@ Public Class NFCeTestes
     <Fact>
     Public Sub SemSefazAVendaImprimeEmContingenciaEFicaPendente()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
-            Sefaz.Apontar("http://127.0.0.1:1/MG/")
+            vpSefaz.Desligar()
             Dim vpControle = Fechar(vpCaixa)
 
             Dim vpNota = Nota(vpControle)
@@ -109,14 +109,12 @@ Public Class NFCeTestes
             Assert.Equal(1, Spool(vpCaixa))
 
             ' SEFAZ back: the same signed note is sent and authorised.
-            vpSefaz.Dispose()
-            Using vpDeVolta As New Sefaz()
-                Dim vpXml = Nota(vpControle)("Xml").ToString
-                Transmitir(vpControle)
-                vpNota = Nota(vpControle)
-                Assert.Equal(3, CInt(vpNota("Status")))
-                Assert.Equal(vpXml, vpNota("Xml").ToString)
-            End Using
+            vpSefaz.Ligar()
+            Dim vpXml = vpNota("Xml").ToString
+            Transmitir(vpControle)
+            vpNota = Nota(vpControle)
+            Assert.Equal(3, CInt(vpNota("Status")))
+            Assert.Equal(vpXml, vpNota("Xml").ToString)
         End Using
     End Sub
 
@@ -230,18 +228,18 @@ Public Class NFCeTestes
     <Fact>
     Public Sub NotaAlteradaDepoisDeAssinadaERecusadaEGeradaDeNovo()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
-            Sefaz.Apontar("http://127.0.0.1:1/MG/")
+            ' Stored while SEFAZ was away, then changed before it is sent.
+            vpSefaz.Desligar()
             Dim vpControle = Fechar(vpCaixa)
-            vpSefaz.Dispose()
-            Using vpDeVolta As New Sefaz()
-                Executar("UPDATE NFE SET Xml = replace(Xml, '<vProd>24.90</vProd>', '<vProd>2.49</vProd>') WHERE Controle = @p0", vpControle)
-                Transmitir(vpControle)
-                Dim vpNota = Nota(vpControle)
-                Assert.Equal("2 297 - Rejeição: Assinatura difere do calculado", vpNota("Status") & " " & vpNota("MensagemErro"))
+            vpSefaz.Ligar()
+            Executar("UPDATE NFE SET Xml = replace(Xml, '<vProd>24.90</vProd>', '<vProd>2.49</vProd>') WHERE Controle = @p0", vpControle)
+            Transmitir(vpControle)
+            Dim vpNota = Nota(vpControle)
+            Assert.Equal("2 297 - Rejeição: Assinatura difere do calculado", vpNota("Status") & " " & vpNota("MensagemErro"))
 
-                Transmitir(vpControle)
-                Assert.Equal(3, CInt(Nota(vpControle)("Status")))
-            End Using
+            ' A rejected note is made and signed again.
+            Transmitir(vpControle)
+            Assert.Equal(3, CInt(Nota(vpControle)("Status")))
         End Using
     End Sub
 

@@ -9,11 +9,20 @@ Public Class Sefaz
     Private ReadOnly fSefaz As New Substituto("Sefaz.exe")
 
     Public Sub New()
+        Ligar()
+    End Sub
+
+    ''' <summary>Points the program's SEFAZ services at this stand-in.</summary>
+    Public Sub Ligar()
         Apontar("http://127.0.0.1:" & fSefaz.Porta & "/MG/")
     End Sub
 
-    ''' <summary>Points the program's SEFAZ services at byBase and the service's name (a closed port makes SEFAZ unreachable).</summary>
-    Public Shared Sub Apontar(ByVal byBase As String)
+    ''' <summary>SEFAZ unreachable: the services point at a closed port.</summary>
+    Public Sub Desligar()
+        Apontar("http://127.0.0.1:1/MG/")
+    End Sub
+
+    Private Sub Apontar(ByVal byBase As String)
         For Each vpServico In fServicos
             CaldaRio.My.MySettings.Default(vpServico) = byBase & vpServico.Substring(vpServico.LastIndexOf("_") + 1)
         Next
