@@ -46,8 +46,12 @@ Public Class layPagamentoItens
         txtValor.SelectAll()
     End Sub
 
-    ''' <summary>A typed amount that is not a number counts as zero.</summary>
+    ''' <summary>
+    ''' A typed amount that is not a number counts as zero; once the sale is finished (the lines are
+    ''' cleared with it) nothing is redrawn.
+    ''' </summary>
     Private Sub txtValor_Validated(sender As Object, e As EventArgs) Handles txtValor.Validated
+        If Not PDV.glEmVenda Then Exit Sub
         SetValor(If(IsNumeric(txtValor.Text), CDec(txtValor.Text), 0), True, "")
         Pagamento.MostraDados(False)
     End Sub

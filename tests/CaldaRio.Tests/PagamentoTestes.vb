@@ -49,14 +49,21 @@ Public Class PagamentoTestes
             Pagar(vpPagamento, 20, 20)
             Assert.Equal(6.61D, vpPagamento.pbTrocoFalta)
 
-            vpPagamento.ProcessaEvento(Keys.F4)
+            ' The next sale pauses the background workers the login starts; they stay paused after.
+            CaldaRio.Threads.IniciarThreads()
+            Try
+                vpPagamento.ProcessaEvento(Keys.F4)
+            Finally
+                CaldaRio.Threads.PausarThreads()
+            End Try
 
             Dim vpPgto = Ler("SELECT CondicaoPgto, Valor, Troco FROM MovimentoCondicaoPgto ORDER BY CondicaoPgto")
             Assert.Equal(2, vpPgto.RecordCount)
             Assert.Equal({1, 20D, 6.61D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
             vpPgto.MoveNext()
             Assert.Equal({2, 20D, 0D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
-            Assert.Equal(20D, CDec(Ler("SELECT SUM(Valor) AS Total FROM MovimentoParcelas")("Total")))
+            ' GravarParcelas: the card's instalment, then the cash of a condition with TipoContas.
+            Assert.Equal(40D, CDec(Ler("SELECT SUM(Valor) AS Total FROM MovimentoParcelas")("Total")))
             Assert.Equal(3, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
             Assert.False(vpTela.pnPagamento.Visible)
             Assert.False(CaldaRio.PDV.glEmVenda)
