@@ -186,13 +186,16 @@ Public Class NFCeTestes
             Assert.True(vpFiscal.ecf_Numerario(2, "150,00", "RECOLHIMENTO", "", False))
             vpFiscal.ecf_ImprimirComprovantePresente(vpControle)
             Assert.Equal(6, Spool(vpCaixa))
+        End Using
+    End Sub
 
+    <Fact>
+    Public Sub ValeTrocoDaRetaguarda()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
             ' The change voucher the settlement screen has just written on the back office.
-            Using vpRetaguarda As New Retaguarda()
-                Dim vpGuid = Guid.NewGuid.ToString
-                Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO ValeTroco (NumVale, Data, Valor, GuidNotaEmissao) VALUES (100146200031455, '2026/12/15 00:00:00.000', 12.5, '" & vpGuid & "')", "GERAL", Guid.NewGuid, False, True))
-                Assert.Equal("VALE TROCO Nº 100146200031455" & vbLf & "Valor: R$ 12,50" & vbLf & "Emitido em 15/12/2026" & vbLf & "Válido para compras nesta loja." & vbLf, vpFiscal.ecf_MontarValeTroco(vpGuid))
-            End Using
+            Dim vpGuid = Guid.NewGuid.ToString
+            Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO ValeTroco (NumVale, Data, Valor, GuidNotaEmissao) VALUES (100146200031455, '2026/12/15 00:00:00.000', 12.5, '" & vpGuid & "')", "GERAL", Guid.NewGuid, False, True))
+            Assert.Equal("VALE TROCO Nº 100146200031455" & vbLf & "Valor: R$ 12,50" & vbLf & "Emitido em 15/12/2026" & vbLf & "Válido para compras nesta loja." & vbLf, CaldaRio.Basico.glFiscal.ecf_MontarValeTroco(vpGuid))
         End Using
     End Sub
 
