@@ -46,9 +46,9 @@ Public Class Fiscal
                 vpNFCe.GravaImpressao(byControle, PDV.glCommander.ValNull(vpVia, ""), "TEF")
             Next
         Else
-            For Each vpSlip As DataRow In NFCeGera.Ler(dbCupomLite, "SELECT Conteudo FROM Impressao WHERE ControleNota = @p0 AND ConteudoTipo NOT LIKE 'CUPOM%' ORDER BY Sequencia", byControle).Rows
+            For Each vpComprovante As DataRow In NFCeGera.Ler(dbCupomLite, "SELECT Conteudo FROM Impressao WHERE ControleNota = @p0 AND ConteudoTipo NOT LIKE 'CUPOM%' ORDER BY Sequencia", byControle).Rows
                 Dim vpPDF As New CentralNFe.Net.NFCePDF
-                vpPDF.MontarPDF(vpSlip("Conteudo"), byVisualizar, PDV.glImpressora, PDV.gltblFilial.Item("LogoBase64"), "", "", PDV.glImprimirQRCodeLateral, False, "", "", "")
+                vpPDF.MontarPDF(vpComprovante("Conteudo"), byVisualizar, PDV.glImpressora, PDV.gltblFilial.Item("LogoBase64"), "", "", PDV.glImprimirQRCodeLateral, False, "", "", "")
                 vpPDF.Dispose()
             Next
         End If

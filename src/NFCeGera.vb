@@ -178,24 +178,24 @@ Public Class NFCeGera
         Dim vpDigito = DigitoChave(vpChave43)
         Dim vpChave = vpChave43 & vpDigito
 
-        Dim x As New Text.StringBuilder
-        x.Append("<NFe xmlns=""" & NS & """><infNFe versao=""4.00"" Id=""NFe" & vpChave & """><ide>")
-        x.Append(Tag("cUF", vpUF) & Tag("cNF", Format(vpNumero, "00000000")) & Tag("natOp", "VENDA") & Tag("mod", "65") & Tag("serie", CInt(byNota("SerieNFE"))) &
+        Dim wXml As New Text.StringBuilder
+        wXml.Append("<NFe xmlns=""" & NS & """><infNFe versao=""4.00"" Id=""NFe" & vpChave & """><ide>")
+        wXml.Append(Tag("cUF", vpUF) & Tag("cNF", Format(vpNumero, "00000000")) & Tag("natOp", "VENDA") & Tag("mod", "65") & Tag("serie", CInt(byNota("SerieNFE"))) &
                  Tag("nNF", byNota("NotaNFE")) & Tag("dhEmi", DataHora(vpEmissao)) & Tag("tpNF", "1") & Tag("idDest", "1") & Tag("cMunFG", byFilial("CodigoCidade")) &
                  Tag("tpImp", "4") & Tag("tpEmis", vpTpEmis) & Tag("cDV", vpDigito) & Tag("tpAmb", vpTpAmb) & Tag("finNFe", "1") & Tag("indFinal", "1") &
                  Tag("indPres", "1") & Tag("procEmi", "0") & Tag("verProc", "CaldaRio " & My.Application.Info.Version.ToString))
-        If vpTpEmis = 9 Then x.Append(Tag("dhCont", DataHora(CDate(byNota("dhCont")))) & Tag("xJust", byNota("xJust")))
-        x.Append("</ide><emit>" & Tag("CNPJ", vpCNPJ) & Tag("xNome", byFilial("RazaoSocial")) & Tag("xFant", byFilial("Nome")) & "<enderEmit>" &
+        If vpTpEmis = 9 Then wXml.Append(Tag("dhCont", DataHora(CDate(byNota("dhCont")))) & Tag("xJust", byNota("xJust")))
+        wXml.Append("</ide><emit>" & Tag("CNPJ", vpCNPJ) & Tag("xNome", byFilial("RazaoSocial")) & Tag("xFant", byFilial("Nome")) & "<enderEmit>" &
                  Tag("xLgr", byFilial("Endereco")) & Tag("nro", byFilial("NumeroEndereco")) & Tag("xBairro", byFilial("Bairro")) & Tag("cMun", byFilial("CodigoCidade")) &
                  Tag("xMun", byFilial("Cidade")) & Tag("UF", byFilial("UF")) & Tag("CEP", PDV.glCommander.SoNumeros(byFilial("CEP"), "")) & Tag("cPais", "1058") &
                  Tag("xPais", "BRASIL") & Tag("fone", PDV.glCommander.SoNumeros(byFilial("Fone"), "")) & "</enderEmit>" & Tag("IE", PDV.glCommander.SoNumeros(byFilial("IE"), "")) &
                  Tag("CRT", byFilial("CodigoRegimeTributario")) & "</emit>")
         Dim vpDocumento = PDV.glCommander.SoNumeros(PDV.glCommander.ValNull(vpMovimento("DocumentoECF"), ""), "")
-        If vpDocumento <> "" Then x.Append("<dest>" & Tag(If(vpDocumento.Length = 14, "CNPJ", "CPF"), vpDocumento) & Tag("indIEDest", "9") & "</dest>")
+        If vpDocumento <> "" Then wXml.Append("<dest>" & Tag(If(vpDocumento.Length = 14, "CNPJ", "CPF"), vpDocumento) & Tag("indIEDest", "9") & "</dest>")
 
         Dim vpSimples = byFilial("CodigoRegimeTributario") <> 3
-        Dim t As New Dictionary(Of String, Decimal)
-        For Each vpCampo In {"vBC", "vICMS", "vProd", "vDesc", "vPIS", "vCOFINS", "vOutro", "vTotTrib"} : t(vpCampo) = 0 : Next
+        Dim wTotais As New Dictionary(Of String, Decimal)
+        For Each vpCampo In {"vBC", "vICMS", "vProd", "vDesc", "vPIS", "vCOFINS", "vOutro", "vTotTrib"} : wTotais(vpCampo) = 0 : Next
         For Each vpItem As DataRow In vpItens.Rows
             Dim vpQuantidade As Decimal = vpItem("Quantidade")
             Dim vpProd = Math.Round(CDec(vpItem("TotalItem")) + CDec(vpItem("ValorDesconto")), 2)
@@ -203,58 +203,58 @@ Public Class NFCeGera
             Dim vpOutro = Math.Round(CDec(vpItem("ValorAcrescimoRateio")), 2)
             Dim vpLiquido = vpProd - vpDesc + vpOutro
             Dim vpBarra = If(Len(vpItem("BarraItem").ToString) >= 8, vpItem("BarraItem").ToString, "SEM GTIN")
-            x.Append("<det nItem=""" & vpItem("Item") & """><prod>" & Tag("cProd", vpItem("Produto")) & Tag("cEAN", vpBarra) & Tag("xProd", vpItem("Descricao")) &
+            wXml.Append("<det nItem=""" & vpItem("Item") & """><prod>" & Tag("cProd", vpItem("Produto")) & Tag("cEAN", vpBarra) & Tag("xProd", vpItem("Descricao")) &
                      Tag("NCM", vpItem("NCM")) & Tag("CFOP", If(vpItem("NaturezaItem").ToString = "", "5102", vpItem("NaturezaItem"))) & Tag("uCom", vpItem("UN")) &
                      Tag("qCom", Numero(vpQuantidade, "0.0000")) & Tag("vUnCom", Numero(vpProd / vpQuantidade, "0.00########")) & Tag("vProd", Numero(vpProd)) &
                      Tag("cEANTrib", vpBarra) & Tag("uTrib", vpItem("UN")) & Tag("qTrib", Numero(vpQuantidade, "0.0000")) & Tag("vUnTrib", Numero(vpProd / vpQuantidade, "0.00########")))
-            If vpDesc > 0 Then x.Append(Tag("vDesc", Numero(vpDesc)))
-            If vpOutro > 0 Then x.Append(Tag("vOutro", Numero(vpOutro)))
+            If vpDesc > 0 Then wXml.Append(Tag("vDesc", Numero(vpDesc)))
+            If vpOutro > 0 Then wXml.Append(Tag("vOutro", Numero(vpOutro)))
             Dim vpTributos = Math.Round(vpLiquido * CDec(PDV.glCommander.ValNull(vpItem("PercTributos"), "**")) / 100, 2)
-            x.Append(Tag("indTot", "1") & "</prod><imposto>" & Tag("vTotTrib", Numero(vpTributos)) & "<ICMS>")
+            wXml.Append(Tag("indTot", "1") & "</prod><imposto>" & Tag("vTotTrib", Numero(vpTributos)) & "<ICMS>")
             Dim vpOrigem = PDV.glCommander.ValNull(vpItem("OrigemICMS"), "**")
             Dim vpCST As String = vpItem("TributacaoICMS").ToString
             If vpSimples Then
                 Dim vpGrupo = If(vpCST = "500", "ICMSSN500", If(vpCST = "900", "ICMSSN900", "ICMSSN102"))
-                x.Append("<" & vpGrupo & ">" & Tag("orig", vpOrigem) & Tag("CSOSN", vpCST) & "</" & vpGrupo & ">")
+                wXml.Append("<" & vpGrupo & ">" & Tag("orig", vpOrigem) & Tag("CSOSN", vpCST) & "</" & vpGrupo & ">")
             Else
                 vpCST = Format(Val(vpCST), "00")
                 If vpCST = "00" Or vpCST = "20" Then
                     Dim vpBase = If(vpCST = "20", Math.Round(vpLiquido * (1 - CDec(vpItem("AliqIcmRed")) / 100), 2), vpLiquido)
                     Dim vpICMS = Math.Round(vpBase * CDec(vpItem("AliqIcm")) / 100, 2)
-                    x.Append("<ICMS" & vpCST & ">" & Tag("orig", vpOrigem) & Tag("CST", vpCST) & Tag("modBC", "3") &
+                    wXml.Append("<ICMS" & vpCST & ">" & Tag("orig", vpOrigem) & Tag("CST", vpCST) & Tag("modBC", "3") &
                              If(vpCST = "20", Tag("pRedBC", Numero(vpItem("AliqIcmRed"), "0.00##")), "") & Tag("vBC", Numero(vpBase)) &
                              Tag("pICMS", Numero(vpItem("AliqIcm"), "0.00##")) & Tag("vICMS", Numero(vpICMS)) & "</ICMS" & vpCST & ">")
-                    t("vBC") += vpBase : t("vICMS") += vpICMS
+                    wTotais("vBC") += vpBase : wTotais("vICMS") += vpICMS
                 Else
                     Dim vpGrupo = If(vpCST = "40" Or vpCST = "41" Or vpCST = "50", "ICMS40", If(vpCST = "60", "ICMS60", "ICMS90"))
-                    x.Append("<" & vpGrupo & ">" & Tag("orig", vpOrigem) & Tag("CST", vpCST) & "</" & vpGrupo & ">")
+                    wXml.Append("<" & vpGrupo & ">" & Tag("orig", vpOrigem) & Tag("CST", vpCST) & "</" & vpGrupo & ">")
                 End If
             End If
-            x.Append("</ICMS>")
-            t("vPIS") += PisCofins(x, "PIS", vpItem("ClassificacaoPIS"), vpItem("ProdutoPIS"), vpLiquido)
-            t("vCOFINS") += PisCofins(x, "COFINS", vpItem("ClassificacaoCOFINS"), vpItem("ProdutoCOFINS"), vpLiquido)
-            x.Append("</imposto></det>")
-            t("vProd") += vpProd : t("vDesc") += vpDesc : t("vOutro") += vpOutro : t("vTotTrib") += vpTributos
+            wXml.Append("</ICMS>")
+            wTotais("vPIS") += PisCofins(wXml, "PIS", vpItem("ClassificacaoPIS"), vpItem("ProdutoPIS"), vpLiquido)
+            wTotais("vCOFINS") += PisCofins(wXml, "COFINS", vpItem("ClassificacaoCOFINS"), vpItem("ProdutoCOFINS"), vpLiquido)
+            wXml.Append("</imposto></det>")
+            wTotais("vProd") += vpProd : wTotais("vDesc") += vpDesc : wTotais("vOutro") += vpOutro : wTotais("vTotTrib") += vpTributos
         Next
-        Dim vpTotal = t("vProd") - t("vDesc") + t("vOutro")
-        x.Append("<total><ICMSTot>" & Tag("vBC", Numero(t("vBC"))) & Tag("vICMS", Numero(t("vICMS"))))
-        For Each vpCampo In {"vICMSDeson", "vFCP", "vBCST", "vST", "vFCPST", "vFCPSTRet"} : x.Append(Tag(vpCampo, "0.00")) : Next
-        x.Append(Tag("vProd", Numero(t("vProd"))) & Tag("vFrete", "0.00") & Tag("vSeg", "0.00") & Tag("vDesc", Numero(t("vDesc"))) & Tag("vII", "0.00") &
-                 Tag("vIPI", "0.00") & Tag("vIPIDevol", "0.00") & Tag("vPIS", Numero(t("vPIS"))) & Tag("vCOFINS", Numero(t("vCOFINS"))) & Tag("vOutro", Numero(t("vOutro"))) &
-                 Tag("vNF", Numero(vpTotal)) & Tag("vTotTrib", Numero(t("vTotTrib"))) & "</ICMSTot></total><transp><modFrete>9</modFrete></transp><pag>")
+        Dim vpTotal = wTotais("vProd") - wTotais("vDesc") + wTotais("vOutro")
+        wXml.Append("<total><ICMSTot>" & Tag("vBC", Numero(wTotais("vBC"))) & Tag("vICMS", Numero(wTotais("vICMS"))))
+        For Each vpCampo In {"vICMSDeson", "vFCP", "vBCST", "vST", "vFCPST", "vFCPSTRet"} : wXml.Append(Tag(vpCampo, "0.00")) : Next
+        wXml.Append(Tag("vProd", Numero(wTotais("vProd"))) & Tag("vFrete", "0.00") & Tag("vSeg", "0.00") & Tag("vDesc", Numero(wTotais("vDesc"))) & Tag("vII", "0.00") &
+                 Tag("vIPI", "0.00") & Tag("vIPIDevol", "0.00") & Tag("vPIS", Numero(wTotais("vPIS"))) & Tag("vCOFINS", Numero(wTotais("vCOFINS"))) & Tag("vOutro", Numero(wTotais("vOutro"))) &
+                 Tag("vNF", Numero(vpTotal)) & Tag("vTotTrib", Numero(wTotais("vTotTrib"))) & "</ICMSTot></total><transp><modFrete>9</modFrete></transp><pag>")
         Dim vpTroco As Decimal = 0
         For Each vpPagamento As DataRow In vpPagamentos.Rows
             Dim vpForma = Format(CInt(PDV.glCommander.ValNull(vpPagamento("IndiceNFe"), 99)), "00")
-            x.Append("<detPag>" & Tag("tPag", vpForma) & Tag("vPag", Numero(vpPagamento("Valor"))))
-            If vpForma = "03" Or vpForma = "04" Or vpForma = "17" Then x.Append("<card><tpIntegra>2</tpIntegra></card>")
-            x.Append("</detPag>")
+            wXml.Append("<detPag>" & Tag("tPag", vpForma) & Tag("vPag", Numero(vpPagamento("Valor"))))
+            If vpForma = "03" Or vpForma = "04" Or vpForma = "17" Then wXml.Append("<card><tpIntegra>2</tpIntegra></card>")
+            wXml.Append("</detPag>")
             vpTroco += CDec(PDV.glCommander.ValNull(vpPagamento("Troco"), "**"))
         Next
-        If vpTroco > 0 Then x.Append(Tag("vTroco", Numero(vpTroco)))
-        x.Append("</pag></infNFe></NFe>")
+        If vpTroco > 0 Then wXml.Append(Tag("vTroco", Numero(vpTroco)))
+        wXml.Append("</pag></infNFe></NFe>")
 
         Dim vpDoc As New XmlDocument With {.PreserveWhitespace = True}
-        vpDoc.LoadXml(x.ToString)
+        vpDoc.LoadXml(wXml.ToString)
         Dim vpDigest = Assinar(vpDoc, vpDoc.DocumentElement, "NFe" & vpChave, byCertificado)
         Dim vpQRCode = QRCode(vpChave, vpTpAmb, vpTpEmis, vpEmissao, vpTotal, vpDigest, byFilial)
         Dim vpSupl = vpDoc.CreateElement("infNFeSupl", NS)
@@ -270,20 +270,20 @@ Public Class NFCeGera
     End Function
 
     ''' <summary>The PIS or COFINS group of an item by its CST; returns the tax value.</summary>
-    Private Function PisCofins(ByVal x As Text.StringBuilder, ByVal byTributo As String, ByVal byCST As Object, ByVal byAliquota As Object, ByVal byBase As Decimal) As Decimal
+    Private Function PisCofins(ByVal byXml As Text.StringBuilder, ByVal byTributo As String, ByVal byCST As Object, ByVal byAliquota As Object, ByVal byBase As Decimal) As Decimal
         Dim vpCST = Format(CInt(PDV.glCommander.ValNull(byCST, 99)), "00")
         Dim vpValor As Decimal = 0
-        x.Append("<" & byTributo & ">")
+        byXml.Append("<" & byTributo & ">")
         If vpCST = "01" Or vpCST = "02" Then
             Dim vpAliquota = CDec(PDV.glCommander.ValNull(byAliquota, "**"))
             vpValor = Math.Round(byBase * vpAliquota / 100, 2)
-            x.Append("<" & byTributo & "Aliq>" & Tag("CST", vpCST) & Tag("vBC", Numero(byBase)) & Tag("p" & byTributo, Numero(vpAliquota, "0.00##")) & Tag("v" & byTributo, Numero(vpValor)) & "</" & byTributo & "Aliq>")
+            byXml.Append("<" & byTributo & "Aliq>" & Tag("CST", vpCST) & Tag("vBC", Numero(byBase)) & Tag("p" & byTributo, Numero(vpAliquota, "0.00##")) & Tag("v" & byTributo, Numero(vpValor)) & "</" & byTributo & "Aliq>")
         ElseIf vpCST >= "04" And vpCST <= "09" Then
-            x.Append("<" & byTributo & "NT>" & Tag("CST", vpCST) & "</" & byTributo & "NT>")
+            byXml.Append("<" & byTributo & "NT>" & Tag("CST", vpCST) & "</" & byTributo & "NT>")
         Else
-            x.Append("<" & byTributo & "Outr>" & Tag("CST", vpCST) & Tag("vBC", "0.00") & Tag("p" & byTributo, "0.00") & Tag("v" & byTributo, "0.00") & "</" & byTributo & "Outr>")
+            byXml.Append("<" & byTributo & "Outr>" & Tag("CST", vpCST) & Tag("vBC", "0.00") & Tag("p" & byTributo, "0.00") & Tag("v" & byTributo, "0.00") & "</" & byTributo & "Outr>")
         End If
-        x.Append("</" & byTributo & ">")
+        byXml.Append("</" & byTributo & ">")
         Return vpValor
     End Function
 
