@@ -98,11 +98,11 @@ Namespace CentralNFe.Net
         End Function
 
         ''' <summary>
-        ''' One block of text for a slip: each line cut to the width (half with expandido), centred
-        ''' when asked, with a line break at the end when quebraLinha.
+        ''' One block of text for a slip: each line cut to the width (64 columns condensed, 24 expanded),
+        ''' centred when asked, with a line break at the end when quebraLinha.
         ''' </summary>
-        Public Function MontaLinha(texto As String, expandido As Boolean, negrito As Boolean, quebraLinha As Boolean, centralizado As Boolean) As String
-            Dim largura = If(expandido, Colunas \ 2, Colunas)
+        Public Function MontaLinha(texto As String, condensado As Boolean, expandido As Boolean, quebraLinha As Boolean, centralizado As Boolean) As String
+            Dim largura = If(condensado, 64, If(expandido, Colunas \ 2, Colunas))
             Dim linhas = (If(texto, "")).Replace(vbCrLf, vbLf).Split(CChar(vbLf)).Select(Function(l) If(centralizado, Centro(Left(l, largura), largura).TrimEnd(CChar(vbLf)), Left(l, largura)))
             Return String.Join(vbLf, linhas) & If(quebraLinha, vbLf, "")
         End Function
@@ -110,7 +110,7 @@ Namespace CentralNFe.Net
         ''' <summary>A free slip: header and footer of the branch when cabecalhoRodape, the title centred, the text and the barcode number.</summary>
         Public Function ImprimirTextoBinario(texto As String, titulo As String, barra As String, cabecalhoRodape As Boolean) As String
             Dim t As New Text.StringBuilder(If(cabecalhoRodape, Cabecalho(), ""))
-            If Not String.IsNullOrEmpty(titulo) Then t.Append(MontaLinha(titulo, False, True, True, True))
+            If Not String.IsNullOrEmpty(titulo) Then t.Append(MontaLinha(titulo, False, False, True, True))
             If Not String.IsNullOrEmpty(texto) Then t.Append(texto.TrimEnd(CChar(vbLf), CChar(vbCr)) & vbLf)
             If Not String.IsNullOrEmpty(barra) Then t.Append(Centro("*" & barra & "*"))
             Return Binario(t.ToString() & If(cabecalhoRodape, Rodape(), ""))
