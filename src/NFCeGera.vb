@@ -219,10 +219,12 @@ Public Class NFCeGera
             Else
                 vpCST = Format(Val(vpCST), "00")
                 If vpCST = "00" Or vpCST = "20" Then
-                    Dim vpBase = If(vpCST = "20", Math.Round(vpLiquido * (1 - CDec(vpItem("AliqIcmRed")) / 100), 2), vpLiquido)
+                    ' AliqIcm is the full rate, AliqIcmRed the rate after the reduction of the base (CST 20).
+                    Dim vpReducao = If(vpCST = "20" And CDec(vpItem("AliqIcm")) > 0, Math.Round(100 - CDec(vpItem("AliqIcmRed")) * 100 / CDec(vpItem("AliqIcm")), 4), 0D)
+                    Dim vpBase = Math.Round(vpLiquido * (1 - vpReducao / 100), 2)
                     Dim vpICMS = Math.Round(vpBase * CDec(vpItem("AliqIcm")) / 100, 2)
                     wXml.Append("<ICMS" & vpCST & ">" & Tag("orig", vpOrigem) & Tag("CST", vpCST) & Tag("modBC", "3") &
-                             If(vpCST = "20", Tag("pRedBC", Numero(vpItem("AliqIcmRed"), "0.00##")), "") & Tag("vBC", Numero(vpBase)) &
+                             If(vpCST = "20", Tag("pRedBC", Numero(vpReducao, "0.00##")), "") & Tag("vBC", Numero(vpBase)) &
                              Tag("pICMS", Numero(vpItem("AliqIcm"), "0.00##")) & Tag("vICMS", Numero(vpICMS)) & "</ICMS" & vpCST & ">")
                     wTotais("vBC") += vpBase : wTotais("vICMS") += vpICMS
                 Else

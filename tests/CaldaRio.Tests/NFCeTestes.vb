@@ -221,6 +221,28 @@ Public Class NFCeTestes
     End Sub
 
     <Fact>
+    Public Sub XmlDoRegimeNormalComICMS()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            Using vpCmd As New SQLiteCommand("UPDATE Filial SET CodigoRegimeTributario = 3", dbGeralLite.NetConnection)
+                vpCmd.ExecuteNonQuery()
+            End Using
+            CaldaRio.PDV.gltblFilial.Requery()
+            Dim vpControle = Vender(vpCaixa, 1, 33.39D, 0D, "7891000100103", "7891000200209")
+            ' The first item as a rate with a reduced base would leave it: 18% in full, 12% in effect.
+            Executar("UPDATE MovimentoItem SET TributacaoICMS = '20', AliqIcmRed = 12 WHERE ItemControle = @p0 AND Item = 1", vpControle)
+            Assert.True(New CaldaRio.NFCe().FecharCupom(vpControle, False))
+
+            Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+            Dim vpXml = Xml(vpControle)
+            Assert.Equal("3", Valor(vpXml, "//n:emit/n:CRT"))
+            Assert.Equal("33.3333 16.60 18.00 2.99", Valor(vpXml, "//n:ICMS20/n:pRedBC") & " " & Valor(vpXml, "//n:ICMS20/n:vBC") & " " & Valor(vpXml, "//n:ICMS20/n:pICMS") & " " & Valor(vpXml, "//n:ICMS20/n:vICMS"))
+            ' The seed's rate 1 on the second: CST 00 at 18% of its value.
+            Assert.Equal("00 8.49 1.53", Valor(vpXml, "//n:ICMS00/n:CST") & " " & Valor(vpXml, "//n:ICMS00/n:vBC") & " " & Valor(vpXml, "//n:ICMS00/n:vICMS"))
+            Assert.Equal("25.09 4.52", Valor(vpXml, "//n:ICMSTot/n:vBC") & " " & Valor(vpXml, "//n:ICMSTot/n:vICMS"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DigitoDaChaveModulo11()
         Assert.Equal(0, CaldaRio.NFCeGera.DigitoChave("3526121122233300018165001000000001112345678"))
         Assert.Equal(8, CaldaRio.NFCeGera.DigitoChave("3526121122233300018165001000000002112345678"))
