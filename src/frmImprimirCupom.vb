@@ -21,6 +21,7 @@ Public Class frmImprimirCupom
         grd.DataSource = NFCeGera.Ler(dbCupomLite, vpSql, glCodigoTerminal)
         grd.Columns("Controle").Visible = False
         grd.Columns("Valor").DefaultCellStyle.Format = "#,##0.00"
+        grd.Columns("Valor").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         grd.Columns("Serie").HeaderText = "Série"
         grd.Columns("Situacao").HeaderText = "Situação"
         lblTitulo.Text = If(pbSomenteComDocumento, "NFC-e com CPF/CNPJ do consumidor", "NFC-e deste caixa") & " - Enter imprime a selecionada"
