@@ -186,13 +186,16 @@ Public Class NFCeTestes
             Assert.True(vpFiscal.ecf_Numerario(2, "150,00", "RECOLHIMENTO", "", False))
             vpFiscal.ecf_ImprimirComprovantePresente(vpControle)
             Assert.Equal(6, Spool(vpCaixa))
+        End Using
+    End Sub
 
+    <Fact>
+    Public Sub ValeTrocoDaRetaguarda()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
             ' The change voucher the settlement screen has just written on the back office.
-            Using vpRetaguarda As New Retaguarda()
-                Dim vpGuid = Guid.NewGuid.ToString
-                Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO ValeTroco (NumVale, Data, Valor, GuidNotaEmissao) VALUES (100146200031455, '2026/12/15 00:00:00.000', 12.5, '" & vpGuid & "')", "GERAL", Guid.NewGuid, False, True))
-                Assert.Equal("VALE TROCO Nº 100146200031455" & vbLf & "Valor: R$ 12,50" & vbLf & "Emitido em 15/12/2026" & vbLf & "Válido para compras nesta loja." & vbLf, vpFiscal.ecf_MontarValeTroco(vpGuid))
-            End Using
+            Dim vpGuid = Guid.NewGuid.ToString
+            Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO ValeTroco (NumVale, Data, Valor, GuidNotaEmissao) VALUES (100146200031455, '2026/12/15 00:00:00.000', 12.5, '" & vpGuid & "')", "GERAL", Guid.NewGuid, False, True))
+            Assert.Equal("VALE TROCO Nº 100146200031455" & vbLf & "Valor: R$ 12,50" & vbLf & "Emitido em 15/12/2026" & vbLf & "Válido para compras nesta loja." & vbLf, CaldaRio.Basico.glFiscal.ecf_MontarValeTroco(vpGuid))
         End Using
     End Sub
 
@@ -214,6 +217,28 @@ Public Class NFCeTestes
             Assert.Equal("0.14 0.06 0.06 | 0.65 0.25 0.25", Valor(vpXml, "//n:PISAliq/n:vPIS") & " | " & Valor(vpXml, "//n:COFINSAliq/n:vCOFINS"))
             Assert.Equal("0.26 1.15 3.48", Valor(vpXml, "//n:ICMSTot/n:vPIS") & " " & Valor(vpXml, "//n:ICMSTot/n:vCOFINS") & " " & Valor(vpXml, "//n:ICMSTot/n:vTotTrib"))
             Assert.Equal("01 30.00", Valor(vpXml, "//n:detPag/n:tPag") & " " & Valor(vpXml, "//n:detPag/n:vPag"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlDoRegimeNormalComICMS()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            Using vpCmd As New SQLiteCommand("UPDATE Filial SET CodigoRegimeTributario = 3", dbGeralLite.NetConnection)
+                vpCmd.ExecuteNonQuery()
+            End Using
+            CaldaRio.PDV.gltblFilial.Requery()
+            Dim vpControle = Vender(vpCaixa, 1, 33.39D, 0D, "7891000100103", "7891000200209")
+            ' The first item as a rate with a reduced base would leave it: 18% in full, 12% in effect.
+            Executar("UPDATE MovimentoItem SET TributacaoICMS = '20', AliqIcmRed = 12 WHERE ItemControle = @p0 AND Item = 1", vpControle)
+            Assert.True(New CaldaRio.NFCe().FecharCupom(vpControle, False))
+
+            Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+            Dim vpXml = Xml(vpControle)
+            Assert.Equal("3", Valor(vpXml, "//n:emit/n:CRT"))
+            Assert.Equal("33.3333 16.60 18.00 2.99", Valor(vpXml, "//n:ICMS20/n:pRedBC") & " " & Valor(vpXml, "//n:ICMS20/n:vBC") & " " & Valor(vpXml, "//n:ICMS20/n:pICMS") & " " & Valor(vpXml, "//n:ICMS20/n:vICMS"))
+            ' The seed's rate 1 on the second: CST 00 at 18% of its value.
+            Assert.Equal("00 8.49 1.53", Valor(vpXml, "//n:ICMS00/n:CST") & " " & Valor(vpXml, "//n:ICMS00/n:vBC") & " " & Valor(vpXml, "//n:ICMS00/n:vICMS"))
+            Assert.Equal("25.09 4.52", Valor(vpXml, "//n:ICMSTot/n:vBC") & " " & Valor(vpXml, "//n:ICMSTot/n:vICMS"))
         End Using
     End Sub
 
