@@ -203,9 +203,9 @@ Public Class LayPagamento
 
     ''' <summary>
     ''' Ends the sale with the amounts typed: refused while they fall short of the total; then the
-    ''' sale's MovimentoCondicaoPgto rows, the change, the instalments and the note (byGerarNFCe
-    ''' False finishes it later, model 55 is the back office's NF-e). After it the screen is ready
-    ''' for the next sale.
+    ''' sale's MovimentoCondicaoPgto rows, their card and PIX transactions (TEF), the change, the
+    ''' instalments and the note (byGerarNFCe False finishes it later, model 55 is the back office's
+    ''' NF-e). After it the screen is ready for the next sale.
     ''' </summary>
     Public Sub Finalizar(ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String)
         Dim vpControle As String = glTblMovimento("Controle").ToString
@@ -246,6 +246,14 @@ Public Class LayPagamento
             End If
         Next
         CondicaoPgtoRemoveAcrescimo(pnPagamento)
+
+        ' Card and PIX lines go through the TEF engine of the terminal; a refusal leaves the sale
+        ' open here.
+        If glTblPDVTerminal("TEFDedicado") >= 2 Then
+            If Not TEFNovo.TEFNovoEfetuarOperacao(vpControle) Then Exit Sub
+        ElseIf New frmTEF(frmTEF.TEFAcao.EfetuarOperacao, "", "", False).ShowDialog() <> DialogResult.OK Then
+            Exit Sub
+        End If
 
         RatearTroco(vpControle)
         GravarParcelas()

@@ -11,6 +11,8 @@ Partial Public Class frmFrenteDeCaixaNova
         Dim Rst As New RecordsetSQLite
 
         CarregaConfiguracoes()
+        ' Finishes or undoes what a crash left pending on the terminal's TEF.
+        TEF.TEFVerificarOperacao()
 
         If glFiscal.CertificadoVencido(True, False) Then
         End If

@@ -160,7 +160,8 @@ Partial Public Class frmFrenteDeCaixaNova
 
             Case Keys.Oem1
                 ' Ç: the customer document; O below is the document on the note only.
-                Dim frmDoc As New frmDocumento("", True)
+                ' With TEFDedicadoSolicitarCPF the customer types it on the pinpad of the TEF library.
+                Dim frmDoc As New frmDocumento(If(glTEFDedicadoSolicitarCPF > 0 And glTblPDVTerminal("TEFDedicado") >= 2, PDV.ObtemDadoPinpad(""), ""), True)
                 frmDoc.ShowDialog()
                 MostraDados()
 
@@ -169,7 +170,14 @@ Partial Public Class frmFrenteDeCaixaNova
                 frmExtratoCliente.ShowDialog()
 
             Case Keys.F
-                frmTEFTransacaoGerencial.ShowDialog()
+                ' The menu of the TEF engine in use.
+                If glTblPDVTerminal("TEFDedicado") >= 2 Then
+                    TEFNovo.TEFNovoMenu()
+                ElseIf glTblPDVTerminal("TEFDedicado") = 1 Then
+                    frmTEFTransacaoGerencial.ShowDialog()
+                ElseIf glTblPDVTerminal("TEFDiscado") = 1 Or glTblPDVTerminal("TEFBanrisul") = 1 Or glTblPDVTerminal("TEFSicredi") = 1 Then
+                    frmTEFDiscado.ShowDialog()
+                End If
 
             Case Keys.G
                 pbGelado = True
@@ -297,7 +305,7 @@ Partial Public Class frmFrenteDeCaixaNova
     End Sub
 
     ''' <summary>
-    ''' F10: cancels the open sale and starts a fresh one.
+    ''' F10: cancels the open sale, and its TEF transactions (TEFNovoCancelar), and starts a fresh one.
     ''' </summary>
     Private Sub CancelarCupom()
         Dim vpNFCe As New NFCe
@@ -311,6 +319,7 @@ Partial Public Class frmFrenteDeCaixaNova
         If Not Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", glTblMovimento("Controle").ToString, "", 0, 0, False, "", lMotivo) Then Exit Sub
 
         If vpNFCe.CancelarCupom(glTblPDVTerminal("Filial")) Then
+            TEFNovo.TEFNovoCancelar(glTblMovimento("Controle").ToString)
             LimpaCampos()
             IniciarVenda()
         End If
