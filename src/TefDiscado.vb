@@ -23,6 +23,17 @@ Module TefDiscado
     Private Const lResBKP As String = "C:\CompumateTEF\"
 
     ''' <summary>
+    ''' The name of that file when it exists, as VB's Dir gives it on Windows: the part after the
+    ''' last backslash. Under Mono these Windows paths are names in the working folder and Dir
+    ''' gives the whole path back, so every "UCase(Dir(...)) = UCase("IntPos...")" test here
+    ''' would fail.
+    ''' </summary>
+    Private Function Dir(ByVal byArquivo As String) As String
+        If Not IO.File.Exists(byArquivo) Then Return ""
+        Return Mid(byArquivo, InStrRev(byArquivo, "\") + 1)
+    End Function
+
+    ''' <summary>
     ''' Picks the folder pair from TEF.glTEFDiscadoRealizado: 1 or 4 use C:\TEF_DISC and 2 uses
     ''' C:\TEF_DIAL. Any other value leaves both folders as they were and still returns True. Only
     ''' the Req folder is checked for existence.

@@ -8,7 +8,7 @@ Imports CaldaRio.SQLiteFunctions
 Public Class PagamentoTestes
 
     ' The sale screen shown, as after the login, with the items typed one by one.
-    Private Function Vender(ParamArray byBarras() As String) As CaldaRio.frmFrenteDeCaixaNova
+    Friend Shared Function Vender(ParamArray byBarras() As String) As CaldaRio.frmFrenteDeCaixaNova
         Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
         vpTela.Show()
         Do While vpTela.TimerLoad.Enabled
@@ -22,20 +22,20 @@ Public Class PagamentoTestes
     End Function
 
     ' F4 on the sale screen; the lines are D (cash), C (card), P (PIX), Q (cheque).
-    Private Function Pagamento(byTela As CaldaRio.frmFrenteDeCaixaNova) As CaldaRio.LayPagamento
+    Friend Shared Function Pagamento(byTela As CaldaRio.frmFrenteDeCaixaNova) As CaldaRio.LayPagamento
         byTela.ProcessaEvento(Keys.F4)
         Application.DoEvents()
         Return byTela.pnPagamento.Controls(0)
     End Function
 
-    Private Sub Pagar(byPagamento As CaldaRio.LayPagamento, ParamArray byValores() As Decimal)
+    Friend Shared Sub Pagar(byPagamento As CaldaRio.LayPagamento, ParamArray byValores() As Decimal)
         For i = 0 To byValores.Length - 1
             CType(byPagamento.pnPagamento.Controls(i), CaldaRio.layPagamentoItens).SetValor(byValores(i), True, "")
         Next
         byPagamento.MostraDados(False)
     End Sub
 
-    Private Function Ler(bySql As String) As RecordsetSQLite
+    Friend Shared Function Ler(bySql As String) As RecordsetSQLite
         Dim vpRs As New RecordsetSQLite
         vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
         Return vpRs

@@ -1,0 +1,167 @@
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' Card and PIX payments through TEF from the payment screen: the TEF library (TEFDedicado 2), the
+''' file-exchange manager (TEFDiscado) and what a crash leaves pending. The receipts print through
+''' Fiscal, which the NFC-e issue writes: until then the sale stops at that call.
+''' </summary>
+Public Class TEFTestes
+
+    ' The terminal's TEF engine, set on the local bases after the carga, then the sale screen
+    ' with one item of R$ 24,90.
+    Friend Shared Function Venda(byColuna As String, byValor As Integer) As CaldaRio.frmFrenteDeCaixaNova
+        dbGeralLite.Execute("UPDATE PDVTerminal SET " & byColuna & " = " & byValor)
+        CaldaRio.PDV.CarregaConfiguracaoTerminal()
+        Return PagamentoTestes.Vender("7891000100103")
+    End Function
+
+    ' Finishes the sale later (NFC-e not generated) with the amounts per line (D, C, P, Q); the
+    ' receipts' printing may stop it, and a sale that ends stops at the next one's PausarThreads,
+    ' since the fixture starts no background workers.
+    Private Shared Function Finalizar(byTela As CaldaRio.frmFrenteDeCaixaNova, ParamArray byValores() As Decimal) As CaldaRio.LayPagamento
+        Dim vpPagamento = PagamentoTestes.Pagamento(byTela)
+        PagamentoTestes.Pagar(vpPagamento, byValores)
+        Try
+            vpPagamento.Finalizar(False, "65")
+        Catch ex As NotImplementedException When ex.Message.StartsWith("Impressão")
+        Catch ex As NullReferenceException When ex.StackTrace.Contains("PausarThreads")
+        End Try
+        Return vpPagamento
+    End Function
+
+    Private Shared Function Via(byBase64 As String) As String
+        Return Text.Encoding.GetEncoding("IBM860").GetString(Convert.FromBase64String(byBase64))
+    End Function
+
+    <Fact>
+    Public Sub BibliotecaTEFAprovaOCartaoEGravaATransacaoDaLinha()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 2)
+            Finalizar(vpTela, 0, 24.9D)
+
+            Dim vpTEF = PagamentoTestes.Ler("SELECT TEFTransacao.* FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem WHERE MovimentoCondicaoPgto.CondicaoPgto = 2")
+            Assert.Equal(1, vpTEF.RecordCount)
+            Assert.Equal(24.9D, CDec(vpTEF("Valor")))
+            Assert.True(CDbl(vpTEF("NSU")) > 0)
+            Assert.Contains("VIA CLIENTE", Via(vpTEF("PrimeiraVia")))
+            Assert.Contains("CREDITO - CARTAO CREDITO", Via(vpTEF("PrimeiraVia")))
+            Assert.Contains("VALOR: R$ 24,90", Via(vpTEF("SegundaVia")))
+            Assert.Single(CaldaRio.TEFNovo.glTEFNovo.Confirmadas.Where(Function(vpT) vpT.pbNSU = vpTEF("NSU").ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CartaoRecusadoDeixaAVendaAbertaNoPagamento()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 2)
+            Finalizar(vpTela, 14.91D, 9.99D)
+
+            Assert.Contains("TEF", vpMensagens.Titulos)
+            Assert.Equal(0, PagamentoTestes.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
+            Assert.Equal(0, CInt(PagamentoTestes.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.True(vpTela.pnPagamento.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>A PIX condition with a bank certificate goes to the TEF library on a SiTef terminal too.</summary>
+    <Fact>
+    Public Sub PixComCertificadoVaiPelaBibliotecaTEF()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 1)
+            dbGeralLite.Execute("UPDATE CondicoesPgto SET PixCertificadoBase64 = 'Q0VSVA==', PixChavePix = 'loja@exemplo.com' WHERE Codigo = 3")
+            Finalizar(vpTela, 0, 0, 24.9D)
+
+            Dim vpTEF = PagamentoTestes.Ler("SELECT NomeModalidade, Valor, PrimeiraVia FROM TEFTransacao")
+            Assert.Equal("PIX", vpTEF("NomeModalidade"))
+            Assert.Equal(24.9D, CDec(vpTEF("Valor")))
+            Assert.Contains("PIX - PIX", Via(vpTEF("PrimeiraVia")))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' The stand-in file-exchange manager (stubs/GerenciadorTEF) started in the test's working folder
+''' on C:\TEF_DIAL; Pedidos holds the requests it logged ("CRT 1234 valor 2490").
+''' </summary>
+Public Class GerenciadorTEF
+    Implements IDisposable
+
+    Public ReadOnly Pedidos As New Concurrent.ConcurrentQueue(Of String)
+    Private ReadOnly fProcesso As Process
+
+    Public Sub New()
+        Dim vpExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GerenciadorTEF.exe")
+        fProcesso = Process.Start(New ProcessStartInfo("mono", """" & vpExe & """ ""C:\TEF_DIAL""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Environment.CurrentDirectory})
+        AddHandler fProcesso.OutputDataReceived, Sub(s, e) If e.Data Like "##:##:## *" Then Pedidos.Enqueue(e.Data.Substring(9))
+        fProcesso.BeginOutputReadLine()
+        Do Until Directory.Exists("C:\TEF_DIAL\Resp\")
+            Threading.Thread.Sleep(100)
+        Loop
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not fProcesso.HasExited Then fProcesso.Kill()
+        fProcesso.WaitForExit()
+    End Sub
+End Class
+
+''' <summary>File exchange (TEFDiscado = 1): the sale's CRT, the reply's fields and the crash recovery.</summary>
+Public Class TEFDiscadoTestes
+
+    Private Const Resposta As String = "C:\TEF_DIAL\Resp\IntPos.001"
+
+    <Fact>
+    Public Sub CartaoPelaTrocaDeArquivosEnviaCRTComOValorDaLinha()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1)
+            Dim vpPagamento = PagamentoTestes.Pagamento(vpTela)
+            PagamentoTestes.Pagar(vpPagamento, 0, 24.9D)
+            Try
+                vpPagamento.Finalizar(False, "65")
+            Catch ex As NotImplementedException When ex.Message.StartsWith("Impressão")
+            End Try
+
+            Assert.Matches("^CRT \d+ valor 2490$", vpGerenciador.Pedidos.First())
+            Assert.Equal(2, CInt(PagamentoTestes.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An approved reply (a card without receipt lines) becomes the TEFTransacao row of the
+    ''' payment line, and the transaction is confirmed with CNF of the same control.
+    ''' </summary>
+    <Fact>
+    Public Sub RespostaAprovadaViraATransacaoDaLinhaEConfirmaComCNF()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF()
+            File.WriteAllLines(Resposta, {"000-000 = CRT", "001-000 = 4321", "003-000 = 2550", "009-000 = 0", "010-000 = REDE", "011-000 = 11",
+                                          "012-000 = 998877", "013-000 = A1B2C3", "018-000 = 03", "022-000 = 14122026", "023-000 = 153045",
+                                          "027-000 = FIN", "028-000 = 0", "030-000 = APROVADA", "040-000 = MASTERCARD", "999-999 = 0"}, Text.Encoding.Default)
+            CaldaRio.TEF.glTEFDiscadoRealizado = 2
+
+            Assert.True(CaldaRio.TefDiscado.TefVRCRT("venda", 2, 4321, 25.5D, 1, True, "linha-1"))
+
+            Dim vpTEF = PagamentoTestes.Ler("SELECT * FROM TEFTransacao WHERE ControleOrigem = 'linha-1'")
+            Assert.Equal({998877D, 25.5D}, {CDec(vpTEF("NSU")), CDec(vpTEF("Valor"))})
+            Assert.Equal({"Cartão de Crédito Parcelado pelo Estabelecimento", "MASTERCARD", "02", "A1B2C3", "03", "REDE"},
+                         {vpTEF("NomeModalidade"), vpTEF("NomeInstituicao"), vpTEF("BandeiraNFCe"), vpTEF("NSUAutorizador"), vpTEF("NumeroParcelas"), vpTEF("CodigoAutorizadora")})
+            Assert.Equal(New Date(2026, 12, 14, 15, 30, 45), CDate(vpTEF("DataHoraTransacao")))
+            Assert.Contains("CNF 4321", vpGerenciador.Pedidos)
+            Assert.False(File.Exists(Resposta))
+        End Using
+    End Sub
+
+    ''' <summary>A reply a crash left unconfirmed is undone with NCN when the sale screen starts.</summary>
+    <Fact>
+    Public Sub TransacaoPendenteDeUmaQuedaEDesfeitaAoIniciar()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF()
+            File.WriteAllLines(Resposta, {"000-000 = CRT", "001-000 = 777", "002-000 = 12", "003-000 = 1490", "009-000 = 0", "012-000 = 5555", "999-999 = 0"}, Text.Encoding.Default)
+
+            TEFTestes.Venda("TEFDiscado", 1).Dispose()
+
+            Assert.Contains("NCN 777", vpGerenciador.Pedidos)
+            Assert.False(File.Exists(Resposta))
+            Assert.Equal(0, CaldaRio.TEF.glTEFDiscadoRealizado)
+            Assert.Equal(0, PagamentoTestes.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
+        End Using
+    End Sub
+
+End Class
