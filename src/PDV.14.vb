@@ -337,7 +337,18 @@ Module PDV
         Return True
     End Function
 
+    ''' <summary>
+    ''' The CFOP 5949 coupon of a TEF transaction taken apart from a sale (ControleOrigem 999999999
+    ''' for a title, 999999998 otherwise). A transaction of a sale's payment line has its sale's
+    ''' NFC-e already, so TEFConfirmar and TEFNovo's printing, which call this for every
+    ''' transaction, get nothing for it. Making the coupon itself is not written yet.
+    ''' </summary>
     Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
+        Using vpCmd As New SQLiteCommand("SELECT ControleOrigem FROM TEFTransacao WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Controle", byControle)
+            Dim vpOrigem As String = glCommander.ValNull(vpCmd.ExecuteScalar(), "")
+            If vpOrigem <> "999999999" And vpOrigem <> "999999998" Then Exit Sub
+        End Using
         Throw New NotImplementedException("TEF: gerar cupom da transação (GerarCupomTEFTransacao)")
     End Sub
 

@@ -336,7 +336,7 @@ Partial Public Class frmNFCeManutencao
         glFiscal.ecf_ImprimirComprovantePresente(grd.SelectedRows(0).Cells("ControleNFE").Value.ToString)
     End Sub
 
-    Private Sub GerarCupomTEFToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerarCupomTEFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerarCupomTEFToolStripMenuItem.Click
         ' Receipts cannot be created from card transactions while a sale is still open.
         If PDV.glEmVenda Then
             MsgBoxNovo("Somente é possível gerar cupom após finalizar a venda em aberto!", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
@@ -350,7 +350,7 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdGerarCupomTEFTransacao_Click(sender As Object, e As EventArgs)
+    Private Sub cmdGerarCupomTEFTransacao_Click(sender As Object, e As EventArgs) Handles cmdGerarCupomTEFTransacao.Click
         Dim pControle As String = ""
 
         Dim Sql As String = ""
@@ -385,7 +385,7 @@ Partial Public Class frmNFCeManutencao
         GerarCupomTEFTransacao(pControle)
     End Sub
 
-    Private Sub cmdTeste_Click(sender As Object, e As EventArgs)
+    Private Sub cmdTeste_Click(sender As Object, e As EventArgs) Handles cmdTeste.Click
         ' This global stays set to 1 after the test dialog closes.
         glTerminalSelfCheckout = 1
 
