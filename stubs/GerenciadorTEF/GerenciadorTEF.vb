@@ -33,7 +33,7 @@ Module GerenciadorTEF
     ''' <summary>The fields of a request, by their "NNN-NNN" key; the value starts at column 11.</summary>
     Public Function LerCampos(ByVal byArquivo As String) As Dictionary(Of String, String)
         Dim vpCampos As New Dictionary(Of String, String)
-        For Each vpLinha In File.ReadAllLines(byArquivo, Text.Encoding.Default)
+        For Each vpLinha In File.ReadAllLines(byArquivo, Text.Encoding.GetEncoding(1252))
             If vpLinha.Length >= 10 Then vpCampos(vpLinha.Substring(0, 7)) = Mid(vpLinha, 11)
         Next
         Return vpCampos
@@ -89,7 +89,7 @@ Module GerenciadorTEF
 
     ''' <summary>Writes under a temporary name and renames it, so the program never reads half a file.</summary>
     Private Sub Escrever(ByVal byArquivo As String, ByVal byLinhas As String())
-        File.WriteAllLines(byArquivo & ".tmp", byLinhas, Text.Encoding.Default)
+        File.WriteAllLines(byArquivo & ".tmp", byLinhas, Text.Encoding.GetEncoding(1252))
         If File.Exists(byArquivo) Then File.Delete(byArquivo)
         File.Move(byArquivo & ".tmp", byArquivo)
     End Sub
