@@ -82,6 +82,7 @@ Public Class Servico
             Directory.CreateDirectory(Path.GetDirectoryName(vMiniatura))
             File.WriteAllBytes(vMiniatura, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
         End If
+        IniciarSmartPOS()
     End Sub
 
     Private Function Arquivo(ByVal byBase As String) As String

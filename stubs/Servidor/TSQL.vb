@@ -25,6 +25,9 @@ Public Module TSQL
     ''' </summary>
     Public Function Traduzir(ByVal bySql As String, ByVal byBase As String, Optional ByVal byUsuarioSql As String = "DranolixAPP") As String
         Dim vLiterais As New List(Of String)
+        ' EXEC Exclusao 'base', 'tabela', 'WHERE ...', operador: a procedure que apaga as linhas do filtro -> DELETE.
+        bySql = Regex.Replace(bySql, "\bEXEC\s+Exclusao\s+'\w+'\s*,\s*'(\w+)'\s*,\s*'((?:[^']|'')*)'\s*,\s*\d+",
+                              Function(m) "; DELETE FROM " & m.Groups(1).Value & " " & m.Groups(2).Value.Replace("''", "'"), Opcoes)
         Dim s As String = Mascarar(bySql, vLiterais)
         Dim Lit = Function(t As String) Literal(vLiterais, t)
 

@@ -192,6 +192,15 @@ CREATE TABLE TabelaCST_IBS_CBS (Codigo VARCHAR(5) COLLATE NOCASE PRIMARY KEY, De
 CREATE TABLE TipoContasGeral (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, TipoAcao INT DEFAULT 0,
   Grupo TINYINT DEFAULT 0, ImprimeBoleto TINYINT DEFAULT 0);
 INSERT INTO TipoContasGeral VALUES (1, 'DINHEIRO', 0, 1, 0), (2, 'CARTAO', 0, 2, 0), (3, 'PIX', 0, 3, 0), (4, 'CHEQUE', 0, 4, 0);
+-- SmartPOS: the payments a terminal hands to the handheld POS, and the transactions the POS app writes back.
+CREATE TABLE TEFCaldaRioPOS (Controle VARCHAR(50) COLLATE NOCASE PRIMARY KEY, TEFTransacaoControle FLOAT, DataHora DATETIME,
+  Terminal INT, TerminalSequencia INT, CondicaoPgto INT, Valor MONEY, Origem TINYINT DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE TEFTransacao (Controle INT PRIMARY KEY, DataHoraTransacao DATETIME, CodigoModalidade VARCHAR(10) COLLATE NOCASE,
+  NomeModalidade VARCHAR(50) COLLATE NOCASE, Valor MONEY, NSU FLOAT, NSUAutorizador VARCHAR(20) COLLATE NOCASE,
+  CodigoAutorizadora VARCHAR(10) COLLATE NOCASE, NomeInstituicao VARCHAR(50) COLLATE NOCASE, NumeroParcelas VARCHAR(10) COLLATE NOCASE,
+  BandeiraNFCe VARCHAR(10) COLLATE NOCASE, NumeroAutorizacaoNFCe VARCHAR(150) COLLATE NOCASE, PrimeiraVia TEXT, SegundaVia TEXT,
+  Filial INT, Terminal INT, Origem TINYINT DEFAULT 0, Alterado TINYINT DEFAULT 1, Confirmar TINYINT DEFAULT 1,
+  StatusSincronizacao TINYINT DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
 CREATE TABLE Portador (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, Banco VARCHAR(10) COLLATE NOCASE);
 CREATE TABLE ConvenioBanco (Banco INT, Tipo TINYINT DEFAULT 0, Inativo TINYINT DEFAULT 0, CertificadoBase64 TEXT COLLATE NOCASE DEFAULT '',
   CertificadoSenha VARCHAR(50) COLLATE NOCASE DEFAULT '', ChaveMaster VARCHAR(200) COLLATE NOCASE DEFAULT '',
