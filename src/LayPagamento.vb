@@ -118,13 +118,9 @@ Public Class LayPagamento
                 ' terminal, PgtosSemIntegracaoTefSmartPos leave card and PIX out.
                 Dim vpPermite As Integer = glCommander.ValNull(glTblPDVTerminal.Item("PermiteFinalizarVendaPosteriormente"), "**")
                 If vpPermite = PermiteFinalizarVendaPosteriormente.Nao Or glCodigoOperador <> 0 Then Return True
-                If vpPermite = PermiteFinalizarVendaPosteriormente.PgtosDiferenteCartaoPix Or (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosSemIntegracaoTefSmartPos And glTblPDVTerminal.Item("TEFDedicado") > 0) Then
-                    For Each vpPgto As layPagamentoItens In pnPagamento.Controls
-                        If vpPgto.GetValor() > 0 And (vpPgto.pbIndiceFormaPgto = 8 Or vpPgto.pbIndiceFormaPgto = 10) Then
-                            MsgBoxNovo("Venda com cartão ou PIX não pode ser finalizada posteriormente!", "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
-                            Return True
-                        End If
-                    Next
+                If (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosDiferenteCartaoPix Or (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosSemIntegracaoTefSmartPos And glTblPDVTerminal.Item("TEFDedicado") > 0)) AndAlso TemCartaoPix() Then
+                    MsgBoxNovo("Venda com cartão ou PIX não pode ser finalizada posteriormente!", "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
+                    Return True
                 End If
                 Finalizar(False, "65")
 
@@ -202,11 +198,16 @@ Public Class LayPagamento
         Return True
     End Function
 
+    ''' <summary>True when a card (IndiceFormaPgto 8) or PIX (10) line has an amount.</summary>
+    Private Function TemCartaoPix() As Boolean
+        Return pnPagamento.Controls.Cast(Of layPagamentoItens).Any(Function(vpPgto) vpPgto.GetValor() > 0 And (vpPgto.pbIndiceFormaPgto = 8 Or vpPgto.pbIndiceFormaPgto = 10))
+    End Function
+
     ''' <summary>
     ''' Ends the sale with the amounts typed: refused while they fall short of the total; then the
-    ''' sale's MovimentoCondicaoPgto rows, the change, the instalments and the note (byGerarNFCe
-    ''' False finishes it later, model 55 is the back office's NF-e). After it the screen is ready
-    ''' for the next sale.
+    ''' sale's MovimentoCondicaoPgto rows, their card and PIX transactions (TEF), the change, the
+    ''' instalments and the note (byGerarNFCe False finishes it later, model 55 is the back office's
+    ''' NF-e). After it the screen is ready for the next sale.
     ''' </summary>
     Public Sub Finalizar(ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String)
         Dim vpControle As String = glTblMovimento("Controle").ToString
@@ -247,6 +248,15 @@ Public Class LayPagamento
             End If
         Next
         CondicaoPgtoRemoveAcrescimo(pnPagamento)
+
+        ' Card and PIX lines go through the TEF engine of the terminal; a refusal leaves the sale
+        ' open here.
+        If Not TemCartaoPix() Then
+        ElseIf glTblPDVTerminal("TEFDedicado") >= 2 Then
+            If Not TEFNovo.TEFNovoEfetuarOperacao(vpControle) Then Exit Sub
+        ElseIf New frmTEF(frmTEF.TEFAcao.EfetuarOperacao, "", "", False).ShowDialog() <> DialogResult.OK Then
+            Exit Sub
+        End If
 
         RatearTroco(vpControle)
         GravarParcelas()
