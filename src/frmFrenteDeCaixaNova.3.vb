@@ -193,9 +193,10 @@ Partial Public Class frmFrenteDeCaixaNova
 
             Case Keys.S
                 ' A new carga is fetched now; a sale in progress keeps its base until the next
-                ' IniciarVenda connects the most recent one.
+                ' IniciarVenda connects the most recent one. The pending sales are sent now too.
                 SQLiteFunctions.CriarBaseSQliteGeral()
                 If Not glON Then MsgBox("Não foi possível sincronizar a carga." & vbNewLine & "Motivo: Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+                ProcessarThreadGeral()
                 If Not glEmVenda Then IniciarVenda()
 
             Case Keys.T

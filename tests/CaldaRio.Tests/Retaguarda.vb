@@ -24,6 +24,9 @@ Public Class Retaguarda
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
         fProcesso.BeginErrorReadLine()
         fProcesso.StandardOutput.ReadLine()
+        ' The service logs every call: its output is drained (on a thread of its own, not one of
+        ' the pool the service client needs) so it never blocks on a full pipe.
+        Call New Threading.Thread(Sub() fProcesso.StandardOutput.ReadToEnd()) With {.IsBackground = True}.Start()
         Url = "http://127.0.0.1:" & vpNumero
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)
