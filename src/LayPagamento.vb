@@ -49,13 +49,30 @@ Public Class LayPagamento
     ''' the whole total.
     ''' </summary>
     Private Sub LayPagamento_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim vpCondicoes As New SQLiteData.RecordsetSQLite
 
         Me.BackColor = Color.White
         lblTotal.ForeColor = glCaldaRioCor
         lblPago.ForeColor = glCaldaRioCorItens
 
         Pagamento_Load()
+
+        CarregaCondicoes(pnPagamento)
+        PosicionaLinhas()
+
+        MostraDados(True)
+        If pnPagamento.Controls.Count > 0 Then
+            CType(pnPagamento.Controls(0), layPagamentoItens).SetValor(pbTotalAPagar, True, "")
+            MostraDados(False)
+            FocaLinha(0)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds to pnPagamento a line per condition shown at the terminal (ExibirNoPDV), in PDVOrdem,
+    ''' named with its key; the self-checkout's panel lists the same.
+    ''' </summary>
+    Public Shared Sub CarregaCondicoes(ByVal pnPagamento As Panel)
+        Dim vpCondicoes As New SQLiteData.RecordsetSQLite
 
         vpCondicoes.Open("SELECT Codigo, Nome, IndiceFormaPgto, PDVTeclaAtalho, JuroPrecoVenda FROM CondicoesPgto WHERE ExibirNoPDV = 1 ORDER BY PDVOrdem, Codigo", dbGeralLite, True, 0, 10, 0)
         Do While Not vpCondicoes.EOF
@@ -69,14 +86,6 @@ Public Class LayPagamento
             pnPagamento.Controls.Add(vpLinha)
             vpCondicoes.MoveNext()
         Loop
-        PosicionaLinhas()
-
-        MostraDados(True)
-        If pnPagamento.Controls.Count > 0 Then
-            CType(pnPagamento.Controls(0), layPagamentoItens).SetValor(pbTotalAPagar, True, "")
-            MostraDados(False)
-            FocaLinha(0)
-        End If
     End Sub
 
     Private Sub PosicionaLinhas()
@@ -208,15 +217,28 @@ Public Class LayPagamento
     ''' for the next sale.
     ''' </summary>
     Public Sub Finalizar(ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String)
-        Dim vpControle As String = glTblMovimento("Controle").ToString
-        Dim vpAcrescimo As Decimal
-
         MostraDados(True)
         If pbTrocoFalta < 0 Then
             MsgBoxNovo("Valor pago menor que o total da venda!" & vbNewLine & "Falta R$ " & Format(-pbTrocoFalta, "#,###,##0.00"), "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
             FocaLinha(pbPagamentoFocoPosicao)
             Exit Sub
         End If
+
+        If Not GravarPagamento(pnPagamento, byGerarNFCe, byModeloNFe) Then Exit Sub
+
+        frmFrenteDeCaixaNova.LimpaCampos()
+        frmFrenteDeCaixaNova.IniciarVenda()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the payment lines of pnPagamento (layPagamentoItens) as the sale's
+    ''' MovimentoCondicaoPgto rows, with the conditions' surcharges, the change and the
+    ''' instalments, and closes the note; False when it was not closed. The self-checkout's panel
+    ''' finishes a sale the same way.
+    ''' </summary>
+    Public Shared Function GravarPagamento(ByVal pnPagamento As Panel, ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String) As Boolean
+        Dim vpControle As String = glTblMovimento("Controle").ToString
+        Dim vpAcrescimo As Decimal
 
         ' The conditions' surcharges become the sale's, spread over its items like any other.
         vpAcrescimo = CondicaoPgtoGetAcrescimo(pnPagamento)
@@ -252,12 +274,9 @@ Public Class LayPagamento
 
         Dim vpNFCe As New NFCe
         If byModeloNFe = "55" Then
-            If Not RetaguardaCriarPedido(vpControle) Then Exit Sub
+            If Not RetaguardaCriarPedido(vpControle) Then Return False
         End If
-        If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Exit Sub
-
-        frmFrenteDeCaixaNova.LimpaCampos()
-        frmFrenteDeCaixaNova.IniciarVenda()
-    End Sub
+        Return vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe)
+    End Function
 
 End Class

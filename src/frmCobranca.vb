@@ -268,7 +268,7 @@ Public Class frmCobranca
             Exit Sub
         End If
 
-        rsTemp.Open("SELECT * FROM TempCobrancaDranolix WHERE Controle IN(" & byControle & ")", dbCupomLite)
+        rsTemp.Open("SELECT * FROM TempCobrancaCompumate WHERE Controle IN(" & byControle & ")", dbCupomLite)
 
         Do While Not rsTemp.EOF
 
@@ -295,7 +295,7 @@ Public Class frmCobranca
         Dim rsTemp As New SQLiteData.RecordsetSQLite
         Dim rsInsert As New Recordset
 
-        dbCupomLite.Execute("DELETE FROM TempCobrancaDranolix")
+        dbCupomLite.Execute("DELETE FROM TempCobrancaCompumate")
 
         If VerificaPeriodo() Then
 
@@ -334,7 +334,7 @@ Public Class frmCobranca
                 rsInsert.Add("Serie", rsTemp("Serie"), Recordset.TP.adVarChar)
                 rsInsert.Add("DataAlt", rsTemp("DataAlt"), Recordset.TP.adDate)
 
-                dbCupomLite.Execute("INSERT INTO TempCobrancaDranolix " & rsInsert.Insert(False))
+                dbCupomLite.Execute("INSERT INTO TempCobrancaCompumate " & rsInsert.Insert(False))
 
                 rsTemp.MoveNext()
 
@@ -342,7 +342,7 @@ Public Class frmCobranca
 
         End If
 
-        strSQL = "SELECT * FROM TempCobrancaDranolix ORDER BY AnoMes DESC, DataAlt DESC, Arquivo"
+        strSQL = "SELECT * FROM TempCobrancaCompumate ORDER BY AnoMes DESC, DataAlt DESC, Arquivo"
         rsTemp.Open(strSQL, dbCupomLite)
         grd.DataSource = rsTemp.DataTable.Copy.DefaultView
 

@@ -108,4 +108,86 @@ Partial Class frmDocumentoSelfCheckout
         fDocumentoDesconto = byDocumentoDesconto
         fSomenteDocumento = bySomenteDocumento
     End Sub
+
+    ''' <summary>
+    ''' The question first (Sim / Não); Sim shows the document with the numeric keypad when only a
+    ''' document is asked, else with the letters and the key that switches to the numbers.
+    ''' </summary>
+    Private Sub frmDocumentoSelfCheckout_Load(sender As Object, e As EventArgs) Handles Me.Load
+        pnCabecalho.Controls.Clear()
+        pnCabecalho.Controls.Add(New layCabeçalho(False))
+        cmdConfirmar.Visible = False
+        cmdCancelar.Visible = False
+        cmdTrocaTeclado.Visible = False
+    End Sub
+
+    Private Sub cmdSim_Click(sender As Object, e As EventArgs) Handles cmdSim.Click
+        lblPergunta.Visible = False
+        cmdSim.Visible = False
+        cmdNao.Visible = False
+        lblMensagem.Visible = True
+        txtDocumento.Visible = True
+        pnTeclado.Visible = fSomenteDocumento
+        pnTecladoAlfa.Visible = Not fSomenteDocumento
+        cmdConfirmar.Visible = True
+        cmdCancelar.Visible = True
+        cmdTrocaTeclado.Visible = Not fSomenteDocumento
+        txtDocumento.Focus()
+    End Sub
+
+    Private Sub cmdNao_Click(sender As Object, e As EventArgs) Handles cmdNao.Click, cmdCancelar.Click
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' A CPF (11 digits) or CNPJ (14) that ProcuraCliente accepts goes on the sale; any other is
+    ''' refused and typed again.
+    ''' </summary>
+    Private Sub cmdConfirmar_Click(sender As Object, e As EventArgs) Handles cmdConfirmar.Click
+        Dim vpDocumento As String = glCommander.SoNumeros(txtDocumento.Text, "")
+
+        If (Len(vpDocumento) = 11 Or Len(vpDocumento) = 14) AndAlso frmFrenteDeCaixaNova.ProcuraCliente(vpDocumento, fDocumentoDesconto) Then
+            frmFrenteDeCaixaNova.MostraDados()
+            Close()
+        Else
+            MsgBox("CPF/CNPJ inválido!", MsgBoxStyle.Critical, "Atenção")
+            txtDocumento.Text = ""
+            txtDocumento.Focus()
+        End If
+    End Sub
+
+    Private Sub cmdTecla_Click(sender As Object, e As EventArgs) Handles cmd0.Click, cmd1.Click, cmd2.Click, cmd3.Click, cmd4.Click, cmd5.Click, cmd6.Click, cmd7.Click, cmd8.Click, cmd9.Click,
+        cmdAlfa0.Click, cmdAlfa1.Click, cmdAlfa2.Click, cmdAlfa3.Click, cmdAlfa4.Click, cmdAlfa5.Click, cmdAlfa6.Click, cmdAlfa7.Click, cmdAlfa8.Click, cmdAlfa9.Click,
+        cmdAlfaA.Click, cmdAlfaB.Click, cmdAlfaC.Click, cmdAlfaD.Click, cmdAlfaE.Click, cmdAlfaF.Click, cmdAlfaG.Click, cmdAlfaH.Click, cmdAlfaI.Click, cmdAlfaJ.Click,
+        cmdAlfaK.Click, cmdAlfaL.Click, cmdAlfaM.Click, cmdAlfaN.Click, cmdAlfaO.Click, cmdAlfaP.Click, cmdAlfaQ.Click, cmdAlfaR.Click, cmdAlfaS.Click, cmdAlfaT.Click,
+        cmdAlfaU.Click, cmdAlfaV.Click, cmdAlfaW.Click, cmdAlfaX.Click, cmdAlfaY.Click, cmdAlfaZ.Click
+        txtDocumento.Text &= CType(sender, Control).Text
+        txtDocumento.Focus()
+    End Sub
+
+    Private Sub cmdDel_Click(sender As Object, e As EventArgs) Handles cmdDel.Click, cmdAlfaDEL.Click
+        If txtDocumento.Text <> "" Then txtDocumento.Text = Strings.Left(txtDocumento.Text, Len(txtDocumento.Text) - 1)
+        txtDocumento.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Switches between the numeric keypad ("123") and the letters ("ABC").
+    ''' </summary>
+    Private Sub cmdTrocaTeclado_Click(sender As Object, e As EventArgs) Handles cmdTrocaTeclado.Click
+        pnTecladoAlfa.Visible = Not pnTecladoAlfa.Visible
+        pnTeclado.Visible = Not pnTecladoAlfa.Visible
+        cmdTrocaTeclado.Text = If(pnTecladoAlfa.Visible, "123", "ABC")
+    End Sub
+
+    ''' <summary>
+    ''' Enter answers Sim to the question and then confirms; Esc leaves without a document.
+    ''' </summary>
+    Private Sub frmDocumentoSelfCheckout_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Close()
+        ElseIf e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
+            If cmdSim.Visible Then cmdSim_Click(cmdSim, e) Else cmdConfirmar_Click(cmdConfirmar, e)
+        End If
+    End Sub
 End Class

@@ -239,6 +239,12 @@ Partial Public Class frmFrenteDeCaixaNova
         ' instead of from the shared settings.
         If PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "ComandaHabilitada", dbLocalLite), "**") = 1 Then PDV.glComandaHabilitada = True
 
+        ' A self-checkout of a shop with tabs reads a tab number (6 digits or fewer) to print and
+        ' lock the tab; a plain self-checkout offers the fruit and vegetables picker to customers
+        ' who have no code to type.
+        PDV.glTerminalSelfCheckoutComComanda = PDV.glTerminalSelfCheckout = 1 And PDV.glComandaHabilitada
+        cmdFrutasVerduras.Visible = PDV.glTerminalSelfCheckout = 1 And Not PDV.glTerminalSelfCheckoutComComanda
+
         PDV.glBloquearFechamentoCXComandaAberto = False
         If PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVBloquearFechamentoCXComandaAberto", dbGeralLite), "**") = 1 Then PDV.glBloquearFechamentoCXComandaAberto = True
 

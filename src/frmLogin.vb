@@ -361,6 +361,10 @@ Public Class frmLogin
                         txtSenha.Focus()
 
                     Else
+                        ' The vendor's billing documents come first, unless the back office turned
+                        ' the notice off (PrincipalNaoMostrarMensagensCobranca = 1); they need the
+                        ' service.
+                        If glON And glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "PrincipalNaoMostrarMensagensCobranca", dbGeralLite), "**") <> 1 Then frmCobranca.ShowDialog()
                         frmFrenteDeCaixaNova.Show()
                         Me.Close()
                     End If

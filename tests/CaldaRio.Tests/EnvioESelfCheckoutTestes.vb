@@ -3,9 +3,26 @@ Imports CaldaRio.SQLiteData
 Imports CaldaRio.SQLiteFunctions
 
 ''' <summary>
-''' The upload of the sales to the back office (ThreadsSerializadas, S at the sale screen).
+''' The upload of the sales to the back office (ThreadsSerializadas, S at the sale screen), the
+''' self-checkout, the vendor's billing documents, the PAF menu, fruit and vegetables.
 ''' </summary>
 Public Class EnvioESelfCheckoutTestes
+    Implements IDisposable
+
+    ' Under Mono a service call made on a thread with the forms' context can wait for that context
+    ' until it times out; the program makes them from its own message loop.
+    Public Sub New()
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WindowsFormsSynchronizationContext.AutoInstall = True
+    End Sub
+
+    Private Sub Disparar(byControle As Control, byEvento As String, byArgs As EventArgs)
+        GetType(Control).GetMethod(byEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(byControle, {byArgs})
+    End Sub
 
     ' A sale of an item typed on the sale screen, paid in cash up to FecharCupom and left as
     ' FecharCupom leaves it (ECFStatus 3); its Controle.
@@ -31,10 +48,10 @@ Public Class EnvioESelfCheckoutTestes
         Return vpTela
     End Function
 
-    ' A count on the stand-in back office's CUPOMSMART.
-    Private Function Retaguarda(bySql As String) As Integer
+    ' A number read from the stand-in back office (CUPOMSMART unless said).
+    Private Function Retaguarda(bySql As String, Optional byBase As String = "CUPOMSMART") As Integer
         Dim vpRs As New CentralCompumate.Net.Recordset
-        If Not CaldaRio.MyExtensions.OpenService(vpRs, bySql, "Contagem", "CUPOMSMART", False, False) Then Throw New Exception(String.Join("|", Directory.GetFiles(".").Where(Function(f) f.Contains("log")).Select(Function(f) File.ReadAllText(f))))
+        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "Contagem", byBase, False, False))
         Return CInt(vpRs(0))
     End Function
 
@@ -49,11 +66,7 @@ Public Class EnvioESelfCheckoutTestes
         Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Tela()
             Dim vpControle = VendaPronta(vpTela)
 
-            ' Under Mono a service call made on a thread with the forms' context can wait for that
-            ' context until it times out; the program makes them from its own message loop.
-            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             vpTela.ProcessaEvento(Keys.S)
-            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
             File.WriteAllText("/tmp/wt13/log.txt", String.Join("|", Directory.GetFiles(".").Where(Function(f) f.Contains("log")).Select(Function(f) File.ReadAllText(f))))
 
             Assert.Equal(13, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")))
@@ -91,6 +104,70 @@ Public Class EnvioESelfCheckoutTestes
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Autenticacao WHERE valor = 50"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Status = 8"))
             Assert.Contains("ThreadsSerializadas: NFC-e: transmissão (ProcessarNFEModoSincrono)", File.ReadAllText(Directory.GetFiles(".", "*CaldaRio_*.log").Single()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CobrancaListaOsDocumentosEConfirmaORecebimento()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpMensagens As New FecharMensagens(), vpCobranca As New CaldaRio.frmCobranca
+            vpCobranca.Show()
+            Assert.Equal(2, vpCobranca.grd.Rows.Count)
+            vpCobranca.grd.Rows(0).Cells("Selecao").Value = True
+            vpCobranca.cmdConfirmarRecebimento.PerformClick()
+
+            Assert.Equal(2, Retaguarda("SELECT Status FROM DranolixCobranca WHERE Controle = 1", "GERAL"))
+            Assert.Equal(2, CInt(Local("SELECT Status FROM TempCobrancaCompumate WHERE Controle = 1")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PNoSuprimentoDeFilialDeSCAbreOMenuPAFComOTerminalEOOperador()
+        Dim vpRecebido As String = ""
+        Using vpCaixa As New Caixa(), vpPAF As New Responder(Of PAFNFce.frmPAFNFce)(Sub(vpForm) vpRecebido = vpForm.pbCodTerminal & " " & vpForm.pbCodOperador)
+            dbGeralLite.Execute("UPDATE Filial SET UF = 'SC'")
+            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+            Using vpNumerario As New CaldaRio.frmESNumerario With {.pbTipo = 1}
+                vpNumerario.Show()
+                Disparar(vpNumerario, "OnKeyDown", New KeyEventArgs(Keys.P))
+            End Using
+            Assert.Equal("1 1", vpRecebido)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A self-checkout terminal: the customer's CPF on the document screen's keypad, an item by
+    ''' its barcode and one from the fruit and vegetables picker (each shown in the product popup,
+    ''' closed here), and the payment touched on the customer's panel.
+    ''' </summary>
+    <Fact>
+    Public Sub SelfCheckoutComCPFDoisItensEPagamentoNoPainelDoCliente()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            dbGeralLite.Execute("UPDATE PDVTerminal SET SelfCheckout = 1")
+            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+            vpTela.CarregaConfiguracoes()
+            Using vpDocumento As New CaldaRio.frmDocumentoSelfCheckout(True, True)
+                vpDocumento.Show()
+                vpDocumento.cmdSim.PerformClick()
+                For Each vpDigito In "12345678909"
+                    CType(vpDocumento.Controls.Find("cmd" & vpDigito, True)(0), Button).PerformClick()
+                Next
+                vpDocumento.cmdConfirmar.PerformClick()
+            End Using
+
+            vpTela.txtCodigo.Text = "7891000100103"
+            vpTela.AdicionarItem()
+            Assert.True(vpTela.cmdFrutasVerduras.Visible)
+            Dim vpPesados = CaldaRio.My.MyProject.Forms.frmProdutosPesados
+            vpPesados.Show()
+            Disparar(vpPesados.Controls(0).Controls(0), "OnClick", EventArgs.Empty)
+            vpTela.ProcessaEvento(Keys.F4)
+            Dim vpPagamento As CaldaRio.layPagamentoSelfCheckout = vpTela.pnPagamento.Controls(0)
+            Dim vpDinheiro As Button = vpPagamento.Controls.OfType(Of FlowLayoutPanel).Single.Controls(0)
+
+            Assert.Throws(Of NotImplementedException)(Sub() vpDinheiro.PerformClick())
+
+            Assert.Equal("2 123.456.789-09 2", Local("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle"))
+            Assert.Equal(CDbl(Local("SELECT SUM(TotalItem) FROM MovimentoItem")), CDbl(Local("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")))
         End Using
     End Sub
 

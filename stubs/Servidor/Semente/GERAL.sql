@@ -236,3 +236,8 @@ CREATE TABLE Motivo (Codigo INT PRIMARY KEY, Nome VARCHAR(100) COLLATE NOCASE NO
 INSERT INTO Motivo (Codigo, Nome, Tipo) VALUES (1, 'DESISTENCIA DO CLIENTE', 1);
 CREATE TABLE Textos (Codigo INT PRIMARY KEY, Nome TEXT COLLATE NOCASE);
 CREATE TABLE CompumateModulosContrato (Documento VARCHAR(18) COLLATE NOCASE, Modulo INT);
+-- Os documentos de cobrança do fornecedor do sistema (frmCobranca): um boleto a confirmar e uma nota já recebida.
+CREATE TABLE DranolixCobranca (Controle INT PRIMARY KEY, Status TINYINT, StatusPagamento TINYINT, AnoMes VARCHAR(7), TipoDocumento TINYINT,
+  DataVcto DATETIME, Barra VARCHAR(60), Arquivo VARCHAR(255), DataEmissao DATETIME, Nota INT, Serie VARCHAR(3), DataAlt DATETIME, Sincronizar TINYINT);
+INSERT INTO DranolixCobranca VALUES (1, 1, 0, '2025/01', 0, '2025/01/10', '23790000000000000000000000000000000000000000000', 'boleto202501.pdf',
+  '2025/01/02', 0, '', '2025/01/02', 0), (2, 2, 0, '2025/01', 1, '2025/01/10', '', 'nota202501.pdf', '2025/01/02', 1, '1', '2025/01/02', 0);
