@@ -28,7 +28,8 @@ Namespace PAFNFce
 
         Protected Overrides Sub OnLoad(e As EventArgs)
             lblMensagem.Text = "Módulo PAF-NFC-e não disponível nesta instalação." & vbCrLf & vbCrLf &
-                "Terminal " & Convert.ToString(pbCodTerminal) & " - operador " & Convert.ToString(pbCodOperador) & " " & Convert.ToString(pbNomeOperador)
+                "Terminal " & Convert.ToString(pbCodTerminal) & " - operador " & Convert.ToString(pbCodOperador) & " " & Convert.ToString(pbNomeOperador) & vbCrLf &
+                "Serviço " & Convert.ToString(pbURL)
             MyBase.OnLoad(e)
         End Sub
     End Class
