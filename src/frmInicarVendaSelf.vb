@@ -105,9 +105,11 @@ Public Class frmInicarVendaSelf
     End Sub
 
     Sub InformarDocumento()
-        Me.Dispose()
+        ' The start screen goes once the document is answered: a dialog opened after its own
+        ' modal form was disposed is closed at once under Mono.
         Dim f As New frmDocumentoSelfCheckout(True, True)
         f.ShowDialog()
+        Me.Dispose()
 
     End Sub
 
