@@ -105,11 +105,12 @@ Public Class frmInicarVendaSelf
     End Sub
 
     Sub InformarDocumento()
-        ' The start screen goes once the document is answered: a dialog opened after its own
-        ' modal form was disposed is closed at once under Mono.
+        ' The start screen closes (FormClosed disposes it) once the document is answered: under
+        ' Mono a dialog opened after its modal owner was disposed closes at once, and a modal form
+        ' disposed without closing keeps the screen modal.
         Dim f As New frmDocumentoSelfCheckout(True, True)
         f.ShowDialog()
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
