@@ -49,13 +49,30 @@ Public Class LayPagamento
     ''' the whole total.
     ''' </summary>
     Private Sub LayPagamento_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim vpCondicoes As New SQLiteData.RecordsetSQLite
 
         Me.BackColor = Color.White
         lblTotal.ForeColor = glCaldaRioCor
         lblPago.ForeColor = glCaldaRioCorItens
 
         Pagamento_Load()
+
+        CarregaCondicoes(pnPagamento)
+        PosicionaLinhas()
+
+        MostraDados(True)
+        If pnPagamento.Controls.Count > 0 Then
+            CType(pnPagamento.Controls(0), layPagamentoItens).SetValor(pbTotalAPagar, True, "")
+            MostraDados(False)
+            FocaLinha(0)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds to pnPagamento a line per condition shown at the terminal (ExibirNoPDV), in PDVOrdem,
+    ''' named with its key; the self-checkout's panel lists the same.
+    ''' </summary>
+    Public Shared Sub CarregaCondicoes(ByVal pnPagamento As Panel)
+        Dim vpCondicoes As New SQLiteData.RecordsetSQLite
 
         vpCondicoes.Open("SELECT Codigo, Nome, IndiceFormaPgto, PDVTeclaAtalho, JuroPrecoVenda FROM CondicoesPgto WHERE ExibirNoPDV = 1 ORDER BY PDVOrdem, Codigo", dbGeralLite, True, 0, 10, 0)
         Do While Not vpCondicoes.EOF
@@ -69,14 +86,6 @@ Public Class LayPagamento
             pnPagamento.Controls.Add(vpLinha)
             vpCondicoes.MoveNext()
         Loop
-        PosicionaLinhas()
-
-        MostraDados(True)
-        If pnPagamento.Controls.Count > 0 Then
-            CType(pnPagamento.Controls(0), layPagamentoItens).SetValor(pbTotalAPagar, True, "")
-            MostraDados(False)
-            FocaLinha(0)
-        End If
     End Sub
 
     Private Sub PosicionaLinhas()
@@ -118,7 +127,7 @@ Public Class LayPagamento
                 ' terminal, PgtosSemIntegracaoTefSmartPos leave card and PIX out.
                 Dim vpPermite As Integer = glCommander.ValNull(glTblPDVTerminal.Item("PermiteFinalizarVendaPosteriormente"), "**")
                 If vpPermite = PermiteFinalizarVendaPosteriormente.Nao Or glCodigoOperador <> 0 Then Return True
-                If (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosDiferenteCartaoPix Or (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosSemIntegracaoTefSmartPos And glTblPDVTerminal.Item("TEFDedicado") > 0)) AndAlso TemCartaoPix() Then
+                If (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosDiferenteCartaoPix Or (vpPermite = PermiteFinalizarVendaPosteriormente.PgtosSemIntegracaoTefSmartPos And glTblPDVTerminal.Item("TEFDedicado") > 0)) AndAlso TemCartaoPix(pnPagamento) Then
                     MsgBoxNovo("Venda com cartão ou PIX não pode ser finalizada posteriormente!", "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
                     Return True
                 End If
@@ -199,7 +208,7 @@ Public Class LayPagamento
     End Function
 
     ''' <summary>True when a card (IndiceFormaPgto 8) or PIX (10) line has an amount.</summary>
-    Private Function TemCartaoPix() As Boolean
+    Private Shared Function TemCartaoPix(ByVal pnPagamento As Panel) As Boolean
         Return pnPagamento.Controls.Cast(Of layPagamentoItens).Any(Function(vpPgto) vpPgto.GetValor() > 0 And (vpPgto.pbIndiceFormaPgto = 8 Or vpPgto.pbIndiceFormaPgto = 10))
     End Function
 
@@ -210,15 +219,28 @@ Public Class LayPagamento
     ''' NF-e). After it the screen is ready for the next sale.
     ''' </summary>
     Public Sub Finalizar(ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String)
-        Dim vpControle As String = glTblMovimento("Controle").ToString
-        Dim vpAcrescimo As Decimal
-
         MostraDados(True)
         If pbTrocoFalta < 0 Then
             MsgBoxNovo("Valor pago menor que o total da venda!" & vbNewLine & "Falta R$ " & Format(-pbTrocoFalta, "#,###,##0.00"), "Atenção", frmMensagem.TipoMensagem.MensagemOk, 1)
             FocaLinha(pbPagamentoFocoPosicao)
             Exit Sub
         End If
+
+        If Not GravarPagamento(pnPagamento, byGerarNFCe, byModeloNFe) Then Exit Sub
+
+        frmFrenteDeCaixaNova.LimpaCampos()
+        frmFrenteDeCaixaNova.IniciarVenda()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the payment lines of pnPagamento (layPagamentoItens) as the sale's
+    ''' MovimentoCondicaoPgto rows, with the conditions' surcharges, the change and the
+    ''' instalments, and closes the note; False when it was not closed. The self-checkout's panel
+    ''' finishes a sale the same way.
+    ''' </summary>
+    Public Shared Function GravarPagamento(ByVal pnPagamento As Panel, ByVal byGerarNFCe As Boolean, ByVal byModeloNFe As String) As Boolean
+        Dim vpControle As String = glTblMovimento("Controle").ToString
+        Dim vpAcrescimo As Decimal
 
         ' The conditions' surcharges become the sale's, spread over its items like any other.
         vpAcrescimo = CondicaoPgtoGetAcrescimo(pnPagamento)
@@ -251,11 +273,11 @@ Public Class LayPagamento
 
         ' Card and PIX lines go through the TEF engine of the terminal; a refusal leaves the sale
         ' open here.
-        If Not TemCartaoPix() Then
+        If Not TemCartaoPix(pnPagamento) Then
         ElseIf glTblPDVTerminal("TEFDedicado") >= 2 Then
-            If Not TEFNovo.TEFNovoEfetuarOperacao(vpControle) Then Exit Sub
+            If Not TEFNovo.TEFNovoEfetuarOperacao(vpControle) Then Return False
         ElseIf New frmTEF(frmTEF.TEFAcao.EfetuarOperacao, "", "", False).ShowDialog() <> DialogResult.OK Then
-            Exit Sub
+            Return False
         End If
 
         RatearTroco(vpControle)
@@ -263,12 +285,9 @@ Public Class LayPagamento
 
         Dim vpNFCe As New NFCe
         If byModeloNFe = "55" Then
-            If Not RetaguardaCriarPedido(vpControle) Then Exit Sub
+            If Not RetaguardaCriarPedido(vpControle) Then Return False
         End If
-        If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Exit Sub
-
-        frmFrenteDeCaixaNova.LimpaCampos()
-        frmFrenteDeCaixaNova.IniciarVenda()
-    End Sub
+        Return vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe)
+    End Function
 
 End Class

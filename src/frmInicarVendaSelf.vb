@@ -105,9 +105,12 @@ Public Class frmInicarVendaSelf
     End Sub
 
     Sub InformarDocumento()
-        Me.Dispose()
+        ' The start screen closes (FormClosed disposes it) once the document is answered: under
+        ' Mono a dialog opened after its modal owner was disposed closes at once, and a modal form
+        ' disposed without closing keeps the screen modal.
         Dim f As New frmDocumentoSelfCheckout(True, True)
         f.ShowDialog()
+        Me.Close()
 
     End Sub
 

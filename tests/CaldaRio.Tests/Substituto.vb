@@ -23,6 +23,9 @@ Public Class Substituto
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
         Processo.BeginErrorReadLine()
         Processo.StandardOutput.ReadLine()
+        ' It logs every call: its output is drained (on a thread of its own, not one of the pool
+        ' the service client needs) so it never blocks on a full pipe.
+        Call New Threading.Thread(Sub() Processo.StandardOutput.ReadToEnd()) With {.IsBackground = True}.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

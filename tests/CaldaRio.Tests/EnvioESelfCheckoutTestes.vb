@@ -1,0 +1,174 @@
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' The upload of the sales to the back office (ThreadsSerializadas, S at the sale screen), the
+''' self-checkout, the vendor's billing documents, the PAF menu, fruit and vegetables.
+''' </summary>
+Public Class EnvioESelfCheckoutTestes
+    Implements IDisposable
+
+    ' Under Mono a service call made on a thread with the forms' context can wait for that context
+    ' until it times out; the program makes them from its own message loop.
+    Public Sub New()
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WindowsFormsSynchronizationContext.AutoInstall = True
+    End Sub
+
+    Private Sub Disparar(byControle As Control, byEvento As String, byArgs As EventArgs)
+        GetType(Control).GetMethod(byEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(byControle, {byArgs})
+    End Sub
+
+    ' A sale of an item typed on the sale screen, paid in cash up to FecharCupom and left as
+    ' FecharCupom leaves it (ECFStatus 3); its Controle.
+    Private Function VendaPronta(byTela As CaldaRio.frmFrenteDeCaixaNova) As String
+        byTela.txtCodigo.Text = "7891000100103"
+        byTela.AdicionarItem()
+        Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+        byTela.ProcessaEvento(Keys.F4)
+        Dim vpPagamento As CaldaRio.LayPagamento = byTela.pnPagamento.Controls(0)
+        CType(vpPagamento.pnPagamento.Controls(0), CaldaRio.layPagamentoItens).SetValor(40, True, "")
+        vpPagamento.MostraDados(False)
+        Assert.Throws(Of NotImplementedException)(Sub() vpPagamento.ProcessaEvento(Keys.F4))
+        dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = 3 WHERE Controle = '" & vpControle & "'")
+        Return vpControle
+    End Function
+
+    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        vpTela.Show()
+        Do While vpTela.TimerLoad.Enabled
+            Application.DoEvents()
+        Loop
+        Return vpTela
+    End Function
+
+    ' A number read from the stand-in back office (CUPOMSMART unless said).
+    Private Function Retaguarda(bySql As String, Optional byBase As String = "CUPOMSMART") As Integer
+        Dim vpRs As New CentralCompumate.Net.Recordset
+        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "Contagem", byBase, False, False))
+        Return CInt(vpRs(0))
+    End Function
+
+    Private Function Local(bySql As String) As Object
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs(0)
+    End Function
+
+    <Fact>
+    Public Sub SEnviaAVendaProntaComItensEPagamentoEAMarcaEnviada()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            Dim vpControle = VendaPronta(vpTela)
+
+            vpTela.ProcessaEvento(Keys.S)
+            File.WriteAllText("/tmp/wt13/log.txt", String.Join("|", Directory.GetFiles(".").Where(Function(f) f.Contains("log")).Select(Function(f) File.ReadAllText(f))))
+
+            Assert.Equal(13, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento WHERE Controle = '" & vpControle & "' AND ECFStatus = 3"))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = '" & vpControle & "'"))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoCondicaoPgto WHERE ItemControle = '" & vpControle & "' AND Valor = 40 AND Troco = 15.1"))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A ready sale and a cash record wait while the service is stopped and go once it is back; the
+    ''' open sale stays; a sale sent again (Ressincronizar) replaces its rows; a generated NFC-e
+    ''' goes to NFCeGera again.
+    ''' </summary>
+    <Fact>
+    Public Sub ComOServicoParadoFicaPendenteEVaiQuandoEleVolta()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda()
+            dbCupomLite.Execute("INSERT INTO Movimento (Controle, ECFStatus) VALUES ('v1', 3), ('v2', 0);" &
+                                " INSERT INTO MovimentoItem (Controle, ItemControle) VALUES ('i1', 'v1');" &
+                                " INSERT INTO Autenticacao (Controle, valor) VALUES ('a1', 50);" &
+                                " INSERT INTO MovimentoNFe (Controle, Status, tpEmis, Terminal) VALUES ('v1', 8, 1, " & CaldaRio.PDV.glCodigoTerminal & ")")
+            CaldaRio.Service.CarregarURL("http://127.0.0.1:1/servico.svc")
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Assert.Equal(3, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = 'v1'")))
+
+            CaldaRio.Service.CarregarURL(vpServico.Url & "/servico.svc")
+            CaldaRio.Threads.ProcessarThreadGeral()
+            dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = ECFStatus - 10 WHERE ECFStatus > 10")
+            CaldaRio.Threads.ProcessarThreadGeral()
+
+            Assert.Equal("13 0", Local("SELECT GROUP_CONCAT(ECFStatus, ' ') FROM (SELECT ECFStatus FROM Movimento ORDER BY Controle)"))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento"))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = 'v1'"))
+            Assert.Equal(1, CInt(Local("SELECT StatusSincronizacao FROM Autenticacao")))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Autenticacao WHERE valor = 50"))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Status = 8"))
+            Assert.Contains("ThreadsSerializadas: NFC-e: transmissão (ProcessarNFEModoSincrono)", File.ReadAllText(Directory.GetFiles(".", "*CaldaRio_*.log").Single()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CobrancaListaOsDocumentosEConfirmaORecebimento()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpMensagens As New FecharMensagens(), vpCobranca As New CaldaRio.frmCobranca
+            vpCobranca.Show()
+            Assert.Equal(2, vpCobranca.grd.Rows.Count)
+            vpCobranca.grd.Rows(0).Cells("Selecao").Value = True
+            vpCobranca.cmdConfirmarRecebimento.PerformClick()
+
+            Assert.Equal(2, Retaguarda("SELECT Status FROM DranolixCobranca WHERE Controle = 1", "GERAL"))
+            Assert.Equal(2, CInt(Local("SELECT Status FROM TempCobrancaCompumate WHERE Controle = 1")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PNoSuprimentoDeFilialDeSCAbreOMenuPAFComOTerminalEOOperador()
+        Dim vpRecebido As String = ""
+        Using vpCaixa As New Caixa(), vpPAF As New Responder(Of PAFNFce.frmPAFNFce)(Sub(vpForm) vpRecebido = vpForm.pbCodTerminal & " " & vpForm.pbCodOperador)
+            dbGeralLite.Execute("UPDATE Filial SET UF = 'SC'")
+            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+            Using vpNumerario As New CaldaRio.frmESNumerario With {.pbTipo = 1}
+                vpNumerario.Show()
+                Disparar(vpNumerario, "OnKeyDown", New KeyEventArgs(Keys.P))
+            End Using
+            Assert.Equal("1 1", vpRecebido)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A self-checkout terminal: the customer's CPF on the document screen's keypad, an item by
+    ''' its barcode and one from the fruit and vegetables picker (each shown in the product popup,
+    ''' closed here), and the payment touched on the customer's panel.
+    ''' </summary>
+    <Fact>
+    Public Sub SelfCheckoutComCPFDoisItensEPagamentoNoPainelDoCliente()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            dbGeralLite.Execute("UPDATE PDVTerminal SET SelfCheckout = 1")
+            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+            vpTela.CarregaConfiguracoes()
+            Using vpDocumento As New CaldaRio.frmDocumentoSelfCheckout(True, True)
+                vpDocumento.Show()
+                vpDocumento.cmdSim.PerformClick()
+                For Each vpDigito In "12345678909"
+                    CType(vpDocumento.Controls.Find("cmd" & vpDigito, True)(0), Button).PerformClick()
+                Next
+                vpDocumento.cmdConfirmar.PerformClick()
+            End Using
+
+            vpTela.txtCodigo.Text = "7891000100103"
+            vpTela.AdicionarItem()
+            Assert.True(vpTela.cmdFrutasVerduras.Visible)
+            Dim vpPesados = CaldaRio.My.MyProject.Forms.frmProdutosPesados
+            vpPesados.Show()
+            Disparar(vpPesados.Controls(0).Controls(0), "OnClick", EventArgs.Empty)
+            vpTela.ProcessaEvento(Keys.F4)
+            Dim vpPagamento As CaldaRio.layPagamentoSelfCheckout = vpTela.pnPagamento.Controls(0)
+            Dim vpDinheiro As Button = vpPagamento.Controls.OfType(Of FlowLayoutPanel).Single.Controls(0)
+
+            Assert.Throws(Of NotImplementedException)(Sub() vpDinheiro.PerformClick())
+
+            Assert.Equal("2 123.456.789-09 2", Local("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle"))
+            Assert.Equal(CDbl(Local("SELECT SUM(TotalItem) FROM MovimentoItem")), CDbl(Local("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")))
+        End Using
+    End Sub
+
+End Class
