@@ -24,8 +24,8 @@ Public Class EnvioESelfCheckoutTestes
         GetType(Control).GetMethod(byEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(byControle, {byArgs})
     End Sub
 
-    ' A sale of an item typed on the sale screen, paid in cash up to FecharCupom and left as
-    ' FecharCupom leaves it (ECFStatus 3); its Controle.
+    ' A sale of an item typed on the sale screen, paid in cash and closed (ECFStatus 3); its
+    ' Controle.
     Private Function VendaPronta(byTela As CaldaRio.frmFrenteDeCaixaNova) As String
         byTela.txtCodigo.Text = "7891000100103"
         byTela.AdicionarItem()
@@ -34,8 +34,7 @@ Public Class EnvioESelfCheckoutTestes
         Dim vpPagamento As CaldaRio.LayPagamento = byTela.pnPagamento.Controls(0)
         CType(vpPagamento.pnPagamento.Controls(0), CaldaRio.layPagamentoItens).SetValor(40, True, "")
         vpPagamento.MostraDados(False)
-        Assert.Throws(Of NotImplementedException)(Sub() vpPagamento.ProcessaEvento(Keys.F4))
-        dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = 3 WHERE Controle = '" & vpControle & "'")
+        vpPagamento.ProcessaEvento(Keys.F4)
         Return vpControle
     End Function
 
@@ -63,11 +62,17 @@ Public Class EnvioESelfCheckoutTestes
 
     <Fact>
     Public Sub SEnviaAVendaProntaComItensEPagamentoEAMarcaEnviada()
-        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            ' Closed while SEFAZ is unreachable, its NFC-e is sent again with the upload.
+            vpSefaz.Desligar()
             Dim vpControle = VendaPronta(vpTela)
+            Assert.Equal(8, CInt(Local("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")))
+            vpSefaz.Ligar()
 
             vpTela.ProcessaEvento(Keys.S)
-            File.WriteAllText("/tmp/wt13/log.txt", String.Join("|", Directory.GetFiles(".").Where(Function(f) f.Contains("log")).Select(Function(f) File.ReadAllText(f))))
+
+            Assert.Equal(3, CInt(Local("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")))
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Controle = '" & vpControle & "'"))
 
             Assert.Equal(13, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento WHERE Controle = '" & vpControle & "' AND ECFStatus = 3"))
@@ -78,16 +83,14 @@ Public Class EnvioESelfCheckoutTestes
 
     ''' <summary>
     ''' A ready sale and a cash record wait while the service is stopped and go once it is back; the
-    ''' open sale stays; a sale sent again (Ressincronizar) replaces its rows; a generated NFC-e
-    ''' goes to NFCeGera again.
+    ''' open sale stays; a sale sent again (Ressincronizar) replaces its rows.
     ''' </summary>
     <Fact>
     Public Sub ComOServicoParadoFicaPendenteEVaiQuandoEleVolta()
         Using vpCaixa As New Caixa(), vpServico As New Retaguarda()
             dbCupomLite.Execute("INSERT INTO Movimento (Controle, ECFStatus) VALUES ('v1', 3), ('v2', 0);" &
                                 " INSERT INTO MovimentoItem (Controle, ItemControle) VALUES ('i1', 'v1');" &
-                                " INSERT INTO Autenticacao (Controle, valor) VALUES ('a1', 50);" &
-                                " INSERT INTO MovimentoNFe (Controle, Status, tpEmis, Terminal) VALUES ('v1', 8, 1, " & CaldaRio.PDV.glCodigoTerminal & ")")
+                                " INSERT INTO Autenticacao (Controle, valor) VALUES ('a1', 50)")
             CaldaRio.Service.CarregarURL("http://127.0.0.1:1/servico.svc")
             CaldaRio.Threads.ProcessarThreadGeral()
             Assert.Equal(3, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = 'v1'")))
@@ -102,8 +105,6 @@ Public Class EnvioESelfCheckoutTestes
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = 'v1'"))
             Assert.Equal(1, CInt(Local("SELECT StatusSincronizacao FROM Autenticacao")))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Autenticacao WHERE valor = 50"))
-            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Status = 8"))
-            Assert.Contains("ThreadsSerializadas: NFC-e: transmissão (ProcessarNFEModoSincrono)", File.ReadAllText(Directory.GetFiles(".", "*CaldaRio_*.log").Single()))
         End Using
     End Sub
 
@@ -164,7 +165,7 @@ Public Class EnvioESelfCheckoutTestes
             Dim vpPagamento As CaldaRio.layPagamentoSelfCheckout = vpTela.pnPagamento.Controls(0)
             Dim vpDinheiro As Button = vpPagamento.Controls.OfType(Of FlowLayoutPanel).Single.Controls(0)
 
-            Assert.Throws(Of NotImplementedException)(Sub() vpDinheiro.PerformClick())
+            vpDinheiro.PerformClick()
 
             Assert.Equal("2 123.456.789-09 2", Local("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle"))
             Assert.Equal(CDbl(Local("SELECT SUM(TotalItem) FROM MovimentoItem")), CDbl(Local("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")))
