@@ -76,6 +76,8 @@ Partial Public Class frmExtratoCliente
 
         lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
 
+        Me.txtCont5.Value = 0
+        Me.txtVal5.Value = 0
         If Not lData.EOF Then
             While Not lData.EOF
                 Me.txtCont5.Value = Me.txtCont5.Text + 1
@@ -96,6 +98,8 @@ Partial Public Class frmExtratoCliente
 
         lData.OpenService(sAux, "Titulo", "CRP0001", False, True, 0)
 
+        Me.txtCont6.Value = 0
+        Me.txtVal6.Value = 0
         If Not lData.EOF Then
             While Not lData.EOF
                 Me.txtCont6.Value = Me.txtCont6.Text + 1
@@ -366,6 +370,7 @@ Partial Public Class frmExtratoCliente
         grd.EndEdit()
 
         Call ValorSelecionado(e.RowIndex, e.ColumnIndex)
+        GravaMarcacao(e.RowIndex)
 
         fPorMarcar = True
 
@@ -465,36 +470,228 @@ Partial Public Class frmExtratoCliente
     End Enum
 
     ''' <summary>
-    ''' Reads the customer's statement into the grid. Also called on the default instance by
-    ''' frmLiquidacaoManutencao after a settlement.
+    ''' Reads the customer's statement into the grid: this terminal's ExtratoCC rows are replaced by
+    ''' one row per instalment of the customer's titles, with its open balance, the late interest and
+    ''' fine of CalculaJuroAtraso (none with chkIgnorarJuroMora) and its colour class. Also called on
+    ''' the default instance by frmLiquidacaoManutencao after a settlement.
     ''' </summary>
     Public Sub Consultar()
-        Throw New NotImplementedException("Extrato do cliente: Consultar")
+
+        Dim lData As Recordset = New Recordset, lLinha As Recordset = New Recordset, lGuid As Guid = NewGuid()
+        Dim sCmd As String, dDataPgto As Date, cSaldo As Decimal, cJuro As Decimal, nCor As Integer
+
+        If CDbl(txtForcli.Text) = 0 Then Exit Sub
+        If VerificaConexaoONLINE() = False Then
+            MsgBox("Não é possível consultar." & vbNewLine & "Motivo: Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+            Exit Sub
+        End If
+
+        txtForcli.ProcuraCadastro()
+        If Not txtForcli.Existe Then
+            MsgBox("Cliente/Fornecedor não cadastrado.", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        lData.OpenService("SELECT GETDATE()", "Data", "GERAL", False, True, 0)
+        dDataPgto = CDate(lData.Fields(0)).Date
+
+        While Not ExecuteService("DELETE FROM ExtratoCC WHERE IDTerminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+        End While
+
+        ' One row per instalment (its group 1 entry); the balance and the last payment date come from
+        ' all the entries of the instalment.
+        sCmd = "SELECT Titulo.Controle, Titulo.Titulo, Titulo.Serie, Titulo.Filial, TituloParcelas.Parcela, TituloParcelas.Controle AS ControleTituloParcelas,"
+        sCmd = sCmd & " TituloParcelas.DataVcto, TituloParcelas.Situacao, TituloParcelas.Portador, TituloParcelas.Comentario, ForcliAux.ForcliToleranciaAtraso,"
+        sCmd = sCmd & " (SELECT COUNT(*) FROM TituloParcelas AS P INNER JOIN TipoContas AS T ON P.Tipo = T.Codigo WHERE P.ControleTitulo = Titulo.Controle AND T.Grupo = 1) AS Parcelas,"
+        sCmd = sCmd & " (SELECT SUM(P.Valor * T.TipoAcao) FROM TituloParcelas AS P INNER JOIN TipoContas AS T ON P.Tipo = T.Codigo WHERE P.ControleTitulo = Titulo.Controle AND P.Parcela = TituloParcelas.Parcela) AS Saldo,"
+        sCmd = sCmd & " (SELECT MAX(P.Data) FROM TituloParcelas AS P INNER JOIN TipoContas AS T ON P.Tipo = T.Codigo WHERE P.ControleTitulo = Titulo.Controle AND P.Parcela = TituloParcelas.Parcela AND T.Grupo = 2) AS DataUltimoPgto"
+        sCmd = sCmd & " FROM Titulo INNER JOIN TituloParcelas ON Titulo.Controle = TituloParcelas.ControleTitulo"
+        sCmd = sCmd & " INNER JOIN TipoContas ON TituloParcelas.Tipo = TipoContas.Codigo"
+        sCmd = sCmd & " LEFT JOIN GERAL..ForcliAux AS ForcliAux ON Titulo.Forcli = ForcliAux.Forcli"
+        sCmd = sCmd & " WHERE TipoContas.Grupo = 1 AND Titulo.Forcli = " & txtForcli.Text
+        If cmbRecPag.Text = "Receber" Then sCmd = sCmd & " AND Titulo.RecPag = 0" Else sCmd = sCmd & " AND Titulo.RecPag = 1"
+        If CInt(txtFilial.Text) > 0 Then sCmd = sCmd & " AND Titulo.Filial = " & txtFilial.Text
+        If IsDate(txtDataI.Text) Then sCmd = sCmd & " AND TituloParcelas.Data >= " & glCommander.DataPesquisa(CDate(txtDataI.Text))
+        If IsDate(txtDataF.Text) Then sCmd = sCmd & " AND TituloParcelas.Data < " & glCommander.DataPesquisa(CDate(txtDataF.Text).AddDays(1))
+        sCmd = sCmd & " ORDER BY TituloParcelas.DataVcto, Titulo.Titulo, TituloParcelas.Parcela"
+
+        lData.OpenService(sCmd, "Titulo", "CRP0001", False, True, 0)
+        While Not lData.EOF
+            Carencia = glCommander.ValNull(lData.Fields("ForcliToleranciaAtraso"), "**")
+            cSaldo = glCommander.ValNull(lData.Fields("Saldo"), "**")
+            cJuro = 0
+            If cSaldo > 0 Then
+                If Not chkIgnorarJuroMora.Checked Then cJuro = CalculaJuroAtraso(cSaldo, CDate(lData.Fields("DataVcto")), dDataPgto)
+                If CDate(lData.Fields("DataVcto")).Date < dDataPgto Then nCor = 5 Else nCor = 6
+            ElseIf IsDBNull(lData.Fields("DataUltimoPgto")) OrElse CDate(lData.Fields("DataUltimoPgto")).Date <= CDate(lData.Fields("DataVcto")).Date Then
+                nCor = 3
+            Else
+                nCor = 4
+            End If
+
+            lLinha.Add("", Nothing, Recordset.TP.Auto)
+            lLinha.Add("IDTerminal", glCommander.IDTerminal, Recordset.TP.NUMERO)
+            lLinha.Add("Controle", lData.Fields("Controle"), Recordset.TP.NUMERO)
+            lLinha.Add("Titulo", lData.Fields("Titulo"), Recordset.TP.NUMERO)
+            lLinha.Add("Parc", lData.Fields("Parcela") & "/" & lData.Fields("Parcelas"), Recordset.TP.STR)
+            lLinha.Add("Parcela", lData.Fields("Parcela"), Recordset.TP.NUMERO)
+            lLinha.Add("Serie", glCommander.ValNull(lData.Fields("Serie"), ""), Recordset.TP.STR)
+            lLinha.Add("Filial", lData.Fields("Filial"), Recordset.TP.NUMERO)
+            lLinha.Add("Forcli", txtForcli.Text, Recordset.TP.NUMERO)
+            lLinha.Add("NomeForcli", txtNomeForcli.Text, Recordset.TP.STR)
+            lLinha.Add("Situacao", glCommander.ValNull(lData.Fields("Situacao"), "**"), Recordset.TP.NUMERO)
+            lLinha.Add("Portador", glCommander.ValNull(lData.Fields("Portador"), "**"), Recordset.TP.NUMERO)
+            lLinha.Add("DataVcto", lData.Fields("DataVcto"), Recordset.TP.DataHora)
+            lLinha.Add("Comentario", glCommander.ValNull(lData.Fields("Comentario"), ""), Recordset.TP.STR)
+            lLinha.Add("SaldoParcela", cSaldo + cJuro, Recordset.TP.NUMERO)
+            lLinha.Add("JuroAtraso", cJuro, Recordset.TP.NUMERO)
+            lLinha.Add("ControleTituloParcelas", lData.Fields("ControleTituloParcelas"), Recordset.TP.NUMERO)
+            lLinha.Add("COr", nCor, Recordset.TP.NUMERO)
+            lGuid = NewGuid()
+            While Not ExecuteService("INSERT INTO ExtratoCC " & lLinha.Insert(False), "CRP0001", lGuid, False, True)
+            End While
+            lData.MoveNext()
+        End While
+
+        txtLimiteCredito.Value = glCommander.ValNull(txtForcli.Tabela("LimiteCredito"), "**")
+        txtSaldo.Value = BuscarSaldo(CLng(txtForcli.Text), "")
+        If CDec(txtLimiteCredito.Value) > 0 Then
+            lblSaldoLimite.Text = "Disponível:"
+            txtSaldoLimite.Value = CDec(txtLimiteCredito.Value) - CDec(txtSaldo.Value)
+            txtSaldoLimite.Visible = True
+        End If
+
+        Totais()
+        AtualizaGrid()
+        Me.txtTotalLiquidar.Value = 0
+
     End Sub
 
-    ''' <summary>Refreshes the grid from the last query (chkSomenteAberto).</summary>
+    ''' <summary>
+    ''' Late interest and fine on an open balance paid on byDataPgto: none up to the grace days
+    ''' (DiasCarenciaJuro, and the customer's ForcliToleranciaAtraso); past them the branch's
+    ''' TaxaJuroMensal % a month, per day since the due date, plus MultaPorAtraso % once the delay
+    ''' passes DiasMulta days. Example: 100,00 twenty days late at 3% and 2% gives 2,00 + 2,00.
+    ''' </summary>
+    Public Function CalculaJuroAtraso(ByVal bySaldo As Decimal, ByVal byDataVcto As Date, ByVal byDataPgto As Date) As Decimal
+
+        Dim nDias As Long = DateDiff(DateInterval.Day, byDataVcto.Date, byDataPgto.Date)
+        Dim cJuro As Decimal
+
+        If bySaldo <= 0 Or nDias <= 0 Or nDias <= fCarencia Or nDias <= Carencia Then Return 0
+        cJuro = bySaldo * glCommander.ValNull(gltblFilial("TaxaJuroMensal"), "**") / 100 / 30 * nDias
+        If nDias > fDiasMulta Then cJuro = cJuro + bySaldo * glCommander.ValNull(gltblFilial("MultaPorAtraso"), "**") / 100
+        Return Math.Round(cJuro, 2)
+
+    End Function
+
+    ''' <summary>Refreshes the grid from this terminal's ExtratoCC rows (only open ones with chkSomenteAberto).</summary>
     Private Sub AtualizaGrid()
-        Throw New NotImplementedException("Extrato do cliente: AtualizaGrid")
+
+        Dim lData As Recordset = New Recordset, lTabela As DataTable, sCmd As String
+
+        sCmd = "SELECT Controle, Titulo, Parc, Serie, Filial, DataVcto, SaldoParcela, JuroAtraso, PgtoComJuro, PgtoSemJuro, Comentario, COr, AutoNumero"
+        sCmd = sCmd & " FROM ExtratoCC WHERE IDTerminal = " & glCommander.IDTerminal
+        If chkSomenteAberto.Checked Then sCmd = sCmd & " AND SaldoParcela > 0"
+        sCmd = sCmd & " ORDER BY DataVcto, AutoNumero"
+        lData.OpenService(sCmd, "ExtratoCC", "CRP0001", False, True, 0)
+
+        ' The two settle flags (0/255 in ExtratoCC) show as check boxes.
+        lTabela = lData.DataTable.Clone()
+        lTabela.Columns("PgtoComJuro").DataType = GetType(Boolean)
+        lTabela.Columns("PgtoSemJuro").DataType = GetType(Boolean)
+        For Each lLinha As DataRow In lData.DataTable.Rows
+            lTabela.Rows.Add(lLinha.ItemArray.Select(Function(v, i) If(lTabela.Columns(i).DataType Is GetType(Boolean), CObj(v <> 0), v)).ToArray())
+        Next
+
+        fPorMarcar = False
+        grd.AutoGenerateColumns = True
+        grd.AllowUserToAddRows = False
+        grd.RowHeadersVisible = False
+        grd.DataSource = lTabela
+        For Each lColuna As DataGridViewColumn In grd.Columns
+            lColuna.ReadOnly = Not (lColuna.Name = "PgtoComJuro" Or lColuna.Name = "PgtoSemJuro")
+        Next
+        grd.Columns("SaldoParcela").DefaultCellStyle.Format = "#,##0.00"
+        grd.Columns("JuroAtraso").DefaultCellStyle.Format = "#,##0.00"
+        grd.Columns("COr").Visible = False
+        grd.Columns("AutoNumero").Visible = False
+        cmdNenhumReg.Visible = (grd.RowCount = 0)
+        fPorMarcar = True
+
     End Sub
 
-    ''' <summary>cmdLiquidar runs it instead of frmLiquidacao when LiquidacaoMultiplaDeTitulos is 1.</summary>
+    ''' <summary>Writes the settle flags of a grid row to its ExtratoCC row, where the settlement reads them.</summary>
+    Private Sub GravaMarcacao(ByVal byRowIndex As Integer)
+
+        Dim lGuid As Guid = NewGuid(), lRow As DataGridViewRow = grd.Rows(byRowIndex)
+
+        While Not ExecuteService("UPDATE ExtratoCC SET PgtoComJuro = " & If(lRow.Cells("PgtoComJuro").Value = True, 255, 0) & ", PgtoSemJuro = " & If(lRow.Cells("PgtoSemJuro").Value = True, 255, 0) &
+                                 " WHERE AutoNumero = " & lRow.Cells("AutoNumero").Value, "CRP0001", lGuid, False, True)
+        End While
+
+    End Sub
+
+    ''' <summary>
+    ''' cmdLiquidar runs it instead of frmLiquidacao when LiquidacaoMultiplaDeTitulos is 1: the marked
+    ''' titles go straight to the settlement, paid on the server's date.
+    ''' </summary>
     Private Sub LiquidacaoMultipla()
-        Throw New NotImplementedException("Extrato do cliente: LiquidacaoMultipla")
+
+        Dim lData As Recordset = New Recordset
+
+        lData.OpenService("SELECT GETDATE()", "Data", "GERAL", False, True, 0)
+        frmLiquidacaoManutencao.pbDataPgto = Format(CDate(lData.Fields(0)), "dd/MM/yyyy")
+        frmLiquidacaoManutencao.ShowDialog()
+
     End Sub
 
-    ''' <summary>cmdLiquidar stops when this returns False.</summary>
+    ''' <summary>
+    ''' cmdLiquidar stops when this returns False: an operator limited to one side of the current
+    ''' account (OperadorContaCorrente, R or P) settles only titles of that side.
+    ''' </summary>
     Private Function VerificaPermissoesForcli() As Boolean
-        Throw New NotImplementedException("Extrato do cliente: VerificaPermissoesForcli")
+
+        Dim sConta As String = OperadorContaCorrente()
+
+        If sConta <> "" And sConta <> Microsoft.VisualBasic.Left(cmbRecPag.Text, 1) Then
+            MsgBox("Operador não tem permissão para liquidar contas a " & LCase(cmbRecPag.Text) & ".", MsgBoxStyle.Critical, "Mensagem")
+            Return False
+        End If
+        Return True
+
     End Function
 
-    ''' <summary>Whether the operator may reach the branch (frmLiquidacaoManutencao, per title row).</summary>
+    ''' <summary>
+    ''' Whether the operator may reach the branch (frmLiquidacaoManutencao, per title row): an operator
+    ''' with no OperadorFilial rows reaches every branch, otherwise only those listed.
+    ''' </summary>
     Public Function OperadorPermissaoFilial(ByVal byOperador As Long, ByVal byFilial As Integer) As Boolean
-        Throw New NotImplementedException("Extrato do cliente: OperadorPermissaoFilial")
+
+        Dim lData As Recordset = New Recordset
+
+        lData.OpenService("SELECT Filial FROM OperadorFilial WHERE Operador = " & byOperador, "OperadorFilial", "GERAL", False, True, 0)
+        If lData.EOF Then Return True
+        While Not lData.EOF
+            If lData.Fields("Filial") = byFilial Then Return True
+            lData.MoveNext()
+        End While
+        Return False
+
     End Function
 
-    ''' <summary>The open amount of one instalment (frmLiquidacaoManutencao compares it with 0).</summary>
+    ''' <summary>
+    ''' The open amount of one instalment: its entries signed by TipoContas.TipoAcao (the instalment +,
+    ''' payments and discounts -, interest and change +). frmLiquidacaoManutencao compares it with 0.
+    ''' </summary>
     Public Function ValorTituloEmAberto(ByVal byControleTitulo As Double, ByVal byParcela As Integer) As Decimal
-        Throw New NotImplementedException("Extrato do cliente: ValorTituloEmAberto")
+
+        Dim lData As Recordset = New Recordset
+
+        lData.OpenService("SELECT ISNULL(SUM(TituloParcelas.Valor * TipoContas.TipoAcao), 0) AS Saldo FROM TituloParcelas INNER JOIN TipoContas ON TituloParcelas.Tipo = TipoContas.Codigo" &
+                          " WHERE TituloParcelas.ControleTitulo = " & byControleTitulo & " AND TituloParcelas.Parcela = " & byParcela, "TituloParcelas", "CRP0001", False, True, 0)
+        Return glCommander.ValNull(lData.Fields("Saldo"), "**")
+
     End Function
 
 End Class

@@ -274,7 +274,10 @@ Partial Public Class frmLiquidacaoManutencao
         Else
             MontaGrid()
             AtualizaGrid()
+            ' The payment date the caller set is kept for frmLiquidacaoCadastro.
+            Dim sDataPgto As String = pbDataPgto
             LimpaVariaveis()
+            pbDataPgto = sDataPgto
         End If
 
 

@@ -175,7 +175,8 @@ Public Class Servico
         Dim vTabela As New DataTable(If(String.IsNullOrEmpty(byTabela), "Tabela", byTabela))
         Dim vLinhas As New List(Of Object())
         Dim vTipos As String()
-        Using vComando As New SQLiteCommand(TSQL.Traduzir(bySql, vBase, Usuario), Conexao(vBase)), vLeitor = vComando.ExecuteReader()
+        Dim vSql = If(Procedimentos.RetornaIDTerminal(bySql, Conexao(vBase), vBase), bySql)
+        Using vComando As New SQLiteCommand(TSQL.Traduzir(vSql, vBase, Usuario), Conexao(vBase)), vLeitor = vComando.ExecuteReader()
             vTipos = Enumerable.Range(0, vLeitor.FieldCount).Select(Function(i) vLeitor.GetDataTypeName(i)).ToArray
             For i = 0 To vLeitor.FieldCount - 1
                 Dim vNome = vLeitor.GetName(i), n = 1
@@ -224,6 +225,8 @@ Public Class Servico
             Case "BLOB", "IMAGE", "VARBINARY", "BINARY" : Return GetType(Byte())
         End Select
         Dim vNaoNulos = byValores.Where(Function(v) Not IsDBNull(v)).ToList
+        ' Uma expressão (MIN(Data), ...) sobre datas gravadas 'yyyy/MM/dd HH:mm:ss.fff' é data, como no SQL Server.
+        If vNaoNulos.Count > 0 AndAlso vNaoNulos.All(Function(v) TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^\d{4}/\d{2}/\d{2} \d{2}:\d{2}:\d{2}\.\d{3}$")) Then Return GetType(DateTime)
         If vNaoNulos.Count = 0 OrElse vNaoNulos.Any(Function(v) TypeOf v Is String) Then Return GetType(String)
         If vNaoNulos.All(Function(v) TypeOf v Is Long) Then Return GetType(Long)
         If vNaoNulos.All(Function(v) TypeOf v Is Long OrElse TypeOf v Is Double) Then Return GetType(Double)
@@ -272,7 +275,7 @@ Public Class Servico
         Dim vChave = byGuid.ToString & ControlChars.Lf & vBase & ControlChars.Lf & bySql
         Dim vResposta As Long
         If byGuid <> Guid.Empty AndAlso fLotes.TryGetValue(vChave, vResposta) Then Return vResposta
-        Dim vSql = TSQL.Traduzir(bySql, vBase, Usuario)
+        Dim vSql = TSQL.Traduzir(If(Procedimentos.Exclusao(bySql), bySql), vBase, Usuario)
         Dim vConexao = Conexao(vBase)
         Using vTransacao = vConexao.BeginTransaction(), vComando As New SQLiteCommand(vSql, vConexao, vTransacao)
             If Regex.IsMatch(vSql, "@Controle\b", RegexOptions.IgnoreCase) Then

@@ -4,7 +4,7 @@
 
 CREATE TABLE Empresa (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, TaxaJuroMensal MONEY DEFAULT 0,
   MultaPorAtraso MONEY DEFAULT 0, TipoEmpresaConfiguracao TINYINT DEFAULT 0);
-INSERT INTO Empresa VALUES (1, 'CALDARIO TESTE LTDA', 0, 0, 0);
+INSERT INTO Empresa VALUES (1, 'CALDARIO TESTE LTDA', 3, 2, 0);
 
 CREATE TABLE ConfigRelatorio (Chave VARCHAR(200) COLLATE NOCASE PRIMARY KEY, Dado TEXT COLLATE NOCASE);
 INSERT INTO ConfigRelatorio VALUES ('SENHA BD', 'CALDARIO'), ('FilialProtocolo', '0'),
@@ -99,7 +99,8 @@ CREATE TABLE Forcli (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, Ra
   LimiteCredito MONEY DEFAULT 0, CodPais SMALLINT DEFAULT 1058, Inativo TINYINT DEFAULT 0, ClassificacaoICMS TINYINT DEFAULT 0,
   Observacoes TEXT COLLATE NOCASE DEFAULT '', DataRevisaoCadastro DATETIME, DiaDoVcto TINYINT DEFAULT 0,
   BloquearVenda TINYINT DEFAULT 0, Senha VARCHAR(10) COLLATE NOCASE DEFAULT '', PermiteDescontoPrecoPromocional SMALLINT DEFAULT 0,
-  NFeNFCeValorUnitarioLiquido TINYINT DEFAULT 0, Grupo INT DEFAULT 0, DataNasc DATETIME);
+  NFeNFCeValorUnitarioLiquido TINYINT DEFAULT 0, Grupo INT DEFAULT 0, DataNasc DATETIME,
+  Fax VARCHAR(20) COLLATE NOCASE DEFAULT '', EmailNFe VARCHAR(200) COLLATE NOCASE DEFAULT '', EmailCTe VARCHAR(200) COLLATE NOCASE DEFAULT '');
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF) VALUES (1, 'CONSUMIDOR FINAL', 'CONSUMIDOR FINAL', 'SAO PAULO', 3550308, 'SP');
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro, Cidade, CodigoCidade, CEP, UF, DDDFone, Fone,
   Documento, TipoDocumento, LimiteCredito, DiaDoVcto, DataNasc)
@@ -236,3 +237,57 @@ CREATE TABLE Motivo (Codigo INT PRIMARY KEY, Nome VARCHAR(100) COLLATE NOCASE NO
 INSERT INTO Motivo (Codigo, Nome, Tipo) VALUES (1, 'DESISTENCIA DO CLIENTE', 1);
 CREATE TABLE Textos (Codigo INT PRIMARY KEY, Nome TEXT COLLATE NOCASE);
 CREATE TABLE CompumateModulosContrato (Documento VARCHAR(18) COLLATE NOCASE, Modulo INT);
+
+-- Cliente, extrato e liquidação: listas de pesquisa, operador e tipos da liquidação, vale troco devolvido, contatos,
+-- permissões do formulário ExtratoCliente, CEP, e a sequência do procedimento RetornaIDTerminal.
+INSERT INTO ConfigRelatorio VALUES ('TIPOTROCO', '66'), ('TIPOPGTODINHEIRO', '1'), ('LiquidacaoMultiplaDeTitulos', '0'),
+  ('DiasMulta', '0'), ('DiasCarenciaJuro', '0');
+INSERT INTO ListaPesquisa (Codigo, NomeLista, Titulo, Base, Tabela, [FROM], [WHERE], WhereParam, Observacao, [ORDER], PesquisarPor, ListaGrande, FROMSQL, NDigitosPesquisa, [GROUP]) VALUES
+  (2, 'FORCLI', 'Clientes', 'GERAL', 'Forcli', 'Forcli', 'Forcli.Inativo = 0', '', '', 'Forcli.Nome', 'Forcli.Nome', 0, '', 0, ''),
+  (3, 'FILIAL', 'Filiais', 'CRP0001', 'Filial', 'Filial', 'Filial.Inativo = 0', '', '', 'Filial.Nome', 'Filial.Nome', 0, '', 0, ''),
+  (4, 'CIDADE', 'Cidades', 'GERAL', 'Cidade', 'Cidade', '', '', '', 'Cidade.Nome', 'Cidade.Nome', 0, '', 0, ''),
+  (5, 'LIVPAISES', 'Países', 'GERAL', 'LivPaises', 'LivPaises', '', '', '', 'LivPaises.Nome', 'LivPaises.Nome', 0, '', 0, '');
+INSERT INTO ListaPesquisaItem (CodigoLista, Campo, Descricao, Numero, Decimais, Tamanho, Ordem) VALUES
+  (2, 'Forcli.Codigo', 'Código', 1, 0, 1000, 1), (2, 'Forcli.Nome', 'Nome', 2, 0, 4000, 2), (2, 'Forcli.Documento', 'Documento', 3, 0, 2000, 3),
+  (3, 'Filial.Codigo', 'Código', 1, 0, 1000, 1), (3, 'Filial.Nome', 'Nome', 2, 0, 4000, 2),
+  (4, 'Cidade.Codigo', 'Código', 1, 0, 1200, 1), (4, 'Cidade.Nome', 'Nome', 2, 0, 4000, 2), (4, 'Cidade.UF', 'UF', 3, 0, 500, 3),
+  (5, 'LivPaises.Codigo', 'Código', 1, 0, 1000, 1), (5, 'LivPaises.Nome', 'Nome', 2, 0, 4000, 2);
+ALTER TABLE Operador ADD DescontoMaximoLiquidacao MONEY DEFAULT 0;
+ALTER TABLE TipoContasGeral ADD Inativo TINYINT DEFAULT 0;
+ALTER TABLE TipoContasGeral ADD FormaPgtoVinculada INT DEFAULT 0;
+INSERT INTO TipoContasGeral (Codigo, Nome, TipoAcao, Grupo) VALUES (10, 'VENDA A PRAZO', 1, 1), (60, 'DESCONTO', -1, 2), (65, 'JUROS', 1, 3), (66, 'TROCO', 0, 3);
+ALTER TABLE CondicoesPgto ADD ClienteParaFaturamento INT DEFAULT 0;
+ALTER TABLE CondicoesPgto ADD TipoContasClienteParaFaturamento INT DEFAULT 0;
+ALTER TABLE ValeTroco ADD DataRetorno DATETIME;
+ALTER TABLE ValeTroco ADD CaixaRetorno INT DEFAULT 0;
+ALTER TABLE ValeTroco ADD TerminalRetorno INT DEFAULT 0;
+ALTER TABLE ValeTroco ADD FilialRetorno INT DEFAULT 0;
+ALTER TABLE ValeTroco ADD OperadorRetorno INT DEFAULT 0;
+ALTER TABLE ValeTroco ADD ValorUtilizado MONEY DEFAULT 0;
+ALTER TABLE ValeTroco ADD DataAlt DATETIME;
+ALTER TABLE ValeTroco ADD OperadorAlt INT;
+CREATE TABLE CRPEmpresa (Codigo INT PRIMARY KEY, EmpresaCTB INT DEFAULT 0, ContaJuroR INT DEFAULT 0, ContaJuroP INT DEFAULT 0);
+INSERT INTO CRPEmpresa (Codigo) VALUES (1);
+CREATE TABLE Situacao (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE);
+INSERT INTO Situacao VALUES (1, 'EM CARTEIRA');
+CREATE TABLE OperadorEsquema (CodOperador INT, Esquema INT);
+CREATE TABLE Formulario (Sistema INT, Esquema INT, CodProg INT);
+CREATE TABLE CadProg (Codigo INT PRIMARY KEY, Formulario VARCHAR(50) COLLATE NOCASE);
+CREATE TABLE FormularioPermissao (Sistema INT, Esquema INT, Formulario VARCHAR(50) COLLATE NOCASE, CodigoPermissao INT);
+CREATE TABLE OperadorFilial (Operador INT, Filial INT);
+CREATE TABLE SequenciaTerminal (Terminal INT PRIMARY KEY, Ultimo INT DEFAULT 0);
+CREATE TABLE Contato (Controle INT PRIMARY KEY, OrigemTabela VARCHAR(30) COLLATE NOCASE, OrigemCodigo INT, Contato VARCHAR(60) COLLATE NOCASE,
+  DDI VARCHAR(5) COLLATE NOCASE DEFAULT '', DDD VARCHAR(5) COLLATE NOCASE DEFAULT '', Fone VARCHAR(20) COLLATE NOCASE DEFAULT '',
+  Email VARCHAR(200) COLLATE NOCASE DEFAULT '', DataNasc DATETIME, DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE ContatoTipoCad (Codigo INT PRIMARY KEY, Nome VARCHAR(30) COLLATE NOCASE, Inativo TINYINT DEFAULT 0);
+INSERT INTO ContatoTipoCad VALUES (1, 'Comercial', 0), (2, 'Financeiro', 0), (3, 'NF-e', 0), (6, 'WhatsApp', 0), (7, 'Celular', 0);
+CREATE TABLE ContatoTipo (Controle INT PRIMARY KEY, ContatoControle INT, Tipo INT, DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE Telefone (Controle INT PRIMARY KEY, Codigo INT, TabelaOrigem VARCHAR(30) COLLATE NOCASE, Tipo INT DEFAULT 0,
+  DDD VARCHAR(5) COLLATE NOCASE DEFAULT '', Fone VARCHAR(20) COLLATE NOCASE DEFAULT '', Contato VARCHAR(60) COLLATE NOCASE DEFAULT '',
+  DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE Email (Controle INT PRIMARY KEY, Forcli INT, Tipo VARCHAR(30) COLLATE NOCASE DEFAULT '', Email VARCHAR(200) COLLATE NOCASE,
+  DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE CEP (CEP VARCHAR(9) COLLATE NOCASE PRIMARY KEY, Endereco VARCHAR(60) COLLATE NOCASE, Bairro VARCHAR(40) COLLATE NOCASE,
+  CodigoCidade INT, UF VARCHAR(2) COLLATE NOCASE);
+INSERT INTO CEP VALUES ('01310100', 'AVENIDA PAULISTA', 'BELA VISTA', 3550308, 'SP'), ('20040002', 'RUA DA ASSEMBLEIA', 'CENTRO', 3304557, 'RJ');
+
