@@ -120,17 +120,18 @@ Partial Public Class frmExtratoCliente
 
         Dim lData As Recordset = New Recordset, lGuid As Guid = NewGuid()
 
+        ' Only open instalments: a paid one marked makes the settlement stop ("liquidado em outro terminal").
         Select Case MsgBox("Considerar o Juro por Atraso (se tiver) ?", MsgBoxStyle.Question + vbYesNo, "Mensagem")
 
             Case MsgBoxResult.Yes
                 fComJuro = True
-                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 255, PgtoSemJuro = 0 WHERE IDterminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 255, PgtoSemJuro = 0 WHERE IDterminal = " & glCommander.IDTerminal & " AND SaldoParcela > 0", "CRP0001", lGuid, False, True)
                 End While
                 lData.OpenService("Select isnull(sum(saldoparcela),0) as valor from ExtratoCC where IDterminal = " & glCommander.IDTerminal, "ExtratoCC", "CRP0001", False, True, 0)
 
             Case Else
                 fComJuro = False
-                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 0, PgtoSemJuro = 255 WHERE IDterminal = " & glCommander.IDTerminal, "CRP0001", lGuid, False, True)
+                While Not ExecuteService("UPDATE ExtratoCC SET Apagar = 0, PgtoComJuro = 0, PgtoSemJuro = 255 WHERE IDterminal = " & glCommander.IDTerminal & " AND SaldoParcela > 0", "CRP0001", lGuid, False, True)
                 End While
                 lData.OpenService("SELECT ISNULL(SUM(SaldoParcela - JuroAtraso),0) AS Valor FROM ExtratoCC WHERE IDterminal = " & glCommander.IDTerminal, "ExtratoCC", "CRP0001", False, True, 0)
 
@@ -147,6 +148,8 @@ Partial Public Class frmExtratoCliente
         Dim lData As Recordset = New Recordset, lLin As Integer
 
         lData.OpenService("Select * from extratocc where saldoparcela > 0 and IDterminal = " & glCommander.IDTerminal & " order by datavcto, autonumero", "ExtratoCC", "CRP0001", False, True, 0)
+        ' The marks come from ExtratoCC here, so grd_CellValueChanged must not write them back.
+        fPorMarcar = False
         lData.MoveFirst()
         While Not lData.EOF
             For lLin = 0 To Me.grd.RowCount - 1
@@ -171,6 +174,7 @@ Partial Public Class frmExtratoCliente
             Next
             lData.MoveNext()
         End While
+        fPorMarcar = True
 
     End Sub
 

@@ -272,12 +272,13 @@ Partial Public Class frmLiquidacaoManutencao
         If VerificaParcelas() = False Then
             Me.Close()
         Else
-            MontaGrid()
-            AtualizaGrid()
-            ' The payment date the caller set is kept for frmLiquidacaoCadastro.
+            ' Leftover payments of this terminal are cleared before the grid reads them; the payment
+            ' date the caller set is kept for frmLiquidacaoCadastro.
             Dim sDataPgto As String = pbDataPgto
             LimpaVariaveis()
             pbDataPgto = sDataPgto
+            MontaGrid()
+            AtualizaGrid()
         End If
 
 
