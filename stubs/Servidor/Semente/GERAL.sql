@@ -252,6 +252,8 @@ INSERT INTO ListaPesquisaItem (CodigoLista, Campo, Descricao, Numero, Decimais, 
   (3, 'Filial.Codigo', 'Código', 1, 0, 1000, 1), (3, 'Filial.Nome', 'Nome', 2, 0, 4000, 2),
   (4, 'Cidade.Codigo', 'Código', 1, 0, 1200, 1), (4, 'Cidade.Nome', 'Nome', 2, 0, 4000, 2), (4, 'Cidade.UF', 'UF', 3, 0, 500, 3),
   (5, 'LivPaises.Codigo', 'Código', 1, 0, 1000, 1), (5, 'LivPaises.Nome', 'Nome', 2, 0, 4000, 2);
+-- A lista aberta pelo serviço (MontaListaSQL) ordena por ListaPesquisaItem.Controle.
+ALTER TABLE ListaPesquisaItem ADD Controle INT;
 ALTER TABLE Operador ADD DescontoMaximoLiquidacao MONEY DEFAULT 0;
 ALTER TABLE TipoContasGeral ADD Inativo TINYINT DEFAULT 0;
 ALTER TABLE TipoContasGeral ADD FormaPgtoVinculada INT DEFAULT 0;
