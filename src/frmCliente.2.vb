@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 
+Imports CentralCompumate.Net
 Imports CentralCompumate.Net.clsCentralCompumate
 
 Imports CentralNFe.Net
@@ -106,20 +107,331 @@ Partial Public Class frmCliente
 
     End Sub
 
+    Private Sub frmCliente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        fAtivo = False
+
+        lblTitulo.BackColor = glCaldaRioCor
+
+        ' The customer is read from the back office, where the register is kept; city and
+        ' country come from the local copy of the carga.
+        txtCodigo.Service = glServico
+        txtCodigo.Base = "GERAL"
+        txtCodigo.ListaPesquisa = "Forcli"
+        txtCodigo.Sql = "SELECT Forcli.* FROM Forcli WHERE Forcli.Codigo = ?"
+
+        txtCidade.SQLite = True
+        txtCidade.ListaPesquisa = "cidade"
+        txtCidade.Base = SQLiteFunctions.dbGeralLite.NetConnectionString
+        txtCidade.Sql = "SELECT Codigo, Nome, UF FROM Cidade WHERE Codigo = ?"
+        txtCidade.txtNome = txtNomeCidade
+
+        txtPais.SQLite = True
+        txtPais.ListaPesquisa = "livpaises"
+        txtPais.Base = SQLiteFunctions.dbGeralLite.NetConnectionString
+        txtPais.Sql = "SELECT Codigo, Nome FROM LivPaises WHERE Codigo = ?"
+        txtPais.txtNome = txtNomePais
+
+        Limpar()
+
+    End Sub
+
+    Private Sub frmCliente_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        Select Case e.KeyCode
+            Case Keys.F1, Keys.F2, Keys.F3, Keys.F4, Keys.F5, Keys.F6, Keys.Escape
+                e.Handled = True
+                ProcessaEvento(e.KeyCode)
+        End Select
+    End Sub
+
     ''' <summary>
-    ''' The form's key dispatcher (key codes, as frmMotivo.ProcessaEvento). Activated sends 113
-    ''' (F2) to load the record when another form opened this one.
+    ''' The form's key dispatcher (key codes, as frmMotivo.ProcessaEvento): F1 help, F2 new, F3 save,
+    ''' F4 list of the field, F5 change, F6 Cresce Vendas, ESC undo or leave. Activated sends 113
+    ''' (F2) when another form opened this one.
     ''' </summary>
     Public Sub ProcessaEvento(ByVal KeyCode As Integer)
-        Throw New NotImplementedException("Cliente: ProcessaEvento")
+
+        Select Case KeyCode
+            Case Keys.F1
+                Dim frmTeclado As New frmTeclasAtalho(Me.Name)
+                frmTeclado.ShowDialog()
+
+            Case Keys.F2
+                Limpar()
+                fTipo = "N"
+                Habilitar(True)
+                txtNome.Focus()
+
+            Case Keys.F3
+                If fTipo <> "" Then Gravar()
+
+            Case Keys.F4
+                If TypeOf ActiveControl Is TextBox.Net.TextBoxEx Then
+                    PDV.ProcuraCadastroGeral(CType(ActiveControl, TextBox.Net.TextBoxEx), "", "")
+                    If ActiveControl Is txtCodigo Then MostraDados()
+                End If
+
+            Case Keys.F5
+                If fCodigo > 0 Then
+                    fTipo = "A"
+                    Habilitar(True)
+                    txtNome.Focus()
+                End If
+
+            Case Keys.F6
+                ' Cresce Vendas is consulted with the customer's document, as at the sale screen.
+                If glCresceVendasHabilitado And glCommander.SoNumeros(txtDocumento.Text, "") <> "" Then
+                    frmFrenteDeCaixaNova.ProcuraCliente(glCommander.SoNumeros(txtDocumento.Text, ""))
+                End If
+
+            Case Keys.Escape
+                ' Undo a new or changed record; with nothing being edited, leave.
+                If fTipo <> "" Then
+                    Limpar()
+                    txtCodigo.Text = fCodigoAnt
+                    MostraDados()
+                Else
+                    Me.Close()
+                End If
+
+        End Select
+
     End Sub
 
     ''' <summary>
     ''' Puts the customer on the current sale; frmOutrosDados calls it on the default instance with
-    ''' (txtCliente.Text, 0) and stops when it returns False.
+    ''' (txtCliente.Text, 0) and stops when it returns False. byOpcao is 0 at its only caller.
     ''' </summary>
     Public Function AtribuirCodigoCliente(ByVal byCodigo As String, ByVal byOpcao As Integer) As Boolean
-        Throw New NotImplementedException("Cliente: AtribuirCodigoCliente")
+
+        Dim lTbl As New RecordsetSQLite
+
+        If Val(byCodigo) > 0 Then
+            lTbl.Open("SELECT Codigo, Documento, BloquearVenda, Inativo FROM Forcli WHERE Codigo = " & Val(byCodigo), SQLiteFunctions.dbGeralLite, True, 0, 10, 0)
+            If lTbl.EOF Then
+                MsgBox("Cliente não cadastrado!", MsgBoxStyle.Exclamation, "Mensagem")
+                Return False
+            End If
+            If glCommander.ValNull(lTbl("BloquearVenda"), "**") = 1 Or glCommander.ValNull(lTbl("Inativo"), "**") = 1 Then
+                MsgBox("Cliente bloqueado ou inativo!", MsgBoxStyle.Exclamation, "Mensagem")
+                Return False
+            End If
+            glMovimentoForcli = lTbl("Codigo")
+            glMovimentoForcliDocumento = glCommander.ValNull(lTbl("Documento"), "")
+        Else
+            glMovimentoForcli = 0
+            glMovimentoForcliDocumento = ""
+        End If
+
+        If glEmVenda = True And glTblMovimento.EOF = False Then
+            Dim lRs As New Recordset
+            lRs.Add("", Nothing, Recordset.TP.PROGRAMA)
+            lRs.Add("Forcli", glMovimentoForcli, Recordset.TP.NUMERO)
+            lRs.Add("DocumentoECF", glMovimentoForcliDocumento, Recordset.TP.STRING)
+            lRs.Add("DataAlt", Today & " " & TimeOfDay, Recordset.TP.DATAHORA)
+            lRs.Add("OperadorAlt", glCodigoOperador, Recordset.TP.NUMERO)
+            SQLiteFunctions.dbCupomLite.Execute("UPDATE Movimento " & lRs.Update(False) & "WHERE Controle = '" & glTblMovimento("Controle").ToString & "'")
+            ' Discounts follow the customer, as when the document is typed at the sale screen.
+            GravaDescontos(False)
+            LerMovimento("")
+        End If
+
+        Return True
+
     End Function
+
+    Private Sub Limpar()
+        fTipo = ""
+        fCodigo = 0
+        txtCodigo.Text = 0
+        For Each vpCampo In {txtNome, txtRazaoSocial, txtRG, txtIE, txtEndereco, txtNumeroEndereco, txtBairro, txtUF, txtFone, txtNomeCidade}
+            vpCampo.Text = ""
+        Next
+        txtCidade.Text = 0
+        txtPais.Text = 1058
+        txtPais.ProcuraCadastro()
+        txtCEP.SetaPadrao()
+        txtDataNasc.SetaPadrao()
+        txtOBS.Text = ""
+        cmbTipoDocumento.SelectedIndex = 1
+        VerificaDocumento()
+        txtDocumento.SetaPadrao()
+        cmbClassificacaoIcms.SelectedIndex = 1
+        Habilitar(False)
+    End Sub
+
+    ''' <summary>The fields take input only while a record is new (F2) or being changed (F5).</summary>
+    Private Sub Habilitar(ByVal byHabilitar As Boolean)
+        gbDados.Enabled = byHabilitar
+        txtCodigo.Enabled = Not byHabilitar
+        cmdLista.Enabled = Not byHabilitar
+    End Sub
+
+    ''' <summary>Shows the customer of txtCodigo, read from the back office.</summary>
+    Private Sub MostraDados()
+
+        Dim lRow As DataRow
+
+        If txtCodigo.Value = 0 Then Exit Sub
+        txtCodigo.ProcuraCadastro()
+        If Not txtCodigo.Existe Then
+            MsgBox("Cliente não cadastrado!", MsgBoxStyle.Exclamation, "Mensagem")
+            Limpar()
+            Exit Sub
+        End If
+        Habilitar(False)
+        lRow = txtCodigo.Tabela
+        fTipo = ""
+        fCodigo = lRow("Codigo")
+        fCodigoAnt = fCodigo
+        txtNome.Text = glCommander.ValNull(lRow("Nome"), "")
+        txtRazaoSocial.Text = glCommander.ValNull(lRow("RazaoSocial"), "")
+        cmbTipoDocumento.SelectedIndex = glCommander.ValNull(lRow("TipoDocumento"), "**")
+        VerificaDocumento()
+        txtDocumento.Value = glCommander.ValNull(lRow("Documento"), "")
+        txtRG.Text = glCommander.ValNull(lRow("RG"), "")
+        txtIE.Text = glCommander.ValNull(lRow("IE"), "")
+        txtCEP.Value = glCommander.ValNull(lRow("CEP"), "")
+        txtEndereco.Text = glCommander.ValNull(lRow("Endereco"), "")
+        txtNumeroEndereco.Text = glCommander.ValNull(lRow("NumeroEndereco"), "")
+        txtBairro.Text = glCommander.ValNull(lRow("Bairro"), "")
+        txtCidade.Text = glCommander.ValNull(lRow("CodigoCidade"), "**")
+        txtCidade.ProcuraCadastro()
+        txtUF.Text = glCommander.ValNull(lRow("UF"), "")
+        txtPais.Text = glCommander.ValNull(lRow("CodPais"), "**")
+        txtPais.ProcuraCadastro()
+        txtFone.Text = glCommander.ValNull(lRow("Fone"), "")
+        cmbClassificacaoIcms.SelectedIndex = glCommander.ValNull(lRow("ClassificacaoICMS"), "**")
+        txtOBS.Text = glCommander.ValNull(lRow("Observacoes"), "")
+        If IsDate(lRow("DataNasc")) Then txtDataNasc.Value = Format(lRow("DataNasc"), "dd/MM/yyyy") Else txtDataNasc.SetaPadrao()
+
+    End Sub
+
+    ''' <summary>
+    ''' Saves the customer on the back office (GERAL Forcli, and ForcliAux for a new one) and on the
+    ''' local base, so the sale finds it before the next carga.
+    ''' </summary>
+    Public Function Gravar() As Boolean
+
+        Dim lRs As New Recordset, lTbl As New Recordset
+        Dim lDocumento As String = ""
+
+        If Trim(txtNome.Text) = "" Then
+            MsgBox("Informe o nome do cliente!", MsgBoxStyle.Exclamation, "Mensagem")
+            txtNome.Focus()
+            Return False
+        End If
+
+        ' CNPJ (1) and CPF (2) must pass their check digits; CEI (3) is free.
+        If glCommander.SoNumeros(txtDocumento.Text, "") <> "" Then lDocumento = txtDocumento.Text
+        If cmbTipoDocumento.SelectedIndex < 2 Then
+            If Not VerificaCGC_CPF(cmbTipoDocumento.SelectedIndex, lDocumento) Then
+                MsgBox(If(cmbTipoDocumento.SelectedIndex = 0, "CNPJ", "CPF") & " inválido!", MsgBoxStyle.Exclamation, "Mensagem")
+                txtDocumento.Focus()
+                Return False
+            End If
+        End If
+
+        If Not VerificaConexaoONLINE() Then
+            MsgBox("Não foi possível se conectar com o servidor.", MsgBoxStyle.Information, "Atenção")
+            Return False
+        End If
+
+        If fTipo = "N" Then
+            If Not OpenService(lTbl, "SELECT ISNULL(MAX(Codigo), 0) + 1 AS Codigo FROM Forcli", "Forcli", "GERAL", False, True, 0) Then Return False
+            fCodigo = lTbl("Codigo")
+        End If
+
+        lRs.Add("", Nothing, Recordset.TP.tpAutomatico)
+        If fTipo = "N" Then lRs.Add("Codigo", fCodigo, Recordset.TP.tpNumero)
+        lRs.Add("Nome", Trim(txtNome.Text), Recordset.TP.tpTexto)
+        lRs.Add("RazaoSocial", If(Trim(txtRazaoSocial.Text) = "", Trim(txtNome.Text), Trim(txtRazaoSocial.Text)), Recordset.TP.tpTexto)
+        lRs.Add("TipoDocumento", cmbTipoDocumento.SelectedIndex, Recordset.TP.tpNumero)
+        lRs.Add("Documento", lDocumento, Recordset.TP.tpTexto)
+        lRs.Add("RG", txtRG.Text, Recordset.TP.tpTexto)
+        lRs.Add("IE", txtIE.Text, Recordset.TP.tpTexto)
+        lRs.Add("CEP", glCommander.SoNumeros(txtCEP.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("Endereco", txtEndereco.Text, Recordset.TP.tpTexto)
+        lRs.Add("NumeroEndereco", txtNumeroEndereco.Text, Recordset.TP.tpTexto)
+        lRs.Add("Bairro", txtBairro.Text, Recordset.TP.tpTexto)
+        lRs.Add("CodigoCidade", txtCidade.Value, Recordset.TP.tpNumero)
+        lRs.Add("Cidade", txtNomeCidade.Text, Recordset.TP.tpTexto)
+        lRs.Add("UF", txtUF.Text, Recordset.TP.tpTexto)
+        lRs.Add("CodPais", txtPais.Value, Recordset.TP.tpNumero)
+        lRs.Add("Fone", txtFone.Text, Recordset.TP.tpTexto)
+        lRs.Add("ClassificacaoICMS", Math.Max(cmbClassificacaoIcms.SelectedIndex, 0), Recordset.TP.tpNumero)
+        lRs.Add("Observacoes", txtOBS.Text, Recordset.TP.tpTexto)
+        lRs.Add("DataNasc", If(IsDate(txtDataNasc.Text), txtDataNasc.Text, Nothing), Recordset.TP.tpData)
+
+        If fTipo = "N" Then
+            If Not ExecuteService("INSERT INTO Forcli " & lRs.Insert(False), "GERAL", Guid.NewGuid, False, True) Then Return False
+            ExecuteService("INSERT INTO ForcliAux (Forcli) VALUES (" & fCodigo & ")", "GERAL", Guid.NewGuid, False, True)
+            SQLiteFunctions.dbGeralLite.Execute("INSERT INTO Forcli " & lRs.Insert(False))
+        Else
+            If Not ExecuteService("UPDATE Forcli " & lRs.Update(False) & " WHERE Codigo = " & fCodigo, "GERAL", Guid.NewGuid, False, True) Then Return False
+            SQLiteFunctions.dbGeralLite.Execute("UPDATE Forcli " & lRs.Update(False) & " WHERE Codigo = " & fCodigo)
+        End If
+
+        txtCodigo.Text = fCodigo
+        MostraDados()
+        Return True
+
+    End Function
+
+    Private Sub txtCodigo_LostFocus(sender As Object, e As EventArgs) Handles txtCodigo.LostFocus
+        If fTipo = "" And txtCodigo.Value <> fCodigo Then MostraDados()
+    End Sub
+
+    Private Sub txtCidade_LostFocus(sender As Object, e As EventArgs) Handles txtCidade.LostFocus
+        txtCidade.ProcuraCadastro()
+        If txtCidade.Existe Then txtUF.Text = txtCidade.Tabela("UF")
+    End Sub
+
+    Private Sub txtPais_LostFocus(sender As Object, e As EventArgs) Handles txtPais.LostFocus
+        txtPais.ProcuraCadastro()
+    End Sub
+
+    Private Sub cmbTipoDocumento_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTipoDocumento.SelectedIndexChanged
+        VerificaDocumento()
+    End Sub
+
+    Private Sub cmdLista_Click(sender As Object, e As EventArgs) Handles cmdLista.Click
+        PDV.ProcuraCadastroGeral(txtCodigo, "", "")
+        MostraDados()
+    End Sub
+
+    Private Sub cmdListaCidade_Click(sender As Object, e As EventArgs) Handles cmdListaCidade.Click
+        PDV.ProcuraCadastroGeral(txtCidade, "", "")
+        If txtCidade.Existe Then txtUF.Text = txtCidade.Tabela("UF")
+    End Sub
+
+    Private Sub cmdListaPais_Click(sender As Object, e As EventArgs) Handles cmdListaPais.Click
+        PDV.ProcuraCadastroGeral(txtPais, "", "")
+    End Sub
+
+    Private Sub cmdContatos_Click(sender As Object, e As EventArgs) Handles cmdContatos.Click
+        If fCodigo = 0 Then Exit Sub
+        Dim frmContatos As New frmClienteContatos
+        frmContatos.pbCodCliente = fCodigo
+        frmContatos.pbCodigoPais = txtPais.Value
+        frmContatos.ShowDialog()
+    End Sub
+
+    ''' <summary>The customer's open balance (PDV.BuscarSaldo) against the credit limit.</summary>
+    Private Sub cmdSaldoCliente_Click(sender As Object, e As EventArgs) Handles cmdSaldoCliente.Click
+        If fCodigo = 0 Then Exit Sub
+        Dim lSaldo As Decimal = BuscarSaldo(fCodigo)
+        Dim lLimite As Decimal = glCommander.ValNull(CType(txtCodigo.Tabela, DataRow)("LimiteCredito"), "**")
+        MsgBox("Saldo em aberto: " & Format(lSaldo, "#,##0.00") & vbNewLine & "Limite de crédito: " & Format(lLimite, "#,##0.00") & vbNewLine &
+               "Disponível: " & Format(lLimite - lSaldo, "#,##0.00"), MsgBoxStyle.Information, "Situação Extrato")
+    End Sub
+
+    Private Sub cmdAjuda_Click(sender As Object, e As EventArgs) Handles cmdAjuda.Click
+        ProcessaEvento(Keys.F1)
+    End Sub
+
+    Private Sub cmdFechar_Click(sender As Object, e As EventArgs) Handles cmdFechar.Click
+        Me.Close()
+    End Sub
 
 End Class

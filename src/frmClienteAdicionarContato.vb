@@ -1,8 +1,10 @@
 Option Explicit On
 
+Imports CentralCompumate.Net
+
 ''' <summary>
-''' Adds a contact (phone, WhatsApp, e-mail) to a customer (frmClienteContatos). Shell for now: the
-''' job belongs to a later issue.
+''' Adds a contact (name, phone, WhatsApp, mobile, e-mail) to a customer (frmClienteContatos): one
+''' GERAL Contato row and a ContatoTipo row per type ticked, as frmClienteContatos writes them.
 ''' </summary>
 Public Class frmClienteAdicionarContato
 
@@ -11,7 +13,70 @@ Public Class frmClienteAdicionarContato
     Public Property pbCodCliente As Long
 
     Private Sub frmClienteAdicionarContato_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Throw New NotImplementedException("Cliente: adicionar contato")
+        ' Brazil (1058) dials 55.
+        If Val(pbCodigoPais) = 1058 Or Val(pbCodigoPais) = 0 Then txtDDI.Text = "55"
+    End Sub
+
+    Private Sub frmClienteAdicionarContato_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+        If e.KeyCode = Keys.F3 Then Gravacao()
+    End Sub
+
+    Private Sub cmdSalvar_Click(sender As Object, e As EventArgs) Handles cmdSalvar.Click
+        Gravacao()
+    End Sub
+
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+        Me.Close()
+    End Sub
+
+    Public Sub Gravacao()
+
+        Dim lRs As New Recordset
+        Dim lControle As Double
+
+        If Trim(txtContato.Text) = "" Then
+            MsgBox("Informe o nome do contato!", MsgBoxStyle.Exclamation, "Mensagem")
+            txtContato.Focus()
+            Exit Sub
+        End If
+        If Trim(txtFone.Text) = "" And Trim(txtEmail.Text) = "" Then
+            MsgBox("Informe o telefone ou o e-mail!", MsgBoxStyle.Exclamation, "Mensagem")
+            txtFone.Focus()
+            Exit Sub
+        End If
+
+        lRs.Add("", Nothing, Recordset.TP.tpIdentity)
+        lRs.Add("Controle", "@Controle", Recordset.TP.tpNumerico)
+        lRs.Add("OrigemTabela", "Forcli", Recordset.TP.tpTexto)
+        lRs.Add("OrigemCodigo", pbCodCliente, Recordset.TP.tpNumerico)
+        lRs.Add("Contato", Trim(txtContato.Text), Recordset.TP.tpTexto)
+        lRs.Add("DDI", glCommander.SoNumeros(txtDDI.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("DDD", glCommander.SoNumeros(txtDDD.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("Fone", glCommander.SoNumeros(txtFone.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("Email", Trim(txtEmail.Text), Recordset.TP.tpTexto)
+        glCommander.AtribuirDataOperador(lRs)
+        lControle = Service.ExecuteServiceID("INSERT INTO Contato " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True)
+        If lControle = 0 Then
+            MsgBox("Erro salvando Contato", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        ' The type codes frmClienteContatos reads back: 6 WhatsApp, 7 Celular.
+        For Each vpTipo In {If(chkWhatsApp.Checked, 6, 0), If(chkCelular.Checked, 7, 0)}
+            If vpTipo = 0 Then Continue For
+            lRs.Add("", Nothing, Recordset.TP.tpIdentity)
+            lRs.Add("Controle", "@Controle", Recordset.TP.tpNumerico)
+            lRs.Add("ContatoControle", lControle, Recordset.TP.tpNumerico)
+            lRs.Add("Tipo", vpTipo, Recordset.TP.tpNumerico)
+            glCommander.AtribuirDataOperador(lRs)
+            If Service.ExecuteServiceID("INSERT INTO ContatoTipo " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True) = 0 Then
+                MsgBox("Erro salvando ContatoTipo", MsgBoxStyle.Information, "Mensagem")
+            End If
+        Next
+
+        Me.Close()
+
     End Sub
 
 End Class

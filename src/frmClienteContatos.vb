@@ -308,7 +308,7 @@ Public Class frmClienteContatos
         With grdGridContatos.Columns("Controle")
             .ReadOnly = True
             .DataPropertyName = "Controle"
-            .Width = 0
+            .Width = .MinimumWidth
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -337,7 +337,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("ContatoAnt", "ContatoAnt")
         With grdGridContatos.Columns("ContatoAnt")
             .DataPropertyName = "ContatoAnt"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .ReadOnly = False
@@ -366,7 +366,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("DDIAnt", "DDIAnt")
         With grdGridContatos.Columns("DDIAnt")
             .DataPropertyName = "DDIAnt"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = False
@@ -385,7 +385,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("DDDAnt", "DDDAnt")
         With grdGridContatos.Columns("DDDAnt")
             .DataPropertyName = "DDDAnt"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = False
@@ -405,7 +405,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("FoneAnt", "FoneAnt.ReadOnly = false")
         With grdGridContatos.Columns("FoneAnt")
             .DataPropertyName = "FoneAnt"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = False
@@ -415,7 +415,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("Tipo6", "Tipo6")
         With grdGridContatos.Columns("Tipo6")
             .DataPropertyName = "Tipo6"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = False
@@ -433,7 +433,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("Tipo7", "Tipo7")
         With grdGridContatos.Columns("Tipo7")
             .DataPropertyName = "Tipo7"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = False
@@ -479,7 +479,7 @@ Public Class frmClienteContatos
             grdGridContatos.Columns.Add(vl, vl)
             With grdGridContatos.Columns(vl)
                 .DataPropertyName = vl
-                .Width = 0
+                .Width = .MinimumWidth
                 .Visible = False
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -502,7 +502,7 @@ Public Class frmClienteContatos
         grdGridContatos.Columns.Add("Alterado", "Alterado")
         With grdGridContatos.Columns("Alterado")
             .DataPropertyName = "Alterado"
-            .Width = 0
+            .Width = .MinimumWidth
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .ReadOnly = False

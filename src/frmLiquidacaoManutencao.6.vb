@@ -275,7 +275,7 @@ Partial Public Class frmLiquidacaoManutencao
         With grd.Columns("AutoNumero")
             .ReadOnly = True
             .DataPropertyName = "AutoNumero"
-            .Width = 0
+            .Width = .MinimumWidth
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

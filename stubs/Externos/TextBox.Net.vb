@@ -36,6 +36,9 @@ Namespace TextBox.Net
         Public Property BackColorNormal As Color = Color.Empty
         Public Property BackColorObrigatorio As Color = Color.Empty
         ' Look-up settings, used by ProcuraCadastro.
+        ' The credentials the library sends to the central service, the same as the program's (Service.glUsr/glPwd).
+        Private Const UsuarioServico As String = "DranolixAPP"
+        Private Const SenhaServico As String = "<SERVICE_PASSWORD>"
         Public Property Base As Object
         Public Property Service As Object
         Public Property SQLite As Boolean
@@ -140,19 +143,28 @@ Namespace TextBox.Net
 
         ''' <summary>
         ''' Looks the typed code up with Sql (its "?" takes the code): Tabela becomes the row found, txtNome
-        ''' shows its Nome and Existe says whether one was found. Only SQLite (Base holds the connection
-        ''' string) is served here; the central service's look-up comes with a later issue.
+        ''' shows its Nome and Existe says whether one was found. With SQLite, Base holds the connection
+        ''' string; otherwise Service is the program's central-service client and Base the back-office
+        ''' database, asked with OpenClient (reply: GZip of DataTable.WriteXml with its schema).
         ''' </summary>
         Public Sub ProcuraCadastro()
-            If Not SQLite Then Throw New NotImplementedException("ProcuraCadastro pelo serviço central")
             Dim tabelaLida As New DataTable
-            Using conexao As New System.Data.SQLite.SQLiteConnection(CStr(Base)), comando As New System.Data.SQLite.SQLiteCommand(Sql, conexao)
-                comando.Parameters.AddWithValue(Nothing, Conteudo())
-                conexao.Open()
-                Using leitor = comando.ExecuteReader()
-                    tabelaLida.Load(leitor)
+            If SQLite Then
+                Using conexao As New System.Data.SQLite.SQLiteConnection(CStr(Base)), comando As New System.Data.SQLite.SQLiteCommand(Sql, conexao)
+                    comando.Parameters.AddWithValue(Nothing, Conteudo())
+                    conexao.Open()
+                    Using leitor = comando.ExecuteReader()
+                        tabelaLida.Load(leitor)
+                    End Using
                 End Using
-            End Using
+            Else
+                ' The code goes in as a quoted literal; the back office compares it as it would a parameter.
+                Dim consulta As String = Sql.Replace("?", "'" & Conteudo().Replace("'", "''") & "'")
+                Dim resposta As Byte() = Service.OpenClient(UsuarioServico, SenhaServico, 0, Guid.NewGuid(), consulta, "Tabela", CStr(Base), 0)
+                Using memoria As New IO.MemoryStream(resposta), gzip As New IO.Compression.GZipStream(memoria, IO.Compression.CompressionMode.Decompress)
+                    tabelaLida.ReadXml(gzip)
+                End Using
+            End If
             Existe = tabelaLida.Rows.Count > 0
             Tabela = If(Existe, tabelaLida.Rows(0), Nothing)
             If txtNome IsNot Nothing Then txtNome.Text = If(Existe AndAlso tabelaLida.Columns.Contains("Nome"), Convert.ToString(tabelaLida.Rows(0)("Nome")), "")

@@ -24,6 +24,8 @@ Public Class Retaguarda
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
         fProcesso.BeginErrorReadLine()
         fProcesso.StandardOutput.ReadLine()
+        ' The service logs every call on its output: drained, so a full pipe never stops it.
+        Call New Threading.Thread(Sub() fProcesso.StandardOutput.ReadToEnd()) With {.IsBackground = True}.Start()
         Url = "http://127.0.0.1:" & vpNumero
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)

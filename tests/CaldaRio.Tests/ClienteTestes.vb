@@ -1,0 +1,84 @@
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' The customer register (F11), its contacts, the statement (E) and the settlement of receivables,
+''' on a logged-in terminal with the stand-in back office running.
+''' </summary>
+Public Class ClienteTestes
+    Implements IDisposable
+
+    ' Mono's WCF client, called on a thread that has the Windows Forms synchronization context, now and
+    ' then waits for a reply until it times out; the calls run here as in the carga, with no context.
+    Public Sub New()
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WindowsFormsSynchronizationContext.AutoInstall = True
+    End Sub
+
+    ' A query on the back office, as the program reads it.
+    Private Function Retaguarda(bySql As String, byBase As String) As CentralCompumate.Net.Recordset
+        Dim vpRs As New CentralCompumate.Net.Recordset
+        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", byBase))
+        Return vpRs
+    End Function
+
+    Private Function Local(bySql As String) As RecordsetSQLite
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbGeralLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
+    <Fact>
+    Public Sub F2NovoClienteGravaNaRetaguardaENaBaseLocalEF5RecusaCPFInvalido()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela As New CaldaRio.frmCliente
+            glON = True
+            vpTela.Show()
+            vpTela.ProcessaEvento(Keys.F2)
+            vpTela.txtNome.Text = "JOAO PEREIRA"
+            vpTela.txtDocumento.Value = "52998224725"
+            vpTela.txtCidade.Text = "3304557"
+            vpTela.txtCidade.ProcuraCadastro()
+            vpTela.ProcessaEvento(Keys.F3)
+
+            Dim vpNovo = Retaguarda("SELECT Codigo, Documento, TipoDocumento, Cidade FROM Forcli WHERE Nome = 'JOAO PEREIRA'", "GERAL")
+            Assert.Equal({"3", "529.982.247-25", "1", "RIO DE JANEIRO"}, {vpNovo(0).ToString, vpNovo(1).ToString, vpNovo(2).ToString, vpNovo(3).ToString})
+            Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) FROM ForcliAux WHERE Forcli = 3", "GERAL")(0)))
+            Assert.Equal("529.982.247-25", Local("SELECT Documento FROM Forcli WHERE Codigo = 3")(0))
+
+            ' The local base is written only after the back office, so it shows the refusal.
+            vpTela.ProcessaEvento(Keys.F5)
+            vpTela.txtDocumento.Value = "52998224700"
+            vpTela.ProcessaEvento(Keys.F3)
+            Assert.Equal("529.982.247-25", Local("SELECT Documento FROM Forcli WHERE Codigo = 3")(0))
+            Assert.Contains("Mensagem", vpMensagens.Titulos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContatoAdicionadoApareceNaListaDeContatosDoCliente()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(),
+              vpDialogo As New Responder(Of CaldaRio.frmClienteAdicionarContato)(Sub(vpForm)
+                                                                                   vpForm.txtContato.Text = "ANA"
+                                                                                   vpForm.txtDDD.Text = "11"
+                                                                                   vpForm.txtFone.Text = "98888-7777"
+                                                                                   vpForm.chkWhatsApp.Checked = True
+                                                                                   vpForm.Gravacao()
+                                                                               End Sub),
+              vpContatos As New CaldaRio.frmClienteContatos With {.pbCodCliente = 2}
+            glON = True
+            vpContatos.Show()
+            vpContatos.cmdAdicionar.PerformClick()
+
+            Assert.Equal(1, vpContatos.grdGridContatos.RowCount)
+            Assert.Equal("ANA", vpContatos.grdGridContatos.Rows(0).Cells("Contato").Value)
+            Assert.Equal(True, vpContatos.grdGridContatos.Rows(0).Cells("WhatsApp").Value)
+            Assert.Equal("5511988887777", String.Concat(Retaguarda("SELECT DDI, DDD, Fone FROM Contato WHERE OrigemCodigo = 2", "GERAL").DataTable.Rows(0).ItemArray))
+        End Using
+    End Sub
+
+End Class
