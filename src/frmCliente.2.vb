@@ -263,6 +263,8 @@ Partial Public Class frmCliente
     ''' <summary>The fields take input only while a record is new (F2) or being changed (F5).</summary>
     Private Sub Habilitar(ByVal byHabilitar As Boolean)
         gbDados.Enabled = byHabilitar
+        txtNome.Enabled = byHabilitar
+        txtRazaoSocial.Enabled = byHabilitar
         txtCodigo.Enabled = Not byHabilitar
         cmdLista.Enabled = Not byHabilitar
     End Sub
@@ -322,11 +324,10 @@ Partial Public Class frmCliente
             Return False
         End If
 
-        ' CNPJ (1) and CPF (2) must pass their check digits; CEI (3) is free.
+        ' CNPJ (1) and CPF (2) must pass their check digits (the check tells the operator); CEI (3) is free.
         If glCommander.SoNumeros(txtDocumento.Text, "") <> "" Then lDocumento = txtDocumento.Text
         If cmbTipoDocumento.SelectedIndex < 2 Then
             If Not VerificaCGC_CPF(cmbTipoDocumento.SelectedIndex, lDocumento) Then
-                MsgBox(If(cmbTipoDocumento.SelectedIndex = 0, "CNPJ", "CPF") & " inválido!", MsgBoxStyle.Exclamation, "Mensagem")
                 txtDocumento.Focus()
                 Return False
             End If
