@@ -9,8 +9,7 @@ Imports CaldaRio.SQLiteFunctions
 Public Class ClienteTestes
     Implements IDisposable
 
-    ' Mono's WCF client, called on a thread that has the Windows Forms synchronization context, now and
-    ' then waits for a reply until it times out; the calls run here as in the carga, with no context.
+    ' As Basico.main: under Mono the service's synchronous calls stall on the forms' synchronization context.
     Public Sub New()
         WindowsFormsSynchronizationContext.AutoInstall = False
         Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
