@@ -1,4 +1,4 @@
--- Parte do substituto do serviço central da retaguarda: semente da base CRP0001 (filiais; contas a receber viriam aqui).
+-- Parte do substituto do serviço central da retaguarda: semente da base CRP0001 (filiais; contas a receber do cliente 2).
 
 CREATE TABLE Filial (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, RazaoSocial VARCHAR(60) COLLATE NOCASE,
   Endereco VARCHAR(60) COLLATE NOCASE DEFAULT '', Bairro VARCHAR(40) COLLATE NOCASE DEFAULT '', Cidade VARCHAR(40) COLLATE NOCASE DEFAULT '',
@@ -23,3 +23,39 @@ INSERT INTO Filial (Codigo, Nome, RazaoSocial, Endereco, Bairro, Cidade, CodigoC
 -- Certificado A1 de teste autoassinado (dados de teste, feito uma vez com openssl: RSA 2048, CN "CALDARIO TESTE LTDA:11222333000181",
 -- válido até 2036, PKCS#12 com PBE-SHA1-3DES, senha 1234), em base64.
   'MIIJwQIBAzCCCYcGCSqGSIb3DQEHAaCCCXgEggl0MIIJcDCCBCcGCSqGSIb3DQEHBqCCBBgwggQUAgEAMIIEDQYJKoZIhvcNAQcBMBwGCiqGSIb3DQEMAQMwDgQIqAMDbE1zLJMCAggAgIID4MdEOCM5uE1zr2WHXBppJ8eezRygGisbvRoDVUW58yWSEVxe+c4txiMIF+Zf5itmypZJqQ+mGjPZCMxqDVK0vxDybUT3VzEGegF5D16hmcqiXz45Oh61QmM4JSbbjuzfNmOR96sXZzEZ/UODRY7e+NPCakxUQNqPhxJnD+7lWqof6xlgEWsDaLmo9XuM86DijVemReYZekSQ6eHZEGvcpKOGScPq5LY74OR0doYwASKidUjbZumUB8vSa0mOkEeyW46ccFzkU4ji5vNLZjI2D1CvrX6z7xfe5f4S2iYXKIWCOBen3CQWpV+oye7l0m+Ac0+m+yzMPqCtQjoD6wulFpjw29N9hDKz2eBHGstJm1F/imG4as09sx6+Kouh62T+PyMezoDNC7skKNPmDot8OAa4YD663/T9wx0OB9aD66oM0c3b8bPHyC5H+Z0XhZ1OzcuFQLm7cLlMvWozUegIPiyvyzVEvN4wTwUdb/575UpSORfJtE8s7gWar1VKbJSmBWYfMSFQtsG1SrvLMyNh/Bbs5eQVJO84iomWXyyuuNWx3EfJapadPpX4/ziK0mHa7TckQD/yJFZHnr3YK74ffwkIJzOw7WwcOn+fXP6Y8AjlF5VfA2WxvEvQ4Aoe4STq5tnIkW/CdHWPAhQWIIXpvBMA4z36vFcq072ItdEdGQ29/TX0vKNgz7fVQzy1lYKN9vxxbbCe+BvNSPLl0TNO5nfBxwM2w0GmOCxvAFRD1lQPZDaEggNSOABovrLJlLLgK5rIBSr4vN+OvvDefK+yrtm8K7yPhev6j7Tpv+SCc65hHNzGFa0AW4mL+sfYvnqPp+yEIgu2tAUq2swezNiyGoliTpGQFVrXYZzNDL+Ln69QkblEvCiENcWzfFnY330opagdUeDOEVTlK2bEmnIP/8LMgbK5fjhTZtgcNl5BXriAKkIRXfFZy/UBRuaL/bWJQEk52vklkCeiPNCf13neurzv6nfBKZEbEd3stVYv5+EpFR8NWph7iIq6D9j4ukRrrfWCdktclmXhKfSSrYWptj7NCwW8kP/7tGCpkj8Zf6DQDRCT+xAs1fXHsJ0vc/QvUey+mlNurE0i++5a0e/v01BTXEjeGzn8nqlfK2J2lxQ5v4RX2Ab/TrSTPDv3vDk4M0niS7kTPmtm+QkNJAxeEkKm6YAIXbBzyUtbD8NpZN2m0ZVBVJU3y6cIo2LH2Ur+lF7ZgWRHOociVfUVizXA1xi5UxpmvXzt9ecLH0z2BSckQuTKuK4vTV7rfME+FZ4GSALz9XVVisZcPLls/Zo07Bdo23MRCliZvtLnjdUku6w9MIIFQQYJKoZIhvcNAQcBoIIFMgSCBS4wggUqMIIFJgYLKoZIhvcNAQwKAQKgggTuMIIE6jAcBgoqhkiG9w0BDAEDMA4ECOQRyeR/wYnKAgIIAASCBMiAhn564fcaQBmc6axs6LjDwJGR3XHZB7O/MyWA7IPRt2YKfDG0xuTA5xvfmsTV8xQd4QvpMV/Ig0VZ6w456JDE58UaMzScuX8JRBU12cB95ZsPSkMPRSDICa6GjB/RYtt1fb6d/Prp30f/VJu2pJ+HQrzCztvFr5mtD9GgAaflDrFoSNMUXPjcNjQRU204h9kxkjLEEJax2mInu6uXT+1rbfMmXx3+nHHNU7A/YtwG9mcnFrAdiCS3/Gi+TqEREGbEaKKD6BU0qZPkUAavvzQYsagG6gFy44cKzCYJux5+9DghuuXLg9o5ZDpezspZ8nbwm9F9OV6izDGRbR7cbGXo1DOIMG2lvpRPKGJKg8jVwAc9FEhxx1ZHTr4wla8yWUMq1gMm9jBOkfIVsDGtNnj8ptpf5r96FHj5YkC9JrbE7c1E3yzFkFtbmx5gA104EGSckLLtk2cRBn0oHgNQfUVAra8EIERB9Gpg3pBkXrJSw/KExO9lKVH2ieuP/8IMaLoz1DJj2jGt7rZlYUEsxKuNPpM2lWUlvSWHrU9+kVycMtCjG5WtljhXk+KydrslJtcJU2SS7NUeovdaC1WVHQeZjlarx/KGtWe6Fi8UyTeIDpwVMJOsA7Ma9siv28DzhOjbt/AgZgPdQBCVH62056fJQgJR6f/jGpLEpcAenJSML9WiGtZGAgldEjncIVyW0VUCJbU/Cl0nx7qYLudseT5KRqH+bfRCAE2VDJMHNA4h0W/3rO3BowFPhyGP4SMvNDZPw0MOh73mejGll288735QEAPlqRh8H9d6r0VKvcvcv0jWxGxFYBPVT1K7eJIQvn273so9nNeHOlIx+1ILCkJjOXwLfK504EuEbuQa62mZCDZgHW3GhNpLLcyPpHZYqgtU2RxHK17Ae5tyrjVP4d3IaZc1r6cQRzHWi+vUv8OPkL+Mi3yvRSv5qANlmxtyRZrA1P5R9kNyIJjLZUXcyjOzT/bNJwTfUXy0K8vfeDycJ2FA1l8iis+mQe0QRANEVb17Q+aZx51k1NTsoQ2RZyfGR04mWbQfqlzmpV6PziYFRTaUqtK6EXm+/+IG+pCxZTWWIJ2EDbX0PTkKe4wuDR/ClsaFiOm37cQTgNvxbTqas12NWnrT0lKW++F9En/+0swXKNkV7F7TXXU+pWCxXu0YDd6FaWRS2X6jnQkd24sOoTcCxTPrzM5F78ZC2imiMAgCGLTDnGM1OX1eYyq8DUScMMC/EkHY4oFogWCnBZvmj0XgMUMDIiZnmE5/X7T2w+aMbzeuBJBAAeE/yKePfbp/3d3M9LoRisuZ/OKSPBKpD0xMOoyK8nOK34CfmuUH8LF+xaJzfeHJ6icZIKnHLfL2NVWTZUhls6rByJMtrNQiBK45IwjsDH2MjTgJW+MCIzWN/LAyjGd7Qv36AyA6HEBA0SuoA40xeOXQkCsXIOZ5eDDpIk6/w8lP8RkdcvoFDmdwUJ0s0czXBX0g8c8nV+JRxBrejBhYTSF2Te7T71I6FbXsFF1fD5KqjIVr6ecXI2rYfEj3MsYGw7uSg2Mw4Yn9pKAGV3i7DIGrdr8KQPpeg0Z90Pc3Id1GesoIyw/k8EWZx9lAJO4oXCaSM+TwWYbx1sHguIvvuCkxJTAjBgkqhkiG9w0BCRUxFgQU1i0Ng1hB3DMc65sv+Ga7CO01miEwMTAhMAkGBSsOAwIaBQAEFLDCO3IL8/ohMwsL8Mu4fWdujSt7BAjtQIMREHB8KAICCAA=');
+
+-- Contas a receber: tipos (grupo 1 a parcela, 2 os pagamentos, 3 juros e troco; TipoAcao o sinal no saldo: o troco, já
+-- descontado do pagamento, não conta), os títulos
+-- do cliente 2 (um vencido há 20 dias, dois a vencer e um pago), e as tabelas de trabalho do extrato e da liquidação.
+CREATE TABLE TipoContas (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, Grupo TINYINT DEFAULT 0, TipoAcao INT DEFAULT 0,
+  VendaCompra TINYINT DEFAULT 1, SolicitarDigitacaoCheque TINYINT DEFAULT 0);
+INSERT INTO TipoContas VALUES (1, 'DINHEIRO', 2, -1, 1, 0), (2, 'CARTAO', 2, -1, 1, 0), (3, 'PIX', 2, -1, 1, 0), (4, 'CHEQUE', 2, -1, 1, 1),
+  (10, 'VENDA A PRAZO', 1, 1, 1, 0), (60, 'DESCONTO', 2, -1, 1, 0), (65, 'JUROS', 3, 1, 1, 0),
+  (66, 'TROCO', 3, 0, 1, 0);
+CREATE TABLE Titulo (Controle INT PRIMARY KEY, Titulo INT, Forcli INT, RecPag TINYINT DEFAULT 0, Filial INT DEFAULT 1,
+  Serie VARCHAR(5) COLLATE NOCASE DEFAULT '', ControleNotaGuid VARCHAR(40) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO Titulo (Controle, Titulo, Forcli, RecPag, Filial, Serie) VALUES (1, 1001, 2, 0, 1, 'PDV'), (2, 1002, 2, 0, 1, 'PDV');
+CREATE TABLE TituloParcelas (Controle INT PRIMARY KEY, ControleTitulo INT, Parcela INT, Tipo INT, Valor MONEY DEFAULT 0, Data DATETIME,
+  DataVcto DATETIME, DataCompetencia DATETIME, DataContabil DATETIME, Portador INT DEFAULT 0, Situacao INT DEFAULT 0,
+  Comentario VARCHAR(200) COLLATE NOCASE DEFAULT '', CentroIntegracao INT DEFAULT 0, Terminal INT DEFAULT 0, FilialOrigem INT DEFAULT 0,
+  CodigoOperadoraCartao INT DEFAULT 0, Debito INT DEFAULT 0, Credito INT DEFAULT 0, ControleOrigemParcela FLOAT DEFAULT 0,
+  DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO TituloParcelas (Controle, ControleTitulo, Parcela, Tipo, Valor, Data, DataVcto, Situacao) VALUES
+  (1, 1, 1, 10, 100, strftime('%Y/%m/%d 00:00:00.000', 'now', '-50 days'), strftime('%Y/%m/%d 00:00:00.000', 'now', '-20 days'), 1),
+  (2, 1, 2, 10, 100, strftime('%Y/%m/%d 00:00:00.000', 'now', '-50 days'), strftime('%Y/%m/%d 00:00:00.000', 'now', '+10 days'), 1),
+  (3, 2, 1, 10, 80, strftime('%Y/%m/%d 00:00:00.000', 'now', '-40 days'), strftime('%Y/%m/%d 00:00:00.000', 'now', '-10 days'), 1),
+  (4, 2, 1, 1, 80, strftime('%Y/%m/%d 00:00:00.000', 'now', '-12 days'), strftime('%Y/%m/%d 00:00:00.000', 'now', '-10 days'), 1),
+  (5, 2, 2, 10, 50, strftime('%Y/%m/%d 00:00:00.000', 'now', '-40 days'), strftime('%Y/%m/%d 00:00:00.000', 'now', '+20 days'), 1);
+CREATE TABLE TituloVinculado (Controle INT PRIMARY KEY, ControleLiquidacao FLOAT, ControleDaParcela FLOAT, Tipo INT, CodigoCartao INT,
+  DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE ExtratoCC (AutoNumero INTEGER PRIMARY KEY, IDTerminal INT, Controle INT, Titulo INT, Parc VARCHAR(10) COLLATE NOCASE,
+  Parcela INT, Serie VARCHAR(5) COLLATE NOCASE DEFAULT '', Filial INT, Forcli INT, NomeForcli VARCHAR(60) COLLATE NOCASE, Situacao INT,
+  Portador INT, DataVcto DATETIME, Comentario VARCHAR(200) COLLATE NOCASE DEFAULT '', SaldoParcela MONEY DEFAULT 0,
+  JuroAtraso MONEY DEFAULT 0, PgtoComJuro TINYINT DEFAULT 0, PgtoSemJuro TINYINT DEFAULT 0, Apagar TINYINT DEFAULT 0,
+  ControleTituloParcelas INT, COr TINYINT);
+CREATE TABLE LiquidacaoTemp (AutoNumero INTEGER PRIMARY KEY, IDTerminal INT, Tipo INT, Valor MONEY DEFAULT 0, Troco MONEY DEFAULT 0,
+  Portador INT DEFAULT 0, Situacao INT DEFAULT 0, DataPgto DATETIME, Comentario VARCHAR(200) COLLATE NOCASE DEFAULT '',
+  NumVale VARCHAR(200) COLLATE NOCASE DEFAULT '', CodigoCartao INT DEFAULT 0, NumParcCartao INT DEFAULT 0,
+  DatasVctoCartao VARCHAR(200) COLLATE NOCASE DEFAULT '', DiasPrazo INT DEFAULT 0, Debito INT DEFAULT 0, Credito INT DEFAULT 0,
+  ControlesTEF VARCHAR(200) COLLATE NOCASE DEFAULT '', ValorUtilizado MONEY DEFAULT 0, ValorUtilizadoIndividual MONEY DEFAULT 0,
+  ControleTituloPgto FLOAT DEFAULT 0);
