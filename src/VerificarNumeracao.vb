@@ -111,7 +111,7 @@ Module VerificarNumeracao
 
         lsSql = "SELECT NotaNFE, DataNFE "
         lsSql &= " FROM MovimentoNFE "
-        lsSql &= " WHERE (Status = 2 OR (Status = 7 AND StatusCancelar = 2) OR (Status = 8 AND DataNFE < date('now','-1 day'))) "
+        lsSql &= " WHERE (Status = 2 OR (Status = 7 AND StatusCancelar = 2) OR (Status = 8 AND DataNFE < strftime('%Y/%m/%d', 'now', '-1 day'))) "
         lsSql &= " AND Terminal = " & byTerminal 'DADOS DO TERMINAL
         lsSql &= " ORDER BY NotaNFE "
 

@@ -15,7 +15,7 @@ Imports iTextSharp.text.html
 Partial Public Class frmNFCeManutencao
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdXML_Click(sender As Object, e As EventArgs)
+    Private Sub cmdXML_Click(sender As Object, e As EventArgs) Handles cmdXML.Click
 
 
         If grd.SelectedCells.Count = 0 Then Exit Sub
@@ -62,13 +62,13 @@ Partial Public Class frmNFCeManutencao
         End If
 
     End Sub
-    Private Sub mniNotasProblema_Click(sender As Object, e As EventArgs)
+    Private Sub mniNotasProblema_Click(sender As Object, e As EventArgs) Handles mniNotasProblema.Click
         ' Unlike AtualizaListaPendencia, this always opens the dialog, even with nothing pending.
         VericacaoDeNumeracao()
         frmNotasComProblema.ShowDialog()
     End Sub
 
-    Private Sub mniInutilizar_Click(sender As Object, e As EventArgs)
+    Private Sub mniInutilizar_Click(sender As Object, e As EventArgs) Handles mniInutilizar.Click
 
         ' An inactive terminal may not void number ranges. The password prompt comes after this
         ' check, so it is never shown on an inactive terminal.
@@ -84,7 +84,7 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdIr_Click(sender As Object, e As EventArgs)
+    Private Sub cmdIr_Click(sender As Object, e As EventArgs) Handles cmdIr.Click
         ' The click and the drop-down both open the same menu directly under the button.
         mnIr.Show(cmdIr, 0, cmdIr.Height)
     End Sub
@@ -93,11 +93,11 @@ Partial Public Class frmNFCeManutencao
         mnIr.Show(cmdIr, 0, cmdIr.Height)
     End Sub
 
-    Private Sub mniContingencia_Click(sender As Object, e As EventArgs)
+    Private Sub mniContingencia_Click(sender As Object, e As EventArgs) Handles mniContingencia.Click
         frmNFCeContingencia.ShowDialog()
     End Sub
 
-    Private Sub cmdCorrigirNFCe_Click(sender As Object, e As EventArgs)
+    Private Sub cmdCorrigirNFCe_Click(sender As Object, e As EventArgs) Handles cmdCorrigirNFCe.Click
 
         Dim Nota As String
 
@@ -118,15 +118,15 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub grd_RowPostPaint(sender As Object, e As DataGridViewRowPostPaintEventArgs)
+    Private Sub grd_RowPostPaint(sender As Object, e As DataGridViewRowPostPaintEventArgs) Handles grd.RowPostPaint
         fFuncoesGrid.GridBordaSelecao_RowPosPaint(grd, e, False)
     End Sub
 
-    Private Sub grd_Scroll(sender As Object, e As ScrollEventArgs)
+    Private Sub grd_Scroll(sender As Object, e As ScrollEventArgs) Handles grd.Scroll
         fFuncoesGrid.GridBordaSelecao_Scroll(grd)
     End Sub
 
-    Private Sub mniItens_Click(sender As Object, e As EventArgs)
+    Private Sub mniItens_Click(sender As Object, e As EventArgs) Handles mniItens.Click
 
         If grd.RowCount = 0 Then Exit Sub
 
@@ -139,15 +139,15 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub mniStatus_Click(sender As Object, e As EventArgs)
+    Private Sub mniStatus_Click(sender As Object, e As EventArgs) Handles mniStatus.Click
         frmNFCe.ShowDialog()
     End Sub
 
-    Private Sub cmdListaCliente_Click(sender As Object, e As EventArgs)
+    Private Sub cmdListaCliente_Click(sender As Object, e As EventArgs) Handles cmdListaCliente.Click
         ProcuraCadastroGeral(txtCliente, "", "")
     End Sub
 
-    Private Sub mnRessincronizar_Click(sender As Object, e As EventArgs)
+    Private Sub mnRessincronizar_Click(sender As Object, e As EventArgs) Handles mnRessincronizar.Click
         Dim Nota As String
 
         Nota = getSelecao(False)
@@ -165,7 +165,7 @@ Partial Public Class frmNFCeManutencao
         MsgBox("Comando executado com sucesso. Aguarde a sincronização e dentro de alguns segundos consulte no servidor.", MsgBoxStyle.Information, "Mensagem")
     End Sub
 
-    Private Sub cmdSetarDataAtualSelecionadosComProblema_Click(sender As Object, e As EventArgs)
+    Private Sub cmdSetarDataAtualSelecionadosComProblema_Click(sender As Object, e As EventArgs) Handles cmdSetarDataAtualSelecionadosComProblema.Click
 
         Dim Nota As String
         Dim vNotas() As String
@@ -285,11 +285,11 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdBuscarCupomRetaguarda_Click(sender As Object, e As EventArgs)
+    Private Sub cmdBuscarCupomRetaguarda_Click(sender As Object, e As EventArgs) Handles cmdBuscarCupomRetaguarda.Click
         frmBuscaCuponsRetaguarda.ShowDialog()
     End Sub
 
-    Private Sub mnGerarDanfe_Click(sender As Object, e As EventArgs)
+    Private Sub mnGerarDanfe_Click(sender As Object, e As EventArgs) Handles mnGerarDanfe.Click
 
         If grd.RowCount = 0 Then Exit Sub
 
@@ -300,7 +300,7 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdImprimirCupom_Click(sender As Object, e As EventArgs)
+    Private Sub cmdImprimirCupom_Click(sender As Object, e As EventArgs) Handles cmdImprimirCupom.Click
 
         Dim c As New NFCe
 
@@ -311,11 +311,11 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdSair_Click(sender As Object, e As EventArgs)
+    Private Sub cmdSair_Click(sender As Object, e As EventArgs) Handles cmdSair.Click
         Me.Close()
     End Sub
 
-    Private Sub mnConsultaGTIN_Click(sender As Object, e As EventArgs)
+    Private Sub mnConsultaGTIN_Click(sender As Object, e As EventArgs) Handles mnConsultaGTIN.Click
 
         If grd.RowCount = 0 Then Exit Sub
 
@@ -329,14 +329,14 @@ Partial Public Class frmNFCeManutencao
         End If
     End Sub
 
-    Private Sub ComprovantePresenteToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ComprovantePresenteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ComprovantePresenteToolStripMenuItem.Click
 
         If grd.RowCount = 0 Then Exit Sub
 
         glFiscal.ecf_ImprimirComprovantePresente(grd.SelectedRows(0).Cells("ControleNFE").Value.ToString)
     End Sub
 
-    Private Sub GerarCupomTEFToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerarCupomTEFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerarCupomTEFToolStripMenuItem.Click
         ' Receipts cannot be created from card transactions while a sale is still open.
         If PDV.glEmVenda Then
             MsgBoxNovo("Somente é possível gerar cupom após finalizar a venda em aberto!", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
@@ -350,7 +350,7 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub cmdGerarCupomTEFTransacao_Click(sender As Object, e As EventArgs)
+    Private Sub cmdGerarCupomTEFTransacao_Click(sender As Object, e As EventArgs) Handles cmdGerarCupomTEFTransacao.Click
         Dim pControle As String = ""
 
         Dim Sql As String = ""
@@ -385,7 +385,7 @@ Partial Public Class frmNFCeManutencao
         GerarCupomTEFTransacao(pControle)
     End Sub
 
-    Private Sub cmdTeste_Click(sender As Object, e As EventArgs)
+    Private Sub cmdTeste_Click(sender As Object, e As EventArgs) Handles cmdTeste.Click
         ' This global stays set to 1 after the test dialog closes.
         glTerminalSelfCheckout = 1
 
@@ -394,15 +394,15 @@ Partial Public Class frmNFCeManutencao
         f.ShowDialog()
     End Sub
 
-    Private Sub txtDataI_Click(sender As Object, e As EventArgs)
+    Private Sub txtDataI_Click(sender As Object, e As EventArgs) Handles txtDataI.Click
         PDV.AbrirTecladoVirtual()
     End Sub
 
-    Private Sub txtDataF_Click(sender As Object, e As EventArgs)
+    Private Sub txtDataF_Click(sender As Object, e As EventArgs) Handles txtDataF.Click
         PDV.AbrirTecladoVirtual()
     End Sub
 
-    Private Sub txtCliente_Click(sender As Object, e As EventArgs)
+    Private Sub txtCliente_Click(sender As Object, e As EventArgs) Handles txtCliente.Click
         AbrirTecladoNumerico(False, "Digite o código do cliente", txtCliente)
         ' A code of "0" skips the customer lookup.
         If txtCliente.Text <> "0" Then
@@ -411,28 +411,190 @@ Partial Public Class frmNFCeManutencao
 
     End Sub
 
-    Private Sub txtNota_Click(sender As Object, e As EventArgs)
+    Private Sub txtNota_Click(sender As Object, e As EventArgs) Handles txtNota.Click
         AbrirTecladoNumerico(False, "Digite o nº da nota", txtNota)
     End Sub
 
-    Private Sub txtSegundosEsperaEntreComprovantes_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtSegundosEsperaEntreComprovantes_LostFocus(sender As Object, e As EventArgs) Handles txtSegundosEsperaEntreComprovantes.LostFocus
 
         ' The text is saved exactly as typed each time the field loses focus.
         GravaEntradaPadraoSQLite(glCommander, "SegundosEsperaEntreComprovantes", txtSegundosEsperaEntreComprovantes.Text, dbLocalLite, 0)
 
     End Sub
 
+    Private Sub frmNFCeManutencao_Load(sender As Object, e As EventArgs) Handles Me.Load
+        txtDataI.Text = Format(Today, "dd/MM/yyyy")
+        txtDataF.Text = Format(Today, "dd/MM/yyyy")
+        For Each vpChk In {chkSincrono, chkErro, chkOk, chkDenegado, chkAutorizadoFisco, chkCancelado, chkErroCancelamento, chkInutilizado}
+            vpChk.Checked = True
+        Next
+        txtSegundosEsperaEntreComprovantes.Text = BuscaEntradaPadraoSQLite(glCommander, "SegundosEsperaEntreComprovantes", dbLocalLite)
+        AtualizaGrid()
+        AtualizaListaPendencia()
+    End Sub
+
+    Private Sub frmNFCeManutencao_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+
+    Private Sub frmNFCeManutencao_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Timer1.Stop()
+        Dispose()
+    End Sub
+
     ''' <summary>
-    ''' The keys of the selected notes, comma-separated (callers Split it on ","); with
-    ''' bySomenteMarcados only the checked rows.
+    ''' Lists this terminal's notes of the dates, customer and note typed. A note without a
+    ''' cancellation (StatusCancelar 0) is shown by the Status boxes (Aguardando 0/1/5/6/7/8, Erro
+    ''' 2, Autorizado 3, Denegado 4), any other by the cancellation boxes (Autorizado pelo Fisco 3,
+    ''' Cancelado 4/6, Erro 2, Inutilizada 7).
+    ''' </summary>
+    Private Sub AtualizaGrid()
+        Dim vpStatus As New List(Of String), vpCancelar As New List(Of String)
+        If chkSincrono.Checked Then vpStatus.Add("0,1,5,6,7,8")
+        If chkErro.Checked Then vpStatus.Add("2")
+        If chkOk.Checked Then vpStatus.Add("3")
+        If chkDenegado.Checked Then vpStatus.Add("4")
+        If chkAutorizadoFisco.Checked Then vpCancelar.Add("3")
+        If chkCancelado.Checked Then vpCancelar.Add("4,6")
+        If chkErroCancelamento.Checked Then vpCancelar.Add("2")
+        If chkInutilizado.Checked Then vpCancelar.Add("7")
+        vpStatus.Add("-1") : vpCancelar.Add("-1")
+
+        Dim vpSql = "SELECT MovimentoNFE.Controle, MovimentoNFE.Controle AS ControleNFE, MovimentoNFE.NotaNFE AS Nota, MovimentoNFE.SerieNFE AS Serie," &
+                    " substr(MovimentoNFE.DataNFE, 9, 2) || '/' || substr(MovimentoNFE.DataNFE, 6, 2) || '/' || substr(MovimentoNFE.DataNFE, 1, 4) AS Data, IFNULL(Movimento.Forcli, 0) AS Cliente," &
+                    " (SELECT ROUND(SUM(TotalItem), 2) FROM MovimentoItem WHERE MovimentoItem.ItemControle = MovimentoNFE.Controle) AS Valor," &
+                    " MovimentoNFE.Status, IFNULL(MovimentoNFE.StatusCancelar, 0) AS StatusCancelar, MovimentoNFE.tpEmis, MovimentoNFE.Chave, MovimentoNFE.Protocolo, IFNULL(MovimentoNFE.MensagemErro, '') AS MensagemErro" &
+                    " FROM MovimentoNFE LEFT JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle" &
+                    " WHERE MovimentoNFE.Terminal = @p0 AND MovimentoNFE.DataNFE BETWEEN @p1 AND @p2 AND (@p3 = 0 OR Movimento.Forcli = @p3) AND (@p4 = 0 OR MovimentoNFE.NotaNFE = @p4)" &
+                    " AND ((IFNULL(MovimentoNFE.StatusCancelar, 0) = 0 AND MovimentoNFE.Status IN (" & String.Join(",", vpStatus) & ")) OR MovimentoNFE.StatusCancelar IN (" & String.Join(",", vpCancelar) & "))" &
+                    " ORDER BY MovimentoNFE.NotaNFE DESC"
+        ' DataNFE is stored as yyyy/MM/dd HH:mm:ss.fff.
+        Dim vpTabela = NFCeGera.Ler(dbCupomLite, vpSql, glCodigoTerminal, Format(CDate(txtDataI.Text), "yyyy/MM/dd"), Format(CDate(txtDataF.Text), "yyyy/MM/dd") & " 23:59:59.999",
+                                    CLng(Val(txtCliente.Text)), CLng(Val(txtNota.Text)))
+        vpTabela.Columns.Add("Selecao", GetType(Boolean)).SetOrdinal(0)
+        For Each vpLinha As DataRow In vpTabela.Rows
+            vpLinha("Selecao") = False
+        Next
+        grd.DataSource = vpTabela
+        For Each vpColuna As DataGridViewColumn In grd.Columns
+            vpColuna.ReadOnly = vpColuna.Name <> "Selecao"
+        Next
+        grd.Columns("Selecao").HeaderText = ""
+        grd.Columns("ControleNFE").Visible = False
+        grd.Columns("Valor").DefaultCellStyle.Format = "#,##0.00"
+    End Sub
+
+    ''' <summary>Each row takes the colour of its Status box (or of the Inutilizada box).</summary>
+    Private Sub grd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles grd.CellFormatting
+        Dim vpLinha = grd.Rows(e.RowIndex)
+        Select Case If(vpLinha.Cells("StatusCancelar").Value = 7, -7, vpLinha.Cells("Status").Value)
+            Case -7 : e.CellStyle.BackColor = chkInutilizado.BackColor : e.CellStyle.ForeColor = Color.White
+            Case 2 : e.CellStyle.BackColor = chkErro.BackColor
+            Case 3 : e.CellStyle.BackColor = chkOk.BackColor
+            Case 4 : e.CellStyle.BackColor = chkDenegado.BackColor
+            Case Else : e.CellStyle.BackColor = chkSincrono.BackColor
+        End Select
+        fFuncoesGrid.GridBordaSelecao_CellFormatting(e)
+    End Sub
+
+    Private Sub grd_SelectionChanged(sender As Object, e As EventArgs) Handles grd.SelectionChanged
+        If grd.CurrentRow IsNot Nothing Then txtMensagem.Text = grd.CurrentRow.Cells("MensagemErro").Value.ToString
+    End Sub
+
+    Private Sub cmdPesquisar_Click(sender As Object, e As EventArgs) Handles cmdPesquisar.Click
+        AtualizaGrid()
+    End Sub
+
+    Private Sub chkStatus_CheckedChanged(sender As Object, e As EventArgs) Handles chkSincrono.CheckedChanged, chkErro.CheckedChanged, chkOk.CheckedChanged, chkDenegado.CheckedChanged,
+        chkAutorizadoFisco.CheckedChanged, chkCancelado.CheckedChanged, chkErroCancelamento.CheckedChanged, chkInutilizado.CheckedChanged
+        If grd.DataSource IsNot Nothing Then AtualizaGrid()
+    End Sub
+
+    Private Sub chkAtualizarAuto_CheckedChanged(sender As Object, e As EventArgs) Handles chkAtualizarAuto.CheckedChanged
+        Timer1.Enabled = chkAtualizarAuto.Checked
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        If Not fTransmitindo Then AtualizaGrid()
+    End Sub
+
+    Private Sub cmdTodos_Click(sender As Object, e As EventArgs) Handles cmdTodos.Click
+        For Each vpLinha As DataGridViewRow In grd.Rows
+            vpLinha.Cells("Selecao").Value = True
+        Next
+    End Sub
+
+    Private Sub cmdNenhum_Click(sender As Object, e As EventArgs) Handles cmdNenhum.Click
+        SelecionaNenhum()
+    End Sub
+
+    ''' <summary>Sends the selected notes not yet authorised (Status 0, 1, 2, 5, 8) to SEFAZ again.</summary>
+    Private Sub cmdTransmitir_Click(sender As Object, e As EventArgs) Handles cmdTransmitir.Click
+        Dim vpNotas = getSelecao(False)
+        If vpNotas = "" Then
+            MsgBox("Nenhuma nota selecionada!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+        fTransmitindo = True
+        Dim vpLista = Split(vpNotas, ",")
+        ProgressBar1.Maximum = vpLista.Length : ProgressBar1.Value = 0
+        For Each vpNota In vpLista
+            Dim vpControle = Replace(vpNota, "'", "")
+            Dim vpLinha = NFCeGera.Ler(dbCupomLite, "SELECT Status, tpEmis FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)
+            If {0, 1, 2, 5, 8}.Contains(CInt(vpLinha("Status"))) Then
+                Call New NFCeGera().ProcessarNFEModoSincrono(vpControle, dbCupomLite, dbGeralLite, vpLinha("tpEmis") = 9)
+            End If
+            ProgressBar1.Value += 1
+        Next
+        fTransmitindo = False
+        AtualizaGrid()
+    End Sub
+
+    ''' <summary>Cancels the current note (NFCeGera.CancelarNFCe) after the CANCELAR CUPOM password.</summary>
+    Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
+        If grd.CurrentRow Is Nothing Then Exit Sub
+        Dim vpControle = grd.CurrentRow.Cells("Controle").Value.ToString
+        If MsgBox("Cancelar a NFC-e " & grd.CurrentRow.Cells("Nota").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem") = MsgBoxResult.No Then Exit Sub
+        If Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") = False Then Exit Sub
+        Call New NFCeGera().CancelarNFCe(vpControle, grd.CurrentRow.Cells("Status").Value, dbCupomLite, dbGeralLite)
+        AtualizaGrid()
+    End Sub
+
+    Private Sub cmdImprimir_Click(sender As Object, e As EventArgs) Handles cmdImprimir.Click
+        If grd.CurrentRow Is Nothing Then Exit Sub
+        Call New NFCe().ImprimirCupom(grd.CurrentRow.Cells("Controle").Value.ToString)
+    End Sub
+
+    Private Sub cmdVisualizar_Click(sender As Object, e As EventArgs) Handles cmdVisualizar.Click
+        If grd.CurrentRow Is Nothing Then Exit Sub
+        Call New NFCe().ImprimirCupom(grd.CurrentRow.Cells("Controle").Value.ToString, True)
+    End Sub
+
+    ''' <summary>Shows the validity of the branch's A1 certificate.</summary>
+    Private Sub cmdValidadeCertificado_Click(sender As Object, e As EventArgs) Handles cmdValidadeCertificado.Click
+        Dim vpFilial = NFCeGera.Ler(dbGeralLite, "SELECT CertificadoBase64, CertificadoSenha FROM Filial WHERE Codigo = @p0", glTblPDVTerminal("Filial")).Rows(0)
+        Dim vpCertificado = New NFCe().ObterCertificado(vpFilial("CertificadoBase64"), vpFilial("CertificadoSenha"))
+        cmdValidadeCertificado.Text = "Certificado Válido até " & vpCertificado.NotAfter
+        MsgBox(vpCertificado.Subject & vbNewLine & "Válido até " & vpCertificado.NotAfter, MsgBoxStyle.Information, "Certificado")
+    End Sub
+
+    ''' <summary>
+    ''' The keys of the selected notes, quoted and comma-separated (callers Split it on "," and
+    ''' put it in an IN list): the checked rows; without bySomenteMarcados, the current row when
+    ''' none is checked.
     ''' </summary>
     Private Function getSelecao(Optional ByVal bySomenteMarcados As Boolean = False) As String
-        Throw New NotImplementedException("NFC-e manutenção: getSelecao")
+        grd.EndEdit()
+        Dim vpControles = grd.Rows.Cast(Of DataGridViewRow).Where(Function(l) CBool(l.Cells("Selecao").Value)).Select(Function(l) "'" & l.Cells("Controle").Value.ToString & "'").ToList()
+        If vpControles.Count = 0 And Not bySomenteMarcados And grd.CurrentRow IsNot Nothing Then vpControles.Add("'" & grd.CurrentRow.Cells("Controle").Value.ToString & "'")
+        Return String.Join(",", vpControles)
     End Function
 
     ''' <summary>Unchecks every row of the grid.</summary>
     Private Sub SelecionaNenhum()
-        Throw New NotImplementedException("NFC-e manutenção: SelecionaNenhum")
+        For Each vpLinha As DataGridViewRow In grd.Rows
+            vpLinha.Cells("Selecao").Value = False
+        Next
     End Sub
 
 End Class

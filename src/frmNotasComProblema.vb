@@ -26,7 +26,7 @@ Public Class frmNotasComProblema
         ' Each key ends with the terminal code, so a terminal reads only its own check results.
         ' The start-date key below has no suffix and is shared by every terminal.
         fDataUltimaVerificacao = BuscaEntradaPadraoSQLite(glCommander, "NFeVerificacaoDeNumeracaoUltimaVerificacao65CaldaRio" & glCodigoTerminal, SQLiteFunctions.dbLocalLite)
-        Dim fVerificarAPartirDe = BuscaEntradaPadraoSQLite(glCommander, "VerificarNotasComProblemaAPartirDaData65CUPOM", SQLiteFunctions.dbLocalLite)
+        Dim fVerificarAPartirDe = BuscaEntradaPadraoSQLite(glCommander, "VerificarNotasComProblemaAPartirDaData65CUPOM", SQLiteFunctions.dbGeralLite)
         lblDataUltimaVerificacao.Text = ""
         ' The start-date prefix is shown only when that entry is non-empty. The last-check text is
         ' always appended.

@@ -215,7 +215,7 @@ Public Class frmVisualizar
         End If
 
         If nPosicao > 0 Then
-            nLinha = PDV.glCommander.SoNumeros(Mid(Me.txtErro1.Text, nPosicao, nPosicao + 6), "")
+            nLinha = PDV.glCommander.SoNumeros(Mid(Me.txtErro1.Text, nPosicao, 12), "")
             If IsNumeric(nLinha) Then
                 nLinha = CLng(nLinha) - 1
                 List.SelectedIndex = nLinha
@@ -243,7 +243,7 @@ Public Class frmVisualizar
         End If
 
         If nPosicao > 0 Then
-            nLinha = PDV.glCommander.SoNumeros(Mid(Me.txtErro1.Text, nPosicao, nPosicao + 6), "")
+            nLinha = PDV.glCommander.SoNumeros(Mid(Me.txtErro1.Text, nPosicao, 12), "")
             If IsNumeric(nLinha) Then
                 nLinha = CLng(nLinha) - 1
                 List.SelectedIndex = nLinha
