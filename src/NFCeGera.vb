@@ -119,6 +119,82 @@ Public Class NFCeGera
         Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
     End Sub
 
+    ''' <summary>
+    ''' Voids the numbers byInicial to byFinal of the series at SEFAZ (inutNFe signed with the
+    ''' branch's certificate). When homologated (102) each number's MovimentoNFE row (a new one
+    ''' for a number never used) becomes Status 7, StatusCancelar 7 with the protocol, and
+    ''' NFE.XMLDistribuicaoInutilizacao holds the request with the answer. Returns cStat - xMotivo.
+    ''' </summary>
+    Public Function InutilizarNFCe(ByVal bySerie As Integer, ByVal byInicial As Long, ByVal byFinal As Long, ByVal byJustificativa As String, ByVal byDbCupom As ConnectionSQLite, ByVal byDbGeral As ConnectionSQLite) As String
+        Dim vpFilial = Ler(byDbGeral, "SELECT * FROM Filial WHERE Codigo = @p0", PDV.glTblPDVTerminal("Filial")).Rows(0)
+        Dim vpCertificado = New NFCe().ObterCertificado(vpFilial("CertificadoBase64"), vpFilial("CertificadoSenha"))
+        Dim vpCNPJ = PDV.glCommander.SoNumeros(vpFilial("Documento"), "")
+        Dim vpUF = Left(vpFilial("CodigoCidade").ToString, 2)
+        Dim vpAno = Today.ToString("yy")
+        Dim vpId = "ID" & vpUF & vpAno & vpCNPJ & "65" & Format(bySerie, "000") & Format(byInicial, "000000000") & Format(byFinal, "000000000")
+        Dim vpDoc As New XmlDocument With {.PreserveWhitespace = True}
+        vpDoc.LoadXml("<inutNFe xmlns=""" & NS & """ versao=""4.00""><infInut Id=""" & vpId & """>" & Tag("tpAmb", PDV.glTblPDVTerminal("NFCeAmbiente")) & Tag("xServ", "INUTILIZAR") &
+                      Tag("cUF", vpUF) & Tag("ano", vpAno) & Tag("CNPJ", vpCNPJ) & Tag("mod", "65") & Tag("serie", bySerie) & Tag("nNFIni", byInicial) & Tag("nNFFin", byFinal) &
+                      Tag("xJust", byJustificativa) & "</infInut></inutNFe>")
+        Assinar(vpDoc, vpDoc.DocumentElement, vpId, vpCertificado)
+        Dim vpRetorno As XmlElement
+        Using vpServico As New MGNFCeInutilizacao4.NFeInutilizacao4 With {.Timeout = 30000}
+            vpServico.ClientCertificates.Add(vpCertificado)
+            vpRetorno = Conteudo(vpServico.nfeInutilizacaoNF(vpDoc.DocumentElement))
+        End Using
+        If Campo(vpRetorno, "cStat").InnerText <> "102" Then Return Motivo(vpRetorno)
+
+        Dim vpDistribuicao = "<procInutNFe xmlns=""" & NS & """ versao=""4.00"">" & vpDoc.DocumentElement.OuterXml & vpRetorno.OuterXml & "</procInutNFe>"
+        Dim vpAgora = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
+        For vpNumero = byInicial To byFinal
+            Dim vpNotas = Ler(byDbCupom, "SELECT Controle FROM MovimentoNFE WHERE ModeloNFE = 65 AND SerieNFE = @p0 AND NotaNFE = @p1 AND Terminal = @p2", bySerie, vpNumero, PDV.glCodigoTerminal)
+            Dim vpControle = If(vpNotas.Rows.Count > 0, vpNotas.Rows(0)("Controle").ToString, Guid.NewGuid.ToString)
+            If vpNotas.Rows.Count = 0 Then
+                Gravar(byDbCupom, "INSERT INTO MovimentoNFE (Controle, ControleOriginal, NotaNFE, FilialNFE, SerieNFE, DataNFE, finNFE, tpEmis, Ambiente, Terminal, Versao, ModeloNFe, StatusCancelar, DataAlt, OperadorAlt)" &
+                       " VALUES (@p0, @p0, @p1, @p2, @p3, @p4, 1, 1, @p5, @p6, @p7, 65, 0, @p4, @p8)", vpControle, vpNumero, vpFilial("Codigo"), bySerie, vpAgora,
+                       PDV.glTblPDVTerminal("NFCeAmbiente"), PDV.glCodigoTerminal, PDV.glTblPDVTerminal("NFCeVersao"), PDV.glCodigoOperador)
+            End If
+            Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = 7, StatusCancelar = 7, ProtocoloInutilizar = @p1, DataReciboInutilizar = @p2, MensagemErro = @p3 WHERE Controle = @p0",
+                   vpControle, CDbl(Campo(vpRetorno, "nProt").InnerText), DataSQL(Campo(vpRetorno, "dhRecbto").InnerText), Motivo(vpRetorno))
+            Gravar(byDbCupom, "INSERT OR IGNORE INTO NFE (Controle, DataAlt, OperadorAlt) VALUES (@p0, @p1, @p2)", vpControle, vpAgora, PDV.glCodigoOperador)
+            Gravar(byDbCupom, "UPDATE NFE SET XMLDistribuicaoInutilizacao = @p1 WHERE Controle = @p0", vpControle, vpDistribuicao)
+        Next
+        Return Motivo(vpRetorno)
+    End Function
+
+    ''' <summary>
+    ''' Asks SEFAZ's status service (consStatServ) and writes the answer with the certificate's
+    ''' validity to a new NFeStatusServico row (Status 3 answered, 2 not: Mensagem says why);
+    ''' returns that row's Controle.
+    ''' </summary>
+    Public Function StatusServico(ByVal byDbCupom As ConnectionSQLite, ByVal byDbGeral As ConnectionSQLite) As String
+        Dim vpFilial = Ler(byDbGeral, "SELECT * FROM Filial WHERE Codigo = @p0", PDV.glTblPDVTerminal("Filial")).Rows(0)
+        Dim vpCertificado = New NFCe().ObterCertificado(vpFilial("CertificadoBase64"), vpFilial("CertificadoSenha"))
+        Dim vpUF = Left(vpFilial("CodigoCidade").ToString, 2)
+        Dim vpTpAmb = PDV.glTblPDVTerminal("NFCeAmbiente").ToString
+        Dim vpControle = Guid.NewGuid.ToString
+        Dim vpAgora = Format(Now, "yyyy/MM/dd HH:mm:ss.fff")
+        Gravar(byDbCupom, "INSERT INTO NFeStatusServico (Controle, Filial, Status, DataSolicitacao, Versao, tpAmb, cUF, CertificadoNotAfter, CertificadoSubject, CertificadoIssuer, DataAlt, OperadorAlt)" &
+               " VALUES (@p0, @p1, 2, @p2, '4.00', @p3, @p4, @p5, @p6, @p7, @p2, @p8)", vpControle, vpFilial("Codigo"), vpAgora, vpTpAmb, vpUF,
+               vpCertificado.NotAfter.ToString("yyyy/MM/dd HH:mm:ss.fff", fInvariante), vpCertificado.Subject, vpCertificado.Issuer, PDV.glCodigoOperador)
+        Dim vpDoc As New XmlDocument
+        vpDoc.LoadXml("<consStatServ xmlns=""" & NS & """ versao=""4.00"">" & Tag("tpAmb", vpTpAmb) & Tag("cUF", vpUF) & Tag("xServ", "STATUS") & "</consStatServ>")
+        Dim vpRetorno As XmlElement
+        Try
+            Using vpServico As New MGNFCeStatusServico4.NFeStatusServico4 With {.Timeout = 30000}
+                vpServico.ClientCertificates.Add(vpCertificado)
+                vpRetorno = Conteudo(vpServico.nfeStatusServicoNF(New MGNFCeStatusServico4.nfeDadosMsg With {.Any = {vpDoc.DocumentElement}}).Any(0))
+            End Using
+        Catch ex As Exception When TypeOf ex Is Net.WebException Or TypeOf ex Is InvalidOperationException
+            Gravar(byDbCupom, "UPDATE NFeStatusServico SET Mensagem = @p1, dhRetorno = @p2 WHERE Controle = @p0", vpControle, ex.Message, DataHora(Now))
+            Return vpControle
+        End Try
+        Gravar(byDbCupom, "UPDATE NFeStatusServico SET Status = 3, Mensagem = @p1, verAplic = @p2, cStat = @p3, xMotivo = @p4, dhRecbto = @p5, tMed = @p6, dhRetorno = @p7 WHERE Controle = @p0",
+               vpControle, vpRetorno.OuterXml, Campo(vpRetorno, "verAplic").InnerText, CInt(Campo(vpRetorno, "cStat").InnerText), Campo(vpRetorno, "xMotivo").InnerText,
+               If(Campo(vpRetorno, "dhRecbto")?.InnerText, ""), Val(If(Campo(vpRetorno, "tMed")?.InnerText, "0")), DataHora(Now))
+        Return vpControle
+    End Function
+
     ''' <summary>Looks the key up at SEFAZ (consSitNFe) and stores its protocol when authorised.</summary>
     Private Sub Consultar(ByVal byControle As String, ByVal byChave As String, ByVal byTpAmb As String, ByVal byCertificado As X509Certificate2, ByVal byDbCupom As ConnectionSQLite)
         Dim vpDoc As New XmlDocument

@@ -423,6 +423,7 @@ Partial Public Class frmNFCeManutencao
     End Sub
 
     Private Sub frmNFCeManutencao_Load(sender As Object, e As EventArgs) Handles Me.Load
+        grd.AllowUserToAddRows = False
         txtDataI.Text = Format(Today, "dd/MM/yyyy")
         txtDataF.Text = Format(Today, "dd/MM/yyyy")
         For Each vpChk In {chkSincrono, chkErro, chkOk, chkDenegado, chkAutorizadoFisco, chkCancelado, chkErroCancelamento, chkInutilizado}

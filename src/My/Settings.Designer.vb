@@ -83,6 +83,16 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeInutilizacao4")>  _
+        Public ReadOnly Property CaldaRio_MGNFCeInutilizacao4_NFeInutilizacao4() As String
+            Get
+                Return CType(Me("CaldaRio_MGNFCeInutilizacao4_NFeInutilizacao4"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8090/MG/NFeStatusServico4")>  _
         Public ReadOnly Property CaldaRio_MGNFCeStatusServico4_NFeStatusServico4() As String
             Get

@@ -1,7 +1,8 @@
 ' Substituto da SEFAZ: os web services da NFC-e (modelo 65, leiaute 4.00) que o CaldaRio chama pelas referências
-' src/MGNFCeAutorizacao4, MGNFCeConsultaProtocolo4 e MGNFCeRecepcaoEvento4, num ServiceHost WCF (SOAP 1.2) em 127.0.0.1.
+' src/MGNFCeAutorizacao4, MGNFCeConsultaProtocolo4, MGNFCeRecepcaoEvento4, MGNFCeInutilizacao4 e MGNFCeStatusServico4, num ServiceHost WCF (SOAP 1.2) em 127.0.0.1.
 ' Faz o trabalho a partir do XML recebido: confere a assinatura (SignedXml) e a chave de acesso, autoriza com número de
-' protocolo, recusa número já usado; as notas autorizadas e os cancelamentos ficam num arquivo da sua pasta.
+' protocolo, recusa número já usado ou inutilizado, inutiliza faixas de números, responde o status do serviço; as notas
+' autorizadas, os cancelamentos e as inutilizações ficam num arquivo da sua pasta.
 Imports System.Globalization
 Imports System.IO
 Imports System.Security.Cryptography.X509Certificates
@@ -20,7 +21,7 @@ Public Module Programa
         Dim vBind As New CustomBinding(New TextMessageEncodingBindingElement(MessageVersion.CreateVersion(EnvelopeVersion.Soap12, AddressingVersion.None), Text.Encoding.UTF8),
                                        New HttpTransportBindingElement With {.MaxReceivedMessageSize = 16 * 1024 * 1024})
         ' Um ServiceHost por serviço: o Mono despacha só o primeiro de vários endpoints de um mesmo host.
-        Return {"NFeAutorizacao4", "NFeConsultaProtocolo4", "NFeRecepcaoEvento4"}.Select(
+        Return {"NFeAutorizacao4", "NFeConsultaProtocolo4", "NFeRecepcaoEvento4", "NFeInutilizacao4", "NFeStatusServico4"}.Select(
             Function(vServico)
                 Dim vHost As New ServiceHost(vSefaz, New Uri("http://127.0.0.1:" & porta & "/MG/" & vServico))
                 vHost.AddServiceEndpoint(GetType(ISefaz), vBind, "")
@@ -77,6 +78,10 @@ Public Class Sefaz
                     Guardar(New Nota With {.Chave = c(1), .Numero = c(2), .Protocolo = c(3), .Recebimento = c(4), .DigVal = c(5)})
                 ElseIf c(0) = "C" Then
                     fNotas(c(1)).Cancelamento = c(2) : fNotas(c(1)).DataCancelamento = c(3)
+                ElseIf c(0) = "I" Then
+                    For vN = CLng(c(2)) To CLng(c(3))
+                        fNumeros(c(1) & "|" & vN) = ""
+                    Next
                 End If
                 fSequencia += 1
             Next
@@ -102,6 +107,9 @@ Public Class Sefaz
             Case "enviNFe" : vResposta = Autorizar(vXml)
             Case "consSitNFe" : vResposta = Consultar(vXml)
             Case "envEvento" : vResposta = RegistrarEvento(vXml)
+            Case "inutNFe" : vResposta = Inutilizar(vXml)
+            Case "consStatServ" : vResposta = Retorno("retConsStatServ", "4.00", vXml.Element(NS + "tpAmb").Value, "107", "Serviço em Operação")
+                vResposta.Add(New XElement(NS + "cUF", vXml.Element(NS + "cUF").Value), New XElement(NS + "dhRecbto", Agora()), New XElement(NS + "tMed", "1"))
             Case Else : Throw New FaultException("Serviço não atende " & vXml.Name.LocalName)
         End Select
         Dim vResultado As New XElement(XName.Get("nfeResultMsg", vDados.Name.NamespaceName), vResposta)
@@ -133,6 +141,8 @@ Public Class Sefaz
             vCStat = "253" : vMotivo = "Rejeição: Digito Verificador da chave de acesso composta inválida"
         ElseIf fNotas.ContainsKey(vChave) Then
             vCStat = "204" : vMotivo = "Rejeição: Duplicidade de NF-e [nProt:" & fNotas(vChave).Protocolo & "]"
+        ElseIf fNumeros.ContainsKey(vNumero) AndAlso fNumeros(vNumero) = "" Then
+            vCStat = "206" : vMotivo = "Rejeição: NF-e já está inutilizada na Base de dados da SEFAZ"
         ElseIf fNumeros.ContainsKey(vNumero) Then
             vCStat = "539" : vMotivo = "Rejeição: Duplicidade de NF-e com diferença na Chave de Acesso [chNFe:" & fNumeros(vNumero) & "]"
         Else
@@ -219,6 +229,51 @@ Public Class Sefaz
         vRet.Element(NS + "tpAmb").AddBeforeSelf(New XElement(NS + "idLote", envEvento.Element(NS + "idLote").Value))
         vRet.Add(New XElement(NS + "retEvento", New XAttribute("versao", "1.00"), vInfRet))
         Return vRet
+    End Function
+
+    ''' <summary>
+    ''' inutNFe → retInutNFe 102 com protocolo para a faixa nNFIni a nNFFin, ou a rejeição: assinatura, CNPJ do certificado,
+    ''' Id diferente dos campos (225), faixa invertida (224), número já usado (241) ou já inutilizado (256).
+    ''' </summary>
+    Private Function Inutilizar(ByVal inutNFe As XElement) As XElement
+        Dim vInf = inutNFe.Element(NS + "infInut")
+        Dim c = Function(vCampo As String) vInf.Element(NS + vCampo).Value
+        Dim vIni = CLng(c("nNFIni")), vFim = CLng(c("nNFFin"))
+        Dim vFaixa = c("CNPJ") & "|" & c("mod") & "|" & CInt(c("serie"))
+        Dim vId = "ID" & c("cUF") & c("ano") & c("CNPJ") & c("mod") & c("serie").PadLeft(3, "0"c) & c("nNFIni").PadLeft(9, "0"c) & c("nNFFin").PadLeft(9, "0"c)
+        Dim vCStat As String = "102", vMotivo As String = "Inutilização de número homologado"
+        Dim vCertificado As X509Certificate2 = Nothing
+        If Not ConfereAssinatura(inutNFe, vInf.Attribute("Id").Value, vCertificado, "") Then
+            vCStat = "297" : vMotivo = "Rejeição: Assinatura difere do calculado"
+        ElseIf Not CNPJDoCertificado(vCertificado).StartsWith(Left(c("CNPJ"), 8)) Then
+            vCStat = "213" : vMotivo = "Rejeição: CNPJ-Base do Emitente difere do CNPJ-Base do Certificado Digital"
+        ElseIf vInf.Attribute("Id").Value <> vId Then
+            vCStat = "225" : vMotivo = "Rejeição: Id do pedido de inutilização difere da concatenação dos campos"
+        ElseIf vIni > vFim Then
+            vCStat = "224" : vMotivo = "Rejeição: A faixa inicial é maior que a faixa final"
+        Else
+            For vN = vIni To vFim
+                If fNumeros.ContainsKey(vFaixa & "|" & vN) Then
+                    vCStat = If(fNumeros(vFaixa & "|" & vN) = "", "256", "241")
+                    vMotivo = If(vCStat = "256", "Rejeição: Uma NF-e da faixa já está inutilizada na Base de dados da SEFAZ", "Rejeição: Um número da faixa já foi utilizado")
+                    Exit For
+                End If
+            Next
+        End If
+        Dim vRet As New XElement(NS + "infInut", New XElement(NS + "tpAmb", c("tpAmb")), New XElement(NS + "verAplic", VerAplic),
+            New XElement(NS + "cStat", vCStat), New XElement(NS + "xMotivo", vMotivo), New XElement(NS + "cUF", c("cUF")))
+        If vCStat = "102" Then
+            fSequencia += 1
+            Dim vProtocolo = "1" & c("cUF") & Now.ToString("yy") & fSequencia.ToString("0000000000")
+            For vN = vIni To vFim
+                fNumeros(vFaixa & "|" & vN) = ""
+            Next
+            File.AppendAllText(fArquivo, String.Join(";", "I", vFaixa, vIni, vFim, vProtocolo) & vbLf)
+            vRet.Add(New XElement(NS + "ano", c("ano")), New XElement(NS + "CNPJ", c("CNPJ")), New XElement(NS + "mod", c("mod")), New XElement(NS + "serie", c("serie")),
+                     New XElement(NS + "nNFIni", c("nNFIni")), New XElement(NS + "nNFFin", c("nNFFin")), New XElement(NS + "dhRecbto", Agora()), New XElement(NS + "nProt", vProtocolo))
+        End If
+        Console.WriteLine(Agora() & " Inutilização " & vFaixa & " " & vIni & "-" & vFim & ": " & vCStat & " " & vMotivo)
+        Return New XElement(NS + "retInutNFe", New XAttribute("versao", "4.00"), vRet)
     End Function
 
     Private Function Retorno(ByVal nome As String, ByVal versao As String, ByVal tpAmb As String, ByVal cStat As String, ByVal xMotivo As String) As XElement

@@ -5,7 +5,8 @@
 Public Class Sefaz
     Implements IDisposable
 
-    Private Shared ReadOnly fServicos As String() = {"CaldaRio_MGNFCeAutorizacao4_NFeAutorizacao4", "CaldaRio_MGNFCeConsultaProtocolo4_NFeConsultaProtocolo4", "CaldaRio_MGNFCeRecepcaoEvento4_NFeRecepcaoEvento4"}
+    Private Shared ReadOnly fServicos As String() = {"CaldaRio_MGNFCeAutorizacao4_NFeAutorizacao4", "CaldaRio_MGNFCeConsultaProtocolo4_NFeConsultaProtocolo4", "CaldaRio_MGNFCeRecepcaoEvento4_NFeRecepcaoEvento4",
+                                                              "CaldaRio_MGNFCeInutilizacao4_NFeInutilizacao4", "CaldaRio_MGNFCeStatusServico4_NFeStatusServico4"}
     Private ReadOnly fSefaz As New Substituto("Sefaz.exe")
 
     Public Sub New()

@@ -1,0 +1,187 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' NFC-e maintenance (N at the sale screen): the list of notes, resend, cancel, void numbers,
+''' SEFAZ status, the XML viewer and the problem-note report, with the SEFAZ stand-in answering.
+''' </summary>
+Public Class ManutencaoNFCeTestes
+
+    ''' <summary>A sale of product 1 paid in cash, closed by FecharCupom; returns its Controle.</summary>
+    Private Function Fechar(ByVal byCaixa As Caixa) As String
+        Dim vpTela = byCaixa.Tela()
+        vpTela.txtCodigo.Text = "7891000100103"
+        vpTela.AdicionarItem()
+        Dim vpControle = CaldaRio.PDV.glTblMovimento("Controle").ToString
+        dbCupomLite.Execute("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, DataAlt, OperadorAlt)" &
+                            " VALUES ('" & Guid.NewGuid.ToString & "', '" & vpControle & "', 1, 20, 0, 0, 0, '2026/01/01 00:00:00.000', 1)")
+        Assert.True(New CaldaRio.NFCe().FecharCupom(vpControle, False))
+        Return vpControle
+    End Function
+
+    Private Function Ler(ByVal bySql As String) As RecordsetSQLite
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
+    Private Function Nota(ByVal byControle As String) As RecordsetSQLite
+        Return Ler("SELECT * FROM MovimentoNFE WHERE Controle = '" & byControle & "'")
+    End Function
+
+    ''' <summary>The maintenance screen, open, with the grid's row of the note as current.</summary>
+    Private Function Abrir(Optional ByVal byControle As String = "") As CaldaRio.frmNFCeManutencao
+        Dim vpTela As New CaldaRio.frmNFCeManutencao
+        vpTela.Show()
+        Application.DoEvents()
+        If byControle <> "" Then
+            Dim vpLinha = vpTela.grd.Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Cells("Controle").Value.ToString = byControle)
+            vpTela.grd.CurrentCell = vpLinha.Cells("Nota")
+        End If
+        Return vpTela
+    End Function
+
+    <Fact>
+    Public Sub NotaPendenteListadaEReenviadaAutorizada()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            vpSefaz.Desligar()
+            Dim vpControle = Fechar(vpCaixa)
+            vpSefaz.Ligar()
+
+            Using vpTela = Abrir(vpControle)
+                Assert.Equal(8, CInt(vpTela.grd.CurrentRow.Cells("Status").Value))
+                vpTela.cmdTransmitir.PerformClick()
+
+                Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+                Assert.Equal(3, CInt(vpTela.grd.Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Cells("Controle").Value.ToString = vpControle).Cells("Status").Value))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelarPedeSenhaECancelaNaSefaz()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpSenha As New ConfirmarSenha("2", "2")
+            Dim vpControle = Fechar(vpCaixa)
+            Using vpTela = Abrir(vpControle)
+                vpTela.cmdCancelar.PerformClick()
+            End Using
+            Dim vpNota = Nota(vpControle)
+            Assert.Equal(3, CInt(vpNota("StatusCancelar")))
+            Assert.True(CDbl(vpNota("ProtocoloCancelar")) > 0)
+        End Using
+    End Sub
+
+    ''' <summary>Two numbers past the last note are voided; the first, used, cannot be.</summary>
+    <Fact>
+    Public Sub InutilizaFaixaENaoNumeroUsado()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            Dim vpNumero = CLng(Nota(Fechar(vpCaixa))("NotaNFE"))
+            Using vpTela As New CaldaRio.frmNFCeInutilizacao
+                vpTela.Show()
+                vpTela.txtJustificativa.Text = "NUMEROS PULADOS POR FALHA"
+                vpTela.txtInicial.Text = vpNumero.ToString : vpTela.txtFinal.Text = (vpNumero + 2).ToString
+                vpTela.cmdInutilizar.PerformClick()
+                Assert.StartsWith("241", vpTela.txtRetorno.Text)
+                vpTela.txtInicial.Text = (vpNumero + 1).ToString
+                vpTela.cmdInutilizar.PerformClick()
+                Assert.StartsWith("102", vpTela.txtRetorno.Text)
+            End Using
+            Dim vpVoid = Ler("SELECT COUNT(*) AS N, MIN(ProtocoloInutilizar) AS P FROM MovimentoNFE WHERE Status = 7 AND StatusCancelar = 7 AND NotaNFE > " & vpNumero)
+            Assert.Equal(2, CInt(vpVoid("N")))
+            Assert.True(CDbl(vpVoid("P")) > 0)
+            Assert.Equal(0, CInt(Ler("SELECT COUNT(*) AS N FROM NFE WHERE XMLDistribuicaoInutilizacao LIKE '%<cStat>102</cStat>%'")("N")) Mod 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StatusDoServicoGravadoEmNFeStatusServico()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz()
+            Using vpTela As New CaldaRio.frmNFCe
+                vpTela.Show()
+                Assert.StartsWith("107 - Serviço em Operação", vpTela.txtStatus.Text)
+                vpSefaz.Desligar()
+                vpTela.cmdConsultar.PerformClick()
+                Assert.StartsWith("SEFAZ não respondeu", vpTela.txtStatus.Text)
+            End Using
+            Dim vpStatus = Ler("SELECT Status, cStat FROM NFeStatusServico ORDER BY DataAlt")
+            Assert.Equal({3, 107}, {CInt(vpStatus("Status")), CInt(vpStatus("cStat"))})
+            vpStatus.MoveNext()
+            Assert.Equal(2, CInt(vpStatus("Status")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlDaNotaNoVisualizador()
+        Dim vpTexto As String = ""
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            Dim vpControle = Fechar(vpCaixa)
+            ' The runner runs a shadow copy of the program: its schema goes beside it, as the build puts it.
+            Directory.CreateDirectory(Path.Combine(CaldaRio.My.Application.Info.DirectoryPath, "nfe"))
+            File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(ManutencaoNFCeTestes).Assembly.CodeBase).LocalPath), "nfe", "nfe_v4.00.xsd"), Path.Combine(CaldaRio.My.Application.Info.DirectoryPath, "nfe", "nfe_v4.00.xsd"), True)
+            Using vpVisualizar As New Responder(Of CaldaRio.frmVisualizar)(Sub(vpForm) vpTexto = String.Join(vbLf, vpForm.List.Items.Cast(Of Object)))
+                Using vpTela = Abrir(vpControle)
+                    vpTela.cmdXML.PerformClick()
+                End Using
+            End Using
+            Assert.Contains(Nota(vpControle)("Chave").ToString, vpTexto)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A note left unsent (Status 8) for more than a day is a note with error; the start date of
+    ''' the check comes from the back office's settings (the geral base).
+    ''' </summary>
+    <Fact>
+    Public Sub NotaPendenteHaDiasContaComoErroEDataDaRetaguarda()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            vpSefaz.Desligar()
+            Dim vpControle = Fechar(vpCaixa)
+            dbCupomLite.Execute("UPDATE MovimentoNFE SET DataNFE = '" & Format(Today.AddDays(-3), "yyyy/MM/dd") & " 10:00:00.000' WHERE Controle = '" & vpControle & "'")
+            CaldaRio.VerificarNumeracao.VericacaoDeNumeracao()
+            Assert.Contains(Nota(vpControle)("NotaNFE").ToString, CStr(CaldaRio.MyExtensions.BuscaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "NFeVerificacaoDeNumeracaoErros65CaldaRio" & CaldaRio.PDV.glCodigoTerminal, dbLocalLite)))
+
+            CaldaRio.MyExtensions.GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "VerificarNotasComProblemaAPartirDaData65CUPOM", "01/12/2026", dbGeralLite, 0)
+            Using vpTela As New CaldaRio.frmNotasComProblema
+                vpTela.Show()
+                Assert.StartsWith("Verificar a partir de 01/12/2026", vpTela.lblDataUltimaVerificacao.Text)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The viewer's error jump goes to the line number the validation message names.</summary>
+    <Fact>
+    Public Sub VerErroVaiParaALinhaDaMensagem()
+        Using vpTela As New CaldaRio.frmVisualizar
+            vpTela.Show()
+            For i = 1 To 20 : vpTela.List.Items.Add("linha " & i) : Next
+            vpTela.txtErro1.Text = "Erro na linha: 7, posição 153: elemento inválido"
+            vpTela.TabControl1.SelectedTab = CType(vpTela.cmdVerErro.Parent, TabPage)
+            vpTela.cmdVerErro.PerformClick()
+            Assert.Equal(6, vpTela.List.SelectedIndex)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>Answers Yes to the message box the program asks (MsgBox with Yes/No).</summary>
+Public Class ResponderSim
+    Implements IDisposable
+
+    Private WithEvents fTimer As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        fTimer.Start()
+    End Sub
+
+    Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
+        For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not TypeOf f Is CaldaRio.frmLogin).ToList()
+            vpForm.DialogResult = DialogResult.Yes
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fTimer.Dispose()
+    End Sub
+End Class
