@@ -126,6 +126,7 @@ Public Class frmCopiarMovimento
                     RsMovimentoItem.MoveNext()
                 Loop
 
+                RsMovimentoItem.MoveLast()
                 glItemContador += RsMovimentoItem("Item")
             End If
 

@@ -115,7 +115,7 @@ Public Class ManutencaoNFCeTestes
     <Fact>
     Public Sub XmlDaNotaNoVisualizador()
         Dim vpTexto As String = ""
-        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz()
             Dim vpControle = Fechar(vpCaixa)
             ' The runner runs a shadow copy of the program: its schema goes beside it, as the build puts it.
             Directory.CreateDirectory(Path.Combine(CaldaRio.My.Application.Info.DirectoryPath, "nfe"))
@@ -147,6 +147,28 @@ Public Class ManutencaoNFCeTestes
                 vpTela.Show()
                 Assert.StartsWith("Verificar a partir de 01/12/2026", vpTela.lblDataUltimaVerificacao.Text)
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>M: an earlier sale found by note and series is copied, items and customer, into a new one.</summary>
+    <Fact>
+    Public Sub CopiarMovimentoPorNotaESerie()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpTela = vpCaixa.Tela()
+            Dim vpControle = Fechar(vpCaixa)
+            dbCupomLite.Execute("UPDATE Movimento SET Forcli = 2, DocumentoECF = '12345678909' WHERE Controle = '" & vpControle & "'")
+            Dim vpOriginal = Ler("SELECT Nota, Serie FROM Movimento WHERE Controle = '" & vpControle & "'")
+            Assert.False(CaldaRio.PDV.glEmVenda)
+            Dim vpCopiar As New CaldaRio.frmCopiarMovimento
+            vpCopiar.Show()
+            vpCopiar.txtCupom.Text = vpOriginal("Nota").ToString
+            vpCopiar.txtSerie.Text = vpOriginal("Serie").ToString
+            vpCopiar.cmdSalvar.PerformClick()
+
+            Dim vpNova = Ler("SELECT Controle, Forcli, DocumentoECF, (SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = Movimento.Controle) AS Itens FROM Movimento WHERE Controle <> '" & vpControle & "'")
+            Assert.Equal(CaldaRio.PDV.glTblMovimento("Controle").ToString, vpNova("Controle").ToString)
+            Assert.Equal({2L, 1L}, {CLng(vpNova("Forcli")), CLng(vpNova("Itens"))})
+            Assert.Equal("12345678909", vpNova("DocumentoECF").ToString)
+            Assert.Equal(1, CaldaRio.PDV.glItemContador)
         End Using
     End Sub
 
