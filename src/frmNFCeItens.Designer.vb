@@ -22,17 +22,43 @@ Partial Class frmNFCeItens
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.grd = New System.Windows.Forms.DataGridView()
+        Me.cmdSair = New System.Windows.Forms.Button()
         Me.SuspendLayout()
+        '
+        'grd
+        '
+        Me.grd.Location = New System.Drawing.Point(12, 12)
+        Me.grd.Name = "grd"
+        Me.grd.Size = New System.Drawing.Size(676, 330)
+        Me.grd.AllowUserToAddRows = False
+        Me.grd.AllowUserToDeleteRows = False
+        Me.grd.ReadOnly = True
+        Me.grd.RowHeadersVisible = False
+        Me.grd.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        '
+        'cmdSair
+        '
+        Me.cmdSair.Location = New System.Drawing.Point(568, 352)
+        Me.cmdSair.Name = "cmdSair"
+        Me.cmdSair.Size = New System.Drawing.Size(120, 32)
+        Me.cmdSair.Text = "Sair"
         '
         'frmNFCeItens
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 500)
+        Me.Controls.Add(Me.grd)
+        Me.Controls.Add(Me.cmdSair)
+        Me.KeyPreview = True
         Me.Name = "frmNFCeItens"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "NFC-e: itens"
         Me.ResumeLayout(False)
 
     End Sub
+
+    Friend WithEvents grd As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdSair As System.Windows.Forms.Button
 End Class

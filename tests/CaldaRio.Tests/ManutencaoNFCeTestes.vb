@@ -39,6 +39,7 @@ Public Class ManutencaoNFCeTestes
         If byControle <> "" Then
             Dim vpLinha = vpTela.grd.Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Cells("Controle").Value.ToString = byControle)
             vpTela.grd.CurrentCell = vpLinha.Cells("Nota")
+            vpLinha.Selected = True
         End If
         Return vpTela
     End Function
@@ -57,6 +58,40 @@ Public Class ManutencaoNFCeTestes
                 Assert.Equal(3, CInt(Nota(vpControle)("Status")))
                 Assert.Equal(3, CInt(vpTela.grd.Rows.Cast(Of DataGridViewRow).Single(Function(l) l.Cells("Controle").Value.ToString = vpControle).Cells("Status").Value))
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ItensDaNotaSelecionada()
+        Dim vpItens As Integer
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpResponder As New Responder(Of CaldaRio.frmNFCeItens)(Sub(vpForm) vpItens = vpForm.grd.Rows.Count)
+            Dim vpControle = Fechar(vpCaixa)
+            Using vpTela = Abrir(vpControle)
+                vpTela.mniItens.PerformClick()
+            End Using
+        End Using
+        Assert.Equal(1, vpItens)
+    End Sub
+
+    ''' <summary>A note left unsent days ago is re-dated today with its sale when checked; resync takes the sale back to be sent.</summary>
+    <Fact>
+    Public Sub NotaComProblemaReDatadaERessincronizada()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            vpSefaz.Desligar()
+            Dim vpControle = Fechar(vpCaixa)
+            dbCupomLite.Execute("UPDATE MovimentoNFE SET DataNFE = '" & Format(Today.AddDays(-3), "yyyy/MM/dd") & " 10:00:00.000' WHERE Controle = '" & vpControle & "'")
+            dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = 13 WHERE Controle = '" & vpControle & "'")
+            Using vpTela = Abrir()
+                vpTela.txtDataI.Text = Format(Today.AddDays(-5), "dd/MM/yyyy")
+                vpTela.cmdPesquisar.PerformClick()
+                vpTela.grd.Rows(0).Cells("Selecao").Value = True
+                vpTela.cmdSetarDataAtualSelecionadosComProblema.PerformClick()
+                vpTela.grd.CurrentCell = vpTela.grd.Rows(0).Cells("Nota")
+                vpTela.mnRessincronizar.PerformClick()
+            End Using
+            Dim vpNota = Ler("SELECT substr(MovimentoNFE.DataNFE, 1, 10) AS DataNFE, Movimento.ECFStatus FROM MovimentoNFE INNER JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle")
+            Assert.Equal(Format(Today, "yyyy/MM/dd"), vpNota("DataNFE").ToString)
+            Assert.Equal(3, CInt(vpNota("ECFStatus")))
         End Using
     End Sub
 
