@@ -117,10 +117,12 @@ Public Class frmCopiarMovimento
                         End If
                     Next
                     ' The copy is stamped with the current operator and time, and its ECF status
-                    ' starts at 0 whatever the original held.
+                    ' and discount and surcharge shares start at 0, as a new item's.
                     rs2.Add("DataAlt", Today() & " " & TimeOfDay(), 3)
                     rs2.Add("OperadorAlt", glCodigoOperador, 1)
                     rs2.Add("ECFStatusItem", 0, 1)
+                    rs2.Add("ValorDescontoRateio", 0, 0)
+                    rs2.Add("ValorAcrescimoRateio", 0, 0)
 
                     dbCupomLite.Execute("Insert into MovimentoItem " & rs2.Insert(False))
                     RsMovimentoItem.MoveNext()
@@ -161,7 +163,8 @@ Public Class frmCopiarMovimento
         End If
 
         frmFrenteDeCaixaNova.LimpaCamposItem()
-        Me.Dispose()
+        ' Closed, not disposed, so that ShowDialog gives the sale screen back (FormClosed disposes).
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -220,7 +223,7 @@ Public Class frmCopiarMovimento
     End Sub
 
     Private Sub frmCopiarMovimento_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Escape Then Me.Dispose()
+        If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
     Private Sub frmCopiarMovimento_Load(sender As Object, e As EventArgs) Handles MyBase.Load

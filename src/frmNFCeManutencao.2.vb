@@ -485,7 +485,10 @@ Partial Public Class frmNFCeManutencao
         grd.Columns("Valor").DefaultCellStyle.Format = "#,##0.00"
     End Sub
 
-    ''' <summary>Each row takes the colour of its Status box (or of the Inutilizada box).</summary>
+    ''' <summary>
+    ''' Each row takes the colour of its Status box (or of the Inutilizada box); a cancelled note the
+    ''' text colour of its cancellation box.
+    ''' </summary>
     Private Sub grd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles grd.CellFormatting
         Dim vpLinha = grd.Rows(e.RowIndex)
         Select Case If(vpLinha.Cells("StatusCancelar").Value = 7, -7, vpLinha.Cells("Status").Value)
@@ -494,6 +497,11 @@ Partial Public Class frmNFCeManutencao
             Case 3 : e.CellStyle.BackColor = chkOk.BackColor
             Case 4 : e.CellStyle.BackColor = chkDenegado.BackColor
             Case Else : e.CellStyle.BackColor = chkSincrono.BackColor
+        End Select
+        Select Case vpLinha.Cells("StatusCancelar").Value
+            Case 2 : e.CellStyle.ForeColor = chkErroCancelamento.ForeColor
+            Case 3 : e.CellStyle.ForeColor = chkAutorizadoFisco.ForeColor
+            Case 4, 6 : e.CellStyle.ForeColor = chkCancelado.ForeColor
         End Select
         fFuncoesGrid.GridBordaSelecao_CellFormatting(e)
     End Sub
@@ -555,7 +563,7 @@ Partial Public Class frmNFCeManutencao
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         If grd.CurrentRow Is Nothing Then Exit Sub
         Dim vpControle = grd.CurrentRow.Cells("Controle").Value.ToString
-        If MsgBox("Cancelar a NFC-e " & grd.CurrentRow.Cells("Nota").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem") = MsgBoxResult.No Then Exit Sub
+        If MsgBox("Cancelar a NFC-e " & grd.CurrentRow.Cells("Nota").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem") <> MsgBoxResult.Yes Then Exit Sub
         If Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") = False Then Exit Sub
         Call New NFCeGera().CancelarNFCe(vpControle, grd.CurrentRow.Cells("Status").Value, dbCupomLite, dbGeralLite)
         AtualizaGrid()

@@ -14,11 +14,15 @@ Public Class ManutencaoNFCeTestes
         Dim vpTela = byCaixa.Tela()
         vpTela.txtCodigo.Text = "7891000100103"
         vpTela.AdicionarItem()
-        Dim vpControle = CaldaRio.PDV.glTblMovimento("Controle").ToString
+        Return Pagar(CaldaRio.PDV.glTblMovimento("Controle").ToString)
+    End Function
+
+    ''' <summary>The sale (product 1) paid with 24,90 in cash and closed by FecharCupom; returns its Controle.</summary>
+    Private Function Pagar(ByVal byControle As String) As String
         dbCupomLite.Execute("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, DataAlt, OperadorAlt)" &
-                            " VALUES ('" & Guid.NewGuid.ToString & "', '" & vpControle & "', 1, 20, 0, 0, 0, '2026/01/01 00:00:00.000', 1)")
-        Assert.True(New CaldaRio.NFCe().FecharCupom(vpControle, False))
-        Return vpControle
+                            " VALUES ('" & Guid.NewGuid.ToString & "', '" & byControle & "', 1, 30, 0, 0, 0, '2026/01/01 00:00:00.000', 1)")
+        Assert.True(New CaldaRio.NFCe().FecharCupom(byControle, False))
+        Return byControle
     End Function
 
     Private Function Ler(ByVal bySql As String) As RecordsetSQLite
@@ -204,6 +208,8 @@ Public Class ManutencaoNFCeTestes
             Assert.Equal({2L, 1L}, {CLng(vpNova("Forcli")), CLng(vpNova("Itens"))})
             Assert.Equal("12345678909", vpNova("DocumentoECF").ToString)
             Assert.Equal(1, CaldaRio.PDV.glItemContador)
+            ' The copy becomes a note of its own.
+            Assert.Equal(3, CInt(Nota(Pagar(vpNova("Controle").ToString))("Status")))
         End Using
     End Sub
 
