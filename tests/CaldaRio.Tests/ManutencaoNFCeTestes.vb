@@ -20,9 +20,17 @@ Public Class ManutencaoNFCeTestes
     ''' <summary>The sale (product 1) paid with 24,90 in cash and closed by FecharCupom; returns its Controle.</summary>
     Private Function Pagar(ByVal byControle As String) As String
         dbCupomLite.Execute("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, DataAlt, OperadorAlt)" &
-                            " VALUES ('" & Guid.NewGuid.ToString & "', '" & byControle & "', 1, 30, 0, 0, 0, '2026/01/01 00:00:00.000', 1)")
+                            " VALUES ('" & Guid.NewGuid.ToString & "', '" & byControle & "', 1, 24.9, 0, 0, 0, '2026/01/01 00:00:00.000', 1)")
         Assert.True(New CaldaRio.NFCe().FecharCupom(byControle, False))
         Return byControle
+    End Function
+
+    ''' <summary>A sale closed with SEFAZ unreachable, its note (Status 8) dated three days ago.</summary>
+    Private Function PendenteHaDias(ByVal byCaixa As Caixa, ByVal bySefaz As Sefaz) As String
+        bySefaz.Desligar()
+        Dim vpControle = Fechar(byCaixa)
+        dbCupomLite.Execute("UPDATE MovimentoNFE SET DataNFE = '" & Format(Today.AddDays(-3), "yyyy/MM/dd") & " 10:00:00.000' WHERE Controle = '" & vpControle & "'")
+        Return vpControle
     End Function
 
     Private Function Ler(ByVal bySql As String) As RecordsetSQLite
@@ -81,9 +89,7 @@ Public Class ManutencaoNFCeTestes
     <Fact>
     Public Sub NotaComProblemaReDatadaERessincronizada()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
-            vpSefaz.Desligar()
-            Dim vpControle = Fechar(vpCaixa)
-            dbCupomLite.Execute("UPDATE MovimentoNFE SET DataNFE = '" & Format(Today.AddDays(-3), "yyyy/MM/dd") & " 10:00:00.000' WHERE Controle = '" & vpControle & "'")
+            Dim vpControle = PendenteHaDias(vpCaixa, vpSefaz)
             dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = 13 WHERE Controle = '" & vpControle & "'")
             Using vpTela = Abrir()
                 vpTela.txtDataI.Text = Format(Today.AddDays(-5), "dd/MM/yyyy")
@@ -175,9 +181,7 @@ Public Class ManutencaoNFCeTestes
     <Fact>
     Public Sub NotaPendenteHaDiasContaComoErroEDataDaRetaguarda()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
-            vpSefaz.Desligar()
-            Dim vpControle = Fechar(vpCaixa)
-            dbCupomLite.Execute("UPDATE MovimentoNFE SET DataNFE = '" & Format(Today.AddDays(-3), "yyyy/MM/dd") & " 10:00:00.000' WHERE Controle = '" & vpControle & "'")
+            Dim vpControle = PendenteHaDias(vpCaixa, vpSefaz)
             CaldaRio.VerificarNumeracao.VericacaoDeNumeracao()
             Assert.Contains(Nota(vpControle)("NotaNFE").ToString, CStr(CaldaRio.MyExtensions.BuscaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "NFeVerificacaoDeNumeracaoErros65CaldaRio" & CaldaRio.PDV.glCodigoTerminal, dbLocalLite)))
 
