@@ -105,6 +105,23 @@ Public Class ManutencaoNFCeTestes
         End Using
     End Sub
 
+    ''' <summary>Gerar DANFE stores the note's receipt again; Comprovante Presente prints the gift slip.</summary>
+    <Fact>
+    Public Sub DanfeRefeitaEComprovantePresente()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            Dim vpControle = Fechar(vpCaixa)
+            dbCupomLite.Execute("DELETE FROM Impressao")
+            Dim vpSpool = Path.Combine(vpCaixa.Pasta.Pasta, "spool")
+            Dim vpImpressos = Directory.GetFiles(vpSpool).Length
+            Using vpTela = Abrir(vpControle)
+                vpTela.mnGerarDanfe.PerformClick()
+                vpTela.ComprovantePresenteToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal(1, CInt(Ler("SELECT COUNT(*) AS N FROM Impressao WHERE ConteudoTipo = 'CUPOM' AND ControleNota = '" & vpControle & "'")("N")))
+            Assert.Equal(vpImpressos + 1, Directory.GetFiles(vpSpool).Length)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CancelarPedeSenhaECancelaNaSefaz()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpSenha As New ConfirmarSenha("2", "2")
