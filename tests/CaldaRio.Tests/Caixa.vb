@@ -12,6 +12,9 @@ Public Class Caixa
     Public ReadOnly Pasta As PastaTemporaria
 
     Public Sub New()
+        ' As Basico.main: under Mono the service's synchronous calls stall on the forms' context.
+        System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         If fModelo Is Nothing Then
             Using vpPasta As New PastaTemporaria(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
                 glListaPrecoCarga = 0

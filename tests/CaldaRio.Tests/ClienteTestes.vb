@@ -7,17 +7,6 @@ Imports CaldaRio.SQLiteFunctions
 ''' on a logged-in terminal with the stand-in back office running.
 ''' </summary>
 Public Class ClienteTestes
-    Implements IDisposable
-
-    ' As Basico.main: under Mono the service's synchronous calls stall on the forms' synchronization context.
-    Public Sub New()
-        WindowsFormsSynchronizationContext.AutoInstall = False
-        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        WindowsFormsSynchronizationContext.AutoInstall = True
-    End Sub
 
     ' A query on the back office, as the program reads it.
     Private Function Retaguarda(bySql As String, byBase As String) As CentralCompumate.Net.Recordset

@@ -7,18 +7,6 @@ Imports CaldaRio.SQLiteFunctions
 ''' self-checkout, the vendor's billing documents, the PAF menu, fruit and vegetables.
 ''' </summary>
 Public Class EnvioESelfCheckoutTestes
-    Implements IDisposable
-
-    ' Under Mono a service call made on a thread with the forms' context can wait for that context
-    ' until it times out; the program makes them from its own message loop.
-    Public Sub New()
-        WindowsFormsSynchronizationContext.AutoInstall = False
-        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        WindowsFormsSynchronizationContext.AutoInstall = True
-    End Sub
 
     Private Sub Disparar(byControle As Control, byEvento As String, byArgs As EventArgs)
         GetType(Control).GetMethod(byEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(byControle, {byArgs})

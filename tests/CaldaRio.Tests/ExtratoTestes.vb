@@ -19,8 +19,6 @@ Public Class ExtratoTestes
     ' The statement as E opens it (the default instance the settlement reads), for customer 2.
     Private Function Extrato(Optional bySomenteAberto As Boolean = True) As CaldaRio.frmExtratoCliente
         glON = True
-        ' As Basico.main: under Mono the service's synchronous calls stall on the forms' context.
-        WindowsFormsSynchronizationContext.AutoInstall = False
         Dim vpTela = CaldaRio.My.MyProject.Forms.frmExtratoCliente
         vpTela.Show()
         vpTela.chkSomenteAberto.Checked = bySomenteAberto
