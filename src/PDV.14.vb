@@ -403,8 +403,12 @@ Module PDV
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The promotions of the program's own maker (ProdutoScanntech.Autor COMPUMATE) that
+    ''' GravaDescontoScanntech hands over: GravaDescontoCompumate works them out over the sale.
+    ''' </summary>
     Public Function GravaDescontoDranolix(ByVal byMovimento_Controle As String, ByVal byMovimentoItem_Controle As String, ByVal byRsPromocao As SQLiteData.RecordsetSQLite, ByVal byCondicaoPgto As String) As Boolean
-        Throw New NotImplementedException("Venda: desconto promocional (GravaDescontoDranolix)")
+        Return GravaDescontoCompumate(byMovimento_Controle, byMovimentoItem_Controle, byRsPromocao, byCondicaoPgto)
     End Function
 
     ''' <summary>

@@ -10,7 +10,8 @@ Partial Module PDV
     ''' Applies the active promotions to the rows of the sale identified by byMovimento_Controle, or
     ''' to the single row byMovimentoItem_Controle when it is given. Earlier discounts on those rows
     ''' are reset first, and totals are recalculated when any row changed. Returns True when a row
-    ''' was reset or discounted, or when the DRANOLIX path succeeded.
+    ''' was reset or discounted, or when the path of the maker's own promotions (Autor COMPUMATE)
+    ''' succeeded.
     ''' </summary>
     Public Function GravaDescontoScanntech(byMovimento_Controle As String, byMovimentoItem_Controle As String, Optional byCondicaoPgto As String = "", Optional byControleFormasPgtoBins As String = "") As Boolean
         Dim intQuantidadeBeneficio As Integer
@@ -147,10 +148,11 @@ Partial Module PDV
 
         rsPromocao.Open(strSQL, dbCupomLite, True, 0, 10, 0)
         If rsPromocao.EOF = False Then
-            ' Only the Autor of the first promotion row is checked. When it is DRANOLIX the work
+            ' Only the Autor of the first promotion row is checked. When it is COMPUMATE (the maker's
+            ' own, as GravaDescontoCompumate and VendasComDescontoECPF name it) the work
             ' is handed to GravaDescontoDranolix and the function returns here, True only if that
             ' call reports success. byCondicaoPgto is used on this path only.
-            If rsPromocao("Autor") = "DRANOLIX" Then
+            If rsPromocao("Autor") = "COMPUMATE" Then
                 If GravaDescontoDranolix(byMovimento_Controle, byMovimentoItem_Controle, rsPromocao, byCondicaoPgto) Then
                     GravarValorOutros(byMovimento_Controle, "")
                     GravaDescontoScanntech = True

@@ -1,6 +1,7 @@
 ' Parte do substituto do serviço central da retaguarda: traduz o T-SQL que o programa envia para o SQLite.
 ' Só as formas que as consultas do login e da carga usam (ver Traduzir); um lote que não dá para rodar
-' (DECLARE, IF, @@ROWCOUNT, EXEC) é recusado com LoteNaoSuportado, que o serviço devolve como falha.
+' (DECLARE, IF, @@ROWCOUNT, EXEC) é recusado com LoteNaoSuportado, que o serviço devolve como falha, menos os
+' procedimentos que Procedimentos troca por consultas.
 Imports System.Globalization
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -28,6 +29,7 @@ Public Module TSQL
         Dim s As String = Mascarar(bySql, vLiterais)
         Dim Lit = Function(t As String) Literal(vLiterais, t)
 
+        s = Procedimentos(s)
         Dim vRecusa = Regex.Match(s, "\bDECLARE\s+@\w+|@@\w+|^\s*IF\b|\bEXEC(UTE)?\s+[\w.\[\]]+|\bBEGIN\s+TRAN\w*", Opcoes Or RegexOptions.Multiline)
         If vRecusa.Success Then Throw New LoteNaoSuportado("Lote T-SQL não suportado pelo substituto do serviço central: '" & vRecusa.Value.Trim & "'")
 
@@ -84,6 +86,21 @@ Public Module TSQL
                                        End Function)
         s = TrocarTop(s)
         Return Desmascarar(s, vLiterais)
+    End Function
+
+    ''' <summary>
+    ''' Os procedimentos da retaguarda que o programa chama, cada lote trocado pela consulta que faz o trabalho deles:
+    ''' DECLARE @p ... EXEC SindEmDia sócio, ..., @p OUTPUT, n SELECT @p AS nome: o PercentualDesconto dos valores do
+    ''' sindicato mais recentes (DIVERSOS..SindValores) ao sócio ativo com desconto social (ForcliAux), senão 0.
+    ''' </summary>
+    Private Function Procedimentos(ByVal s As String) As String
+        Dim m = Regex.Match(s, "^\s*DECLARE\s+@(\w+)\s+\w+\s+EXEC\s+(?:\w+\.\w*\.)?SindEmDia\s+(\d+)\s*,[^;]*?@\1\s+OUTPUT[^;]*?\bSELECT\s+@\1\s+AS\s+(\w+)\s*$", Opcoes Or RegexOptions.Singleline)
+        If m.Success Then
+            Return "SELECT CASE WHEN EXISTS (SELECT 1 FROM GERAL..Forcli INNER JOIN GERAL..ForcliAux ON ForcliAux.Forcli = Forcli.Codigo" &
+                   " WHERE Forcli.Codigo = " & m.Groups(2).Value & " AND Forcli.Inativo = 0 AND ForcliAux.TipoDescontoSocial = 1)" &
+                   " THEN IFNULL((SELECT PercentualDesconto FROM DIVERSOS..SindValores WHERE ValorParaSeAssociar = 1 ORDER BY Data DESC LIMIT 1), 0) ELSE 0 END AS " & m.Groups(3).Value
+        End If
+        Return s
     End Function
 
     ''' <summary>Nome do esquema SQLite de uma base na conexão de byAtual (vazio = a própria).</summary>

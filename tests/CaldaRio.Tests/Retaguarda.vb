@@ -24,6 +24,8 @@ Public Class Retaguarda
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
         fProcesso.BeginErrorReadLine()
         fProcesso.StandardOutput.ReadLine()
+        ' The service logs every request: its output is drained so that it never blocks on a full pipe.
+        Task.Run(Sub() fProcesso.StandardOutput.ReadToEnd())
         Url = "http://127.0.0.1:" & vpNumero
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)

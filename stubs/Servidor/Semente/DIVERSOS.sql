@@ -6,7 +6,16 @@ CREATE TABLE ProdutoScanntech (Controle UNIQUEIDENTIFIER PRIMARY KEY, Identifica
   BeneficioNome VARCHAR(200) COLLATE NOCASE, BeneficioBarra VARCHAR(50) COLLATE NOCASE, Preco MONEY, Desconto MONEY, Paga MONEY,
   DataInicio DATETIME, DataFim DATETIME, LimitePromocao INT, SomenteClienteCadastrado TINYINT DEFAULT 0,
   CondicaoPgto VARCHAR(100) COLLATE NOCASE DEFAULT '');
+-- Promoção da própria casa (Autor COMPUMATE): leve 3 sabonetes, pague 2.
+INSERT INTO ProdutoScanntech (Controle, Identificador, Titulo, Descricao, Tipo, Autor, CondicaoQuantidade, CondicaoNome, CondicaoBarra,
+  BeneficioQuantidade, BeneficioNome, BeneficioBarra, Preco, Desconto, Paga, DataInicio, DataFim, LimitePromocao)
+  VALUES ('5c1e0b6a-0000-4000-8000-000000000001', 1, 'LEVE 3 PAGUE 2', 'SABONETE LEVE 3 PAGUE 2', 'LLEVA_PAGA', 'COMPUMATE', 3,
+  'SABONETE 90G', '7891000500507', 0, '', '0', 0, 0, 2, '2020/01/01 00:00:00.000', '2099/12/31 23:59:59.000', 0);
 CREATE TABLE ScanntechFormaPgto (Controle UNIQUEIDENTIFIER PRIMARY KEY, Identificador FLOAT DEFAULT 0, Descricao VARCHAR(200) COLLATE NOCASE,
   CodigoTipoPago INT DEFAULT 0, CodigoTarjeta INT DEFAULT 0, CodigoMoeda INT DEFAULT 0, Bins VARCHAR(200) COLLATE NOCASE DEFAULT '');
 CREATE TABLE ScanntechFormaPgtoBins (Controle UNIQUEIDENTIFIER PRIMARY KEY, ItemControle UNIQUEIDENTIFIER NOT NULL, Bin FLOAT DEFAULT 0);
 CREATE TABLE FidelizacaoConfig (Pontos MONEY DEFAULT 0, Valor MONEY DEFAULT 0, ImprimeComprovante TINYINT DEFAULT 0);
+-- Sindicato: valores vigentes; SindEmDia devolve o PercentualDesconto do mais recente ao sócio em dia.
+CREATE TABLE SindValores (Codigo INT, Nome VARCHAR(60) COLLATE NOCASE, TipoContas INT, Data DATETIME, ValorParaSeAssociar TINYINT DEFAULT 0,
+  PercentualDesconto MONEY DEFAULT 0);
+INSERT INTO SindValores VALUES (1, 'MENSALIDADE SOCIO', 1, '2025/01/01 00:00:00.000', 1, 5);

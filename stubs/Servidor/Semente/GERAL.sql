@@ -4,7 +4,8 @@
 
 CREATE TABLE Empresa (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, TaxaJuroMensal MONEY DEFAULT 0,
   MultaPorAtraso MONEY DEFAULT 0, TipoEmpresaConfiguracao TINYINT DEFAULT 0);
-INSERT INTO Empresa VALUES (1, 'CALDARIO TESTE LTDA', 0, 0, 0);
+-- TipoEmpresaConfiguracao 11: a loja de um sindicato (desconto do sócio em dia).
+INSERT INTO Empresa VALUES (1, 'CALDARIO TESTE LTDA', 0, 0, 11);
 
 CREATE TABLE ConfigRelatorio (Chave VARCHAR(200) COLLATE NOCASE PRIMARY KEY, Dado TEXT COLLATE NOCASE);
 INSERT INTO ConfigRelatorio VALUES ('SENHA BD', 'CALDARIO'), ('FilialProtocolo', '0'),
@@ -105,12 +106,16 @@ INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro,
   Documento, TipoDocumento, LimiteCredito, DiaDoVcto, DataNasc)
   VALUES (2, 'MARIA DA SILVA', 'MARIA DA SILVA', 'RUA DAS FLORES', '10', 'CENTRO', 'SAO PAULO', 3550308, '01001000', 'SP', 11,
   '999990000', '123.456.789-09', 1, 1000, 10, '1980/05/20 00:00:00.000');
+-- Cliente 3 do convênio 1; cliente 4 sócio do sindicato (TipoDescontoSocial 1 em ForcliAux).
+INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF, Documento, TipoDocumento, Convenio)
+  VALUES (3, 'JOSE CONVENIADO', 'JOSE CONVENIADO', 'SAO PAULO', 3550308, 'SP', '111.444.777-35', 1, 1),
+  (4, 'ANA SINDICALIZADA', 'ANA SINDICALIZADA', 'SAO PAULO', 3550308, 'SP', '529.982.247-25', 1, 0);
 CREATE TABLE ValeTroco (NumVale INT PRIMARY KEY, Data DATETIME, Filial INT, Caixa INT, Terminal INT, Forcli INT, Valor MONEY,
   Obs VARCHAR(200) COLLATE NOCASE, GeradoPor VARCHAR(50) COLLATE NOCASE, OperadorEmissao INT, GuidNotaEmissao VARCHAR(40) COLLATE NOCASE,
   GuidNotaRetorno VARCHAR(40) COLLATE NOCASE, ControleNotaRetorno INT DEFAULT 0);
 CREATE TABLE ForcliAux (Forcli INT PRIMARY KEY, TipoDescontoSocial TINYINT DEFAULT 0, MesRefVcto TINYINT DEFAULT 0,
   ForcliToleranciaAtraso TINYINT DEFAULT 0);
-INSERT INTO ForcliAux VALUES (2, 0, 0, 0);
+INSERT INTO ForcliAux VALUES (2, 0, 0, 0), (4, 1, 0, 0);
 CREATE TABLE ForcliAutorizados (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, Parentesco VARCHAR(30) COLLATE NOCASE,
   Documento VARCHAR(18) COLLATE NOCASE, DataNasc DATETIME, DataCadastro DATETIME, Forcli INT);
 
@@ -213,6 +218,9 @@ CREATE TABLE CondicoesPgtoValidacao (Guid UNIQUEIDENTIFIER PRIMARY KEY, Condicoe
 CREATE TABLE Convenio (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, PercDesconto MONEY DEFAULT 0,
   ComprovanteComProdutos TINYINT DEFAULT 0);
 CREATE TABLE ConvenioDesconto (Convenio INT, Tipo INT, Grupo INT, Produto INT, Desconto MONEY DEFAULT 0, ValorProduto MONEY DEFAULT 0);
+-- Convênio 1: 10% em geral, 20% no produto 1 e o produto 3 pelo preço fixo de 8,99.
+INSERT INTO Convenio VALUES (1, 'SERVIDORES MUNICIPAIS', 10, 0);
+INSERT INTO ConvenioDesconto VALUES (1, 0, 0, 1, 20, 0), (1, 0, 0, 3, 0, 8.99);
 CREATE TABLE ConvenioPlaca (Controle FLOAT PRIMARY KEY, Convenio SMALLINT, Placa VARCHAR(8) COLLATE NOCASE,
   NomeCliente VARCHAR(100) COLLATE NOCASE, ModeloMarca VARCHAR(50) COLLATE NOCASE, Cor VARCHAR(30) COLLATE NOCASE,
   AnoFabricacao INT, AnoModelo INT, DataAlt DATETIME, OperadorAlt INT, DataTransmissao DATETIME, id FLOAT);
