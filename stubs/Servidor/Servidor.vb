@@ -148,6 +148,11 @@ Public Class Servico
         If byUsuario <> Usuario OrElse bySenha <> Senha Then
             Throw New FaultException("Usuário ou senha inválidos.")
         End If
+        ' Each answer closes its connection: Mono's client would otherwise send a later call on a kept-alive
+        ' connection that this host has dropped meanwhile, and wait for its timeout.
+        Dim vResposta As New Channels.HttpResponseMessageProperty
+        vResposta.Headers.Add("Connection", "close")
+        OperationContext.Current.OutgoingMessageProperties(Channels.HttpResponseMessageProperty.Name) = vResposta
         SyncLock fTrava
             Try
                 If Registrar Then Console.WriteLine(Now.ToString("HH:mm:ss", CultureInfo.InvariantCulture) & " " & byOperacao & ": " & Resumo(bySql))

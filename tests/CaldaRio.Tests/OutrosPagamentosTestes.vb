@@ -52,7 +52,9 @@ Public Class OutrosPagamentosTestes
     <Fact>
     Public Sub SocioEmDiaDoSindicatoTemODescontoDaRetaguarda()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103", "7891000200209", "52998224725")
+            ' Online, with the terminal's id as an online login leaves it.
             glON = True
+            CaldaRio.PDV.glCommander.IDTerminal = 1
             Dim vpPagamento = Pagamento(vpTela)
 
             Assert.Equal(1.67D, CaldaRio.PDV.glDescontoSindicatoValor)
