@@ -28,21 +28,21 @@ Public Class ClienteTestes
             vpTela.Show()
             vpTela.ProcessaEvento(Keys.F2)
             vpTela.txtNome.Text = "JOAO PEREIRA"
-            vpTela.txtDocumento.Value = "52998224725"
+            vpTela.txtDocumento.Value = "39053344705"
             vpTela.txtCidade.Text = "3304557"
             vpTela.txtCidade.ProcuraCadastro()
             vpTela.ProcessaEvento(Keys.F3)
 
             Dim vpNovo = Retaguarda("SELECT Codigo, Documento, TipoDocumento, Cidade FROM Forcli WHERE Nome = 'JOAO PEREIRA'", "GERAL")
-            Assert.Equal({"3", "529.982.247-25", "1", "RIO DE JANEIRO"}, {vpNovo(0).ToString, vpNovo(1).ToString, vpNovo(2).ToString, vpNovo(3).ToString})
-            Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) FROM ForcliAux WHERE Forcli = 3", "GERAL")(0)))
-            Assert.Equal("529.982.247-25", Local("SELECT Documento FROM Forcli WHERE Codigo = 3")(0))
+            Assert.Equal({"5", "390.533.447-05", "1", "RIO DE JANEIRO"}, {vpNovo(0).ToString, vpNovo(1).ToString, vpNovo(2).ToString, vpNovo(3).ToString})
+            Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) FROM ForcliAux WHERE Forcli = 5", "GERAL")(0)))
+            Assert.Equal("390.533.447-05", Local("SELECT Documento FROM Forcli WHERE Codigo = 5")(0))
 
             ' The local base is written only after the back office, so it shows the refusal.
             vpTela.ProcessaEvento(Keys.F5)
-            vpTela.txtDocumento.Value = "52998224700"
+            vpTela.txtDocumento.Value = "39053344700"
             vpTela.ProcessaEvento(Keys.F3)
-            Assert.Equal("529.982.247-25", Local("SELECT Documento FROM Forcli WHERE Codigo = 3")(0))
+            Assert.Equal("390.533.447-05", Local("SELECT Documento FROM Forcli WHERE Codigo = 5")(0))
             Assert.Contains("Mensagem", vpMensagens.Titulos)
         End Using
     End Sub
