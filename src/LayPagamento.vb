@@ -255,6 +255,8 @@ Public Class LayPagamento
             If Not RetaguardaCriarPedido(vpControle) Then Exit Sub
         End If
         If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Exit Sub
+        ' The tab records brought into this sale (frmComanda, F4) are settled under its Controle.
+        If glAdicionandoItensComanda Then frmComanda.BaixarComanda(vpControle) : frmFrenteDeCaixaNova.LimpaTabelaComandaTemp()
 
         frmFrenteDeCaixaNova.LimpaCampos()
         frmFrenteDeCaixaNova.IniciarVenda()

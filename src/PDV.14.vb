@@ -423,12 +423,36 @@ Module PDV
         Throw New NotImplementedException("Fidelização: imprimir pontos (ImprimirPontosFidelizacao)")
     End Sub
 
+    ''' <summary>
+    ''' The amount the operator counted for a line of the cash conference (byDescricao is the line's
+    ''' label plus " INFORMADO"): the sum of the FechamentoCaixaResumo rows of that label for the
+    ''' branch, terminal (0 = all), days and operator (0 = all) that are not deleted; 0 when none.
+    ''' </summary>
     Public Function RetornaValorInformado(ByVal byFilial As Integer, ByVal byTerminal As Integer, ByVal byDataI As String, ByVal byDataF As String, ByVal byDescricao As String, ByVal byOperador As Integer) As Object
-        Throw New NotImplementedException("Fechamento de caixa: valor informado (RetornaValorInformado)")
+        Return FechamentoCaixaResumoInformado("IFNULL(SUM(Valor), 0)", byFilial, byTerminal, byDataI, byDataF, byDescricao, byOperador)
     End Function
 
+    ''' <summary>
+    ''' The note the operator left on a line of the cash conference (byDescricao is the line's label),
+    ''' from the same rows as RetornaValorInformado: the latest one, "" when none.
+    ''' </summary>
     Public Function RetornaObservacaoInformada(ByVal byFilial As Integer, ByVal byTerminal As Integer, ByVal byDataI As String, ByVal byDataF As String, ByVal byDescricao As String, ByVal byOperador As Integer) As Object
-        Throw New NotImplementedException("Fechamento de caixa: observação informada (RetornaObservacaoInformada)")
+        Return glCommander.ValNull(FechamentoCaixaResumoInformado("Observacao", byFilial, byTerminal, byDataI, byDataF, byDescricao, byOperador, " ORDER BY DataAlt DESC LIMIT 1"), "")
+    End Function
+
+    Private Function FechamentoCaixaResumoInformado(ByVal byColuna As String, ByVal byFilial As Integer, ByVal byTerminal As Integer, ByVal byDataI As String, ByVal byDataF As String, ByVal byDescricao As String, ByVal byOperador As Integer, Optional ByVal byOrdem As String = "") As Object
+        Dim vpSql As String = "SELECT " & byColuna & " FROM FechamentoCaixaResumo WHERE IFNULL(Excluido, 0) = 0 AND Filial = @Filial AND Descricao = @Descricao AND Data BETWEEN @DataI AND @DataF"
+        If byTerminal <> 0 Then vpSql &= " AND Terminal = @Terminal"
+        If byOperador > 0 Then vpSql &= " AND OperadorAlt = @Operador"
+        Using vpCmd As New SQLiteCommand(vpSql & byOrdem, dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Filial", byFilial)
+            vpCmd.Parameters.AddWithValue("@Descricao", byDescricao)
+            vpCmd.Parameters.AddWithValue("@DataI", CDate(byDataI).ToString("yyyy/MM/dd 00:00:00.000", Globalization.CultureInfo.InvariantCulture))
+            vpCmd.Parameters.AddWithValue("@DataF", CDate(byDataF).ToString("yyyy/MM/dd 23:59:59.999", Globalization.CultureInfo.InvariantCulture))
+            vpCmd.Parameters.AddWithValue("@Terminal", byTerminal)
+            vpCmd.Parameters.AddWithValue("@Operador", byOperador)
+            Return vpCmd.ExecuteScalar()
+        End Using
     End Function
 
     ''' <summary>

@@ -158,6 +158,8 @@ Public Class frmAbastecimento
             End If
 
             'Cria Bloco de Movimento de Abastecimento
+            ' The loop above left Movimento at its end; the text takes the first pump row.
+            Movimento.MoveFirst()
             lAutoIdGuid = Convert.ToString(System.Guid.NewGuid())
 
             rs.Add("", Nothing, Recordset.TP.Padrao)
@@ -316,7 +318,8 @@ Public Class frmAbastecimento
         tblMovimento.Add("ControleMovimentoGuid", byControleMovimento, Recordset.TP.Texto)
         tblMovimento.Add("ControleMovimentoItemGuid", byControleMovimentoItem, Recordset.TP.Texto)
         glCommander.AtribuirDataOperador(tblMovimento)
-        ExecuteService("UPDATE MovimentoCombustivel " & tblMovimento.Update(False) & " WHERE Controle in ( " & pbControleAbast & ")", "GERAL", System.Guid.NewGuid(), False, True)
+        ' Only the pump row just added (the last of pbControleAbast) gets this item.
+        ExecuteService("UPDATE MovimentoCombustivel " & tblMovimento.Update(False) & " WHERE Controle = " & Mid(pbControleAbast, InStrRev(pbControleAbast, ",") + 1), "GERAL", System.Guid.NewGuid(), False, True)
 
     End Sub
 

@@ -13,6 +13,8 @@ Public Class frmAlterarPeso
         BackColor = glCaldaRioCor
         chkGravarAutomatico.Checked = glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "CaldaRioAlterarPrecoAutomatico", dbGeralLite), 0)
         IniciaBalanca(BalancaTimer, Me)
+        ' The barcode animation shows until ExibirImagemProduto finds the product's picture.
+        AddHandler pbImagem.Paint, AddressOf pbImagem_Paint
         BalancaTimer.Start()
     End Sub
 
@@ -106,7 +108,7 @@ Public Class frmAlterarPeso
         Dim u As Guid = Guid.NewGuid
         Dim rs As New CentralCompumate.Net.Recordset
         rs.Add("", Nothing, CentralCompumate.Net.Recordset.TP.Texto)
-        rs.Add("PesoBruto", Me.txtPesoBruto.Text, CentralCompumate.Net.Recordset.TP.Texto)
+        rs.Add("PesoBruto", CDec(Me.txtPesoBruto.Text), CentralCompumate.Net.Recordset.TP.Padrao)
 
         glCommander.AtribuirDataOperador(rs)
         Service.ExecuteService("UPDATE Produto " + rs.Update(False) + " WHERE Codigo = " + CStr(fCodigoProduto), "GERAL", u, False, True)

@@ -307,21 +307,54 @@ Partial Public Class frmComanda
     End Sub
 
     ''' <summary>
-    ''' Reloads this terminal's ComandaTemp rows for one tab. Called on the default instance by the
-    ''' self-checkout sale screen with (tab, False) before ImprimirComanda.
+    ''' Reloads this terminal's ComandaTemp rows for one tab: its Comanda items with a quantity still
+    ''' to pay, under the same Controle, with the product's name. byOpcao True adds the tab to those
+    ''' already loaded (Enter on txtCodigo); False leaves it the only one (self-checkout sale
+    ''' screen). The tab's customer and block show beside the code.
     ''' </summary>
     Public Sub AtualizaTemp(ByVal byComanda As Double, ByVal byOpcao As Boolean)
-        Throw New NotImplementedException("Comanda: AtualizaTemp")
+        Const lColunas As String = "Controle, Comanda, Mesa, Produto, Quantidade, QuantidadePaga, Rateio, ValorUnitario, ValorComplemento, Status, Encerrada, Data, DataProducaoIni, DataProducaoFim, DataEntrega, ComboQuantidade, ProdutoCombo, ProdutoComboControle, Observacao, Vendedor, Guid, StatusSeparando, ControleGuid, DataAlt, OperadorAlt"
+        Dim rsCadastro As New CentralCompumate.Net.Recordset
+        Dim lTerminal As Long = PDV.glTblPDVTerminal("Codigo")
+        Dim lComanda As Long = byComanda
+
+        If byOpcao Then
+            ExecuteService("DELETE FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " AND Comanda = " & lComanda, "GERAL", Guid.NewGuid, False, True)
+        Else
+            ExecuteService("DELETE FROM ComandaTemp WHERE PDVTerminal = " & lTerminal, "GERAL", Guid.NewGuid, False, True)
+        End If
+        ExecuteService("INSERT INTO ComandaTemp (PDVTerminal, ProdutoNome, " & lColunas & ")" &
+                       " SELECT " & lTerminal & ", Produto.Nome, Comanda." & lColunas.Replace(", ", ", Comanda.") &
+                       " FROM Comanda INNER JOIN Produto ON Produto.Codigo = Comanda.Produto" &
+                       " WHERE Comanda.Comanda = " & lComanda & " AND Comanda.Quantidade > Comanda.QuantidadePaga", "GERAL", Guid.NewGuid, False, True)
+
+        MyExtensions.OpenService(rsCadastro, "SELECT ComandaCadastro.Bloqueada, Forcli.Nome FROM ComandaCadastro LEFT JOIN Forcli ON Forcli.Codigo = ComandaCadastro.Cliente WHERE ComandaCadastro.Codigo = " & lComanda, "ComandaCadastro", "GERAL", False, True, 0)
+        If Not rsCadastro.EOF Then
+            lblNomeCliente.Text = PDV.glCommander.ValNull(rsCadastro.Fields("Nome"), "")
+            lblBloqueada.Visible = (rsCadastro.Fields("Bloqueada") = 1)
+        End If
     End Sub
 
-    ''' <summary>Called by BaixarComanda with (tab, False) once a tab is settled.</summary>
+    ''' <summary>
+    ''' Called by BaixarComanda with (tab, False) once a record is settled: when none of the tab's
+    ''' items is open any more (or at once with byOpcao True) its card is freed of the customer.
+    ''' </summary>
     Private Sub RemoveClienteComandaCadastro(ByVal byComanda As Double, ByVal byOpcao As Boolean)
-        Throw New NotImplementedException("Comanda: RemoveClienteComandaCadastro")
+        Dim rsAberto As New CentralCompumate.Net.Recordset
+
+        If Not byOpcao Then
+            MyExtensions.OpenService(rsAberto, "SELECT COUNT(*) AS Itens FROM Comanda WHERE Comanda = " & CLng(byComanda) & " AND Quantidade > QuantidadePaga", "Comanda", "GERAL", False, True, 0)
+            If rsAberto.EOF OrElse rsAberto.Fields("Itens") > 0 Then Exit Sub
+        End If
+        ExecuteService("UPDATE ComandaCadastro SET Cliente = 0 WHERE Codigo = " & CLng(byComanda), "GERAL", Guid.NewGuid, False, True)
     End Sub
 
-    ''' <summary>Called by BaixarComanda for a delivery tab that is not finalised yet.</summary>
+    ''' <summary>
+    ''' Called by BaixarComanda for a delivery tab that is not finalised yet: paid at the till, the
+    ''' order is finished (without review), the status the WhatsApp message then reports.
+    ''' </summary>
     Private Sub AtualizaStatusEntrega(ByVal byComanda As Double)
-        Throw New NotImplementedException("Comanda: AtualizaStatusEntrega")
+        ExecuteService("UPDATE ComandaTeleEntrega SET StatusPedido = " & CInt(EnvioWhatsApp.Enums.StatusPedido.FinalizadoSemAvaliacao) & " WHERE ComandaTeleEntrega = " & CLng(byComanda), "GERAL", Guid.NewGuid, False, True)
     End Sub
 
 End Class

@@ -380,9 +380,13 @@ IGNORA:
         End If
     End Sub
 
-    ''' <summary>Prints the tab loaded by AtualizaTemp (self-checkout sale screen).</summary>
+    ''' <summary>
+    ''' Prints the tab loaded by AtualizaTemp (self-checkout sale screen): its items as the grid
+    ''' shows them, through MontaImpressaoItensConsumidos.
+    ''' </summary>
     Public Sub ImprimirComanda()
-        Throw New NotImplementedException("Comanda: ImprimirComanda")
+        AtualizaGrid()
+        MontaImpressaoItensConsumidos()
     End Sub
 
 End Class

@@ -359,19 +359,101 @@ Partial Public Class frmComanda
         End If
     End Sub
 
-    ''' <summary>Reloads the grid; frmComandaAdicionarItem and frmComandaTransferencia call it on the default instance.</summary>
+    ''' <summary>
+    ''' Reloads the grid from this terminal's ComandaTemp: one row per product and unit price with
+    ''' the quantity still open, all of it to pay, and the tabs loaded in lblComandas; then the
+    ''' totals. frmComandaAdicionarItem and frmComandaTransferencia call it on the default instance.
+    ''' </summary>
     Public Sub AtualizaGrid()
-        Throw New NotImplementedException("Comanda: AtualizaGrid")
+        Dim rsItens As New Recordset
+        Dim lComandas As String = ""
+        Dim lTerminal As Long = glTblPDVTerminal("Codigo")
+
+        If grd.ColumnCount = 0 Then MontaGrid()
+        fCalculando = True
+        grd.Rows.Clear()
+        MyExtensions.OpenService(rsItens, "SELECT Produto, ProdutoNome, ValorUnitario, SUM(Quantidade - QuantidadePaga) AS Quantidade, MIN(Data) AS Data FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " GROUP BY Produto, ProdutoNome, ValorUnitario ORDER BY MIN(Data)", "ComandaTemp", "GERAL", False, True, 0)
+        Do While Not rsItens.EOF
+            Dim lBalancaTipo As Object
+            Using vpCmd As New System.Data.SQLite.SQLiteCommand("SELECT BalancaTipo FROM Produto WHERE Codigo = @Codigo", dbGeralLite.NetConnection, dbGeralLite.NetTransaction)
+                vpCmd.Parameters.AddWithValue("@Codigo", CLng(rsItens.Fields("Produto")))
+                lBalancaTipo = vpCmd.ExecuteScalar()
+            End Using
+            grd.Rows.Add(rsItens.Fields("Produto"), rsItens.Fields("ProdutoNome"), rsItens.Fields("Quantidade"), rsItens.Fields("ValorUnitario"), 0, 0,
+                         rsItens.Fields("Quantidade"), rsItens.Fields("Quantidade") * rsItens.Fields("ValorUnitario"), rsItens.Fields("Data"), glCommander.ValNull(lBalancaTipo, ""), 1)
+            rsItens.MoveNext()
+        Loop
+        fCalculando = False
+
+        MyExtensions.OpenService(rsItens, "SELECT DISTINCT Comanda FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " ORDER BY Comanda", "ComandaTemp", "GERAL", False, True, 0)
+        Do While Not rsItens.EOF
+            If lComandas <> "" Then lComandas &= ", "
+            lComandas &= glCommander.ValNull(rsItens.Fields("Comanda"), "**")
+            rsItens.MoveNext()
+        Loop
+        lblComandas.Text = "Comandas: " & lComandas
+        AtualizaTotal()
     End Sub
 
-    ''' <summary>AtualizaTotal adds the results for 0 and for 1 into pbValorDescontoKGLivre.</summary>
+    ''' <summary>
+    ''' The grid's columns; QuantidadeAPagar, ValorTotal and Rateio (6, 7 and 10, the positions
+    ''' ValidKeyPress filters) are the ones the cashier edits.
+    ''' </summary>
+    Private Sub MontaGrid()
+        grd.Columns.Clear()
+        grd.AllowUserToAddRows = False
+        grd.AllowUserToDeleteRows = False
+        grd.RowHeadersVisible = False
+        grd.Columns.Add("Produto", "Cód.")
+        grd.Columns.Add("ProdutoNome", "Descrição")
+        grd.Columns.Add("Quantidade", "Qtde")
+        grd.Columns.Add("ValorUnitario", "Preço UN")
+        grd.Columns.Add("QuantidadeBrinde", "Qtde Brinde")
+        grd.Columns.Add("ValorBrinde", "Valor Brinde")
+        grd.Columns.Add("QuantidadeAPagar", "Qtde a Pagar")
+        grd.Columns.Add("ValorTotal", "Total a Pagar")
+        grd.Columns.Add("Data", "Pedido")
+        grd.Columns.Add("BalancaTipo", "Balança")
+        grd.Columns.Add("Rateio", "Rateio")
+        For Each lColuna As DataGridViewColumn In grd.Columns
+            lColuna.ReadOnly = lColuna.Name <> "QuantidadeAPagar" And lColuna.Name <> "ValorTotal" And lColuna.Name <> "Rateio"
+        Next
+        grd.Columns("BalancaTipo").Visible = False
+        grd.Columns("ProdutoNome").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        grd.Columns("ValorUnitario").DefaultCellStyle.Format = "###,##0.00"
+        grd.Columns("ValorBrinde").DefaultCellStyle.Format = "###,##0.00"
+        grd.Columns("ValorTotal").DefaultCellStyle.Format = "###,##0.00"
+    End Sub
+
+    ''' <summary>
+    ''' The scale's meals with only one charged per kind (fBalancaSomenteUmLivre): byTipo 0 the rows
+    ''' weighed by the kilo (BalancaTipo "P"), 1 the other scale rows ("Livre"). The discount is what
+    ''' the rows of that kind add up to beyond the dearest of them. AtualizaTotal adds the results
+    ''' for 0 and for 1 into pbValorDescontoKGLivre.
+    ''' </summary>
     Private Function CalculaDescontoBalancaRefeicao(ByVal byTipo As Integer) As Decimal
-        Throw New NotImplementedException("Comanda: CalculaDescontoBalancaRefeicao")
+        Dim lTotal As Decimal = 0, lMaior As Decimal = 0
+
+        For li As Integer = 0 To grd.RowCount - 1
+            Dim lBalancaTipo As String = grd.Rows(li).Cells("BalancaTipo").Value
+            If lBalancaTipo <> "" AndAlso (lBalancaTipo = "P") = (byTipo = 0) Then
+                Dim lValor As Decimal = glCommander.ValNull(grd.Rows(li).Cells("ValorTotal").Value, "**")
+                lTotal += lValor
+                If lValor > lMaior Then lMaior = lValor
+            End If
+        Next
+        Return lTotal - lMaior
     End Function
 
-    ''' <summary>AtualizaTotal calls it when the KG/Livre discount exceeds the total.</summary>
+    ''' <summary>
+    ''' R, or AtualizaTotal when the KG/Livre discount exceeds the total: the discount is dropped
+    ''' for the tabs on the screen.
+    ''' </summary>
     Private Sub RemoverDescontoKGLivre()
-        Throw New NotImplementedException("Comanda: RemoverDescontoKGLivre")
+        fBalancaSomenteUmLivre = False
+        pbValorDescontoKGLivre = 0
+        lblDesconto.Text = ""
+        lblDesconto.Visible = False
     End Sub
 
 End Class

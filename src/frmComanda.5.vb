@@ -5,6 +5,112 @@ Imports EnvioWhatsApp
 Partial Public Class frmComanda
     Inherits System.Windows.Forms.Form
 
+    Private Sub frmComanda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.BackColor = PDV.glCaldaRioCor
+        pnCabecalho.Controls.Clear()
+        pnCabecalho.Controls.Add(New layCabeçalho(False))
+        txtCodigo.Text = ""
+        AtualizaGrid()
+        txtCodigo.Focus()
+    End Sub
+
+    Private Sub frmComanda_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        ProcessaEvento(e.KeyCode)
+    End Sub
+
+    ''' <summary>
+    ''' The keys the help (frmTeclasAtalho) lists for this screen. F7 (list of tabs), D (details),
+    ''' A (range of tabs) and H (history) have no routine in the program.
+    ''' </summary>
+    Public Sub ProcessaEvento(ByVal KeyCode As Integer)
+        Select Case KeyCode
+            Case Keys.F1
+                Dim frmTeclado As New frmTeclasAtalho(Me.Name)
+                frmTeclado.ShowDialog()
+            Case Keys.F2
+                frmComandaAdicionarItem.ShowDialog()
+            Case Keys.F4
+                BaixarNaVenda()
+            Case Keys.F6
+                frmFrenteDeCaixaNova.LimpaTabelaComandaTemp()
+                txtCodigo.Text = ""
+                AtualizaGrid()
+            Case Keys.F10
+                BloquearComanda()
+            Case Keys.Escape
+                If txtCodigo.Text <> "" Then txtCodigo.Text = "" Else Me.Close()
+            Case Keys.C
+                AbrirTouchTerminalVenda()
+            Case Keys.G
+                ' The waiter's service charge of 10% is switched on and off.
+                fUsarAcrecimoServGarcom = Not fUsarAcrecimoServGarcom
+                fAcrescimo = 10
+                AtualizaTotal()
+            Case Keys.I
+                MontaImpressaoItensConsumidos()
+            Case Keys.R
+                RemoverDescontoKGLivre()
+                AtualizaTotal()
+            Case Keys.T
+                frmComandaTransferencia.ShowDialog()
+            Case Keys.Z
+                For li As Integer = 0 To grd.RowCount - 1
+                    grd.Rows(li).Cells("QuantidadeAPagar").Value = 0
+                Next
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Enter on the tab's number loads it beside the tabs already on the screen (the number must
+    ''' pass the EAN check when TerminalPDVComandaValidarEAN is 1).
+    ''' </summary>
+    Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
+        If e.KeyCode <> Keys.Enter Or Not IsNumeric(txtCodigo.Text) Then Exit Sub
+        If Not frmComandaAdicionarItem.CalculateCheckSum(txtCodigo.Text, True) Then
+            MsgBox("Comanda inválida!", MsgBoxStyle.Critical, "Mensagem")
+            Exit Sub
+        End If
+        AtualizaTemp(CDbl(txtCodigo.Text), True)
+        AtualizaGrid()
+    End Sub
+
+    ''' <summary>
+    ''' F4: the rows to pay go into the sale as items at the tab's unit price; the gifts, the tab's
+    ''' discount and the KG/Livre discount become the sale's discount and the service charge its
+    ''' surcharge. The tab's records are settled by BaixarComanda when the sale is finished
+    ''' (glAdicionandoItensComanda), from this grid, which the closed dialog keeps.
+    ''' </summary>
+    Private Sub BaixarNaVenda()
+        Dim lDesconto As Decimal = fTotalBrinde + glComandaDesconto + pbValorDescontoKGLivre
+
+        grd.EndEdit()
+        For li As Integer = 0 To grd.RowCount - 1
+            If grd.Rows(li).Cells("QuantidadeAPagar").Value > 0 Then
+                glItemQuantidade = CStr(grd.Rows(li).Cells("QuantidadeAPagar").Value)
+                frmFrenteDeCaixaNova.txtCodigo.Text = CStr(grd.Rows(li).Cells("Produto").Value)
+                frmFrenteDeCaixaNova.pbPrecoAlterado = grd.Rows(li).Cells("ValorUnitario").Value
+                If frmFrenteDeCaixaNova.AdicionarItem() = "" Then Exit Sub
+                glAdicionandoItensComanda = True
+            End If
+        Next
+        If Not glAdicionandoItensComanda Then
+            MsgBox("Nenhum item para baixar!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        Dim lControle As String = glTblMovimento("Controle").ToString
+        Using vpCmd As New System.Data.SQLite.SQLiteCommand("UPDATE Movimento SET ValorDesconto = IFNULL(ValorDesconto, 0) + @Desconto, ValorAcrescimo = IFNULL(ValorAcrescimo, 0) + @Acrescimo WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Desconto", CDbl(lDesconto))
+            vpCmd.Parameters.AddWithValue("@Acrescimo", CDbl(fAcrescimoValor))
+            vpCmd.Parameters.AddWithValue("@Controle", lControle)
+            vpCmd.ExecuteNonQuery()
+        End Using
+        If lDesconto > 0 Then RatearDesconto(lControle)
+        If fAcrescimoValor > 0 Then RatearAcrescimo(lControle)
+        frmFrenteDeCaixaNova.MostraDados()
+        Me.Close()
+    End Sub
+
     Private Sub TxtCodigo_TextChanged(sender As Object, e As EventArgs) Handles txtCodigo.TextChanged
         ' Clears the name and blocked marker so the previous customer's details never stay beside
         ' a different code.
@@ -136,11 +242,11 @@ Partial Public Class frmComanda
 
     End Sub
 
-    Private Sub FrmComanda_Layout(sender As Object, e As LayoutEventArgs)
+    Private Sub FrmComanda_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
 
     End Sub
 
-    Private Sub FrmComanda_Activated(sender As Object, e As EventArgs)
+    Private Sub FrmComanda_Activated(sender As Object, e As EventArgs) Handles Me.Activated
 
         ' Runs only on the first activation of this form; the global flag is cleared so the touch
         ' terminal opens once per receipt.

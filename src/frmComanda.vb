@@ -11,7 +11,7 @@ Partial Public Class frmComanda
 
     Public pbTotalAPagar As Double
 
-    Private fFuncoesGrid As Grid
+    Private fFuncoesGrid As New Grid
     Private fCalculando As Boolean
     Private fUsarAcrecimoServGarcom As Boolean
     Private fAcrescimo As Decimal
@@ -20,7 +20,7 @@ Partial Public Class frmComanda
     Private fBalancaSomenteUmLivre As Boolean
     Public pbValorDescontoKGLivre As Decimal
 
-    Private fAtivo As Boolean, fTAM As Integer
+    Private fAtivo As Boolean, fTAM As Integer = 48
 
     Dim fImprimirComprovanteDeComandaPagaNoCaldaRio As Boolean, fNaoSepararItensPromocionaisDaComandaNoCupomFiscal As Boolean,
         fNaoAgruparItensPesadosNoCaldaRio As Boolean

@@ -22,17 +22,32 @@ Partial Class frmComandaItemObservacao
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.grd = New System.Windows.Forms.DataGridView()
         Me.SuspendLayout()
+        '
+        'grd
+        '
+        Me.grd.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grd.AllowUserToAddRows = False
+        Me.grd.ReadOnly = True
+        Me.grd.RowHeadersVisible = False
+        Me.grd.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.grd.Name = "grd"
+        Me.grd.TabIndex = 0
         '
         'frmComandaItemObservacao
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(503, 295)
+        Me.Controls.Add(Me.grd)
+        Me.KeyPreview = True
         Me.Name = "frmComandaItemObservacao"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Observação do item"
         Me.ResumeLayout(False)
 
     End Sub
+
+    Friend WithEvents grd As System.Windows.Forms.DataGridView
 End Class

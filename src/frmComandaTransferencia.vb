@@ -153,11 +153,11 @@ Public Class frmComandaTransferencia
         Me.Close()
         frmComanda.BaixarComanda(0, byComandaDestino, byOperador, byMesaDestino, byControleGuid)
 
-        ' After the items move, the discount is reset and the temporary item list is emptied
-        ' before the grid reloads.
+        ' After the items move, the discount is reset and this terminal's temporary item list is
+        ' emptied before the grid reloads.
         glComandaDesconto = 0
         Dim NewGuid As Guid = Guid.NewGuid
-        ExecuteService("DELETE FROM ComandaTemp", "GERAL", NewGuid, False, True)
+        ExecuteService("DELETE FROM ComandaTemp WHERE PDVTerminal = " & glTblPDVTerminal("Codigo"), "GERAL", NewGuid, False, True)
         frmComanda.AtualizaGrid()
     End Sub
 

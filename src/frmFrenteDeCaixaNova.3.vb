@@ -289,6 +289,7 @@ Partial Public Class frmFrenteDeCaixaNova
         If Not Log.LogPedirSenha("CANCELAR ITEM", "Senha para Cancelamento do Item", glTerminal_UltimaSequencia, glCodigoTerminal, "", glTblMovimento("Controle").ToString, lControleItem, lItem, 0, False, "", lMotivo) Then Exit Sub
 
         vpNFCe.CancelarItem(lControleItem)
+        frmAbastecimento.CancelarBaixaAbastecimento(glTblMovimento("Controle").ToString, lControleItem)
 
         txtCodigo.Text = ""
         LerMovimento("")
@@ -310,7 +311,10 @@ Partial Public Class frmFrenteDeCaixaNova
 
         If Not Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", glTblMovimento("Controle").ToString, "", 0, 0, False, "", lMotivo) Then Exit Sub
 
+        Dim lControle As String = glTblMovimento("Controle").ToString
         If vpNFCe.CancelarCupom(glTblPDVTerminal("Filial")) Then
+            ' The pump rows the sale held are open again for the next sale.
+            frmAbastecimento.CancelarBaixaAbastecimento(lControle)
             LimpaCampos()
             IniciarVenda()
         End If

@@ -18,6 +18,7 @@ Partial Public Class frmFrenteDeCaixaNova
         glDescontoSindicatoValor = 0
         glMovimentoPedidoLojasControles = ""
         glControleNFe = 0
+        glAdicionandoItensComanda = False
         If fExibirImagens Then
             ' The logo is reloaded only when pbLogo.Tag is empty.
             If pbLogo.Tag = "" Then

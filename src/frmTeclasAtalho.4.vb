@@ -457,6 +457,8 @@ Partial Public Class frmTeclasAtalho
             pbTecla = vpTecla
         ElseIf fNomeTela = frmAbastecimento.Name Then
             frmAbastecimento.ProcessaEvento(vpTecla, Nothing)
+        ElseIf fNomeTela = frmComanda.Name Then
+            frmComanda.ProcessaEvento(vpTecla)
         ElseIf fNomeTela = frmCliente.Name Then
             frmCliente.ProcessaEvento(vpTecla)
         ElseIf fNomeTela = frmValeTroco.Name Then

@@ -64,6 +64,16 @@ Public Module TSQL
                                                                                 End Function)
         s = TrocarApply(s)
 
+        ' CONVERT(varchar(n), x) -> CAST(x AS TEXT): só para texto, sem estilo.
+        s = TrocarFuncao(s, "CONVERT", Function(a)
+                                           If a.Count <> 2 OrElse Not Regex.IsMatch(a(0), "^n?(var)?char\b", Opcoes) Then Throw New LoteNaoSuportado("CONVERT só é suportado para texto, sem estilo.")
+                                           Return "CAST(" & a(1) & " AS TEXT)"
+                                       End Function)
+        ' O + junto de um literal de texto (não numérico) concatena: ||.
+        Dim vTexto = Function(i As String) Not Double.TryParse(vLiterais(CInt(i)).Trim("'"c), NumberStyles.Float, CultureInfo.InvariantCulture, Nothing)
+        s = Regex.Replace(s, Marca(-1).Replace("-1", "(\d+)") & "\s*\+", Function(m) If(vTexto(m.Groups(1).Value), m.Value.TrimEnd("+"c) & "||", m.Value))
+        s = Regex.Replace(s, "\+(\s*" & Marca(-1).Replace("-1", "(\d+)") & ")", Function(m) If(vTexto(m.Groups(2).Value), "||" & m.Groups(1).Value, m.Value))
+
         ' db.dbo.t, db..t, [db].[dbo].[t] -> db.t (main.t na base da conexão); dbo.t -> t.
         s = Regex.Replace(s, "\[?\b(\w+)\]?\.(?:\[?dbo\]?)?\.\[?(\w+)\]?", Function(m) Esquema(m.Groups(1).Value, byBase) & "." & m.Groups(2).Value, Opcoes)
         s = Regex.Replace(s, "(?<![\w\].])\[?\bdbo\]?\.", "", Opcoes)

@@ -20,8 +20,8 @@ Public Class CargaTestes
             Assert.True(File.Exists("c:\DranolixCaldaRio\SQlite\PDV1.SQlite"))
 
             Assert.Equal(2, Contar("select count(*) from Operador"))
-            Assert.Equal(5, Contar("select count(*) from Produto"))
-            Assert.Equal(5, Contar("select count(*) from ListaPreco where Lista = 1"))
+            Assert.Equal(7, Contar("select count(*) from Produto"))
+            Assert.Equal(7, Contar("select count(*) from ListaPreco where Lista = 1"))
             Assert.Equal(1, Contar("select count(*) from PDVTerminal where ChaveRegistro = '" & Retaguarda.ChaveTerminal & "'"))
 
             Assert.True(Basico.ValidaOperador("1", "1"))

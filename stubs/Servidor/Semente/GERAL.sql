@@ -133,19 +133,22 @@ INSERT INTO Produto (Codigo, Nome, Unidade, BalancaTipo, NCM, Grupo, PesoBruto, 
   (2, 'FEIJAO CARIOCA 1KG', 'UN', '', '07133319', 1, 1, 1, 1),
   (3, 'REFRIGERANTE COLA 2L', 'UN', '', '22021000', 2, 2, 1, 1),
   (4, 'BANANA PRATA KG', 'KG', 'P', '08039000', 3, 1, 6, 6),
-  (5, 'SABONETE 90G', 'UN', '', '34011190', 4, 0.09, 1, 1);
+  (5, 'SABONETE 90G', 'UN', '', '34011190', 4, 0.09, 1, 1),
+  (6, 'GASOLINA COMUM', 'L', '', '27101259', 1, 0, 1, 1),
+  (7, 'ETANOL HIDRATADO', 'L', '', '22071090', 1, 0, 1, 1);
 CREATE TABLE ProdutoFilial (Produto INT, Filial INT, CustoReposicao MONEY DEFAULT 0, CustoCompraInformado MONEY DEFAULT 0,
   CustoCompra MONEY DEFAULT 0, CustoMedio MONEY DEFAULT 0, PIS MONEY DEFAULT 0, COFINS MONEY DEFAULT 0,
   PisValorUnidade MONEY DEFAULT 0, CofinsValorUnidade MONEY DEFAULT 0, PercICMSefet MONEY DEFAULT 0, PercRedICMSefet MONEY DEFAULT 0,
   PRIMARY KEY (Produto, Filial));
 INSERT INTO ProdutoFilial (Produto, Filial, CustoCompra, CustoMedio, PIS, COFINS) VALUES (1, 1, 18, 18, 0.65, 3),
-  (2, 1, 6, 6, 0.65, 3), (3, 1, 6.5, 6.5, 0.65, 3), (4, 1, 3.2, 3.2, 0, 0), (5, 1, 1.5, 1.5, 0.65, 3);
+  (2, 1, 6, 6, 0.65, 3), (3, 1, 6.5, 6.5, 0.65, 3), (4, 1, 3.2, 3.2, 0, 0), (5, 1, 1.5, 1.5, 0.65, 3),
+  (6, 1, 5.2, 5.2, 0.65, 3), (7, 1, 3.9, 3.9, 0.65, 3);
 CREATE TABLE ProdutoAux (Produto INT PRIMARY KEY, VendaComBarra TINYINT DEFAULT 0, ReceitaAgronomica SMALLINT DEFAULT 0);
 CREATE TABLE ProdutoUnidade (Produto INT, UN VARCHAR(6) COLLATE NOCASE, Quantidade MONEY DEFAULT 1, QtdMinVenda MONEY DEFAULT 0,
   QtdMaxVenda MONEY DEFAULT 0, QtdMultiploVenda MONEY DEFAULT 0, PlataformaMinVenda TINYINT DEFAULT 0,
   PlataformaMaxVenda TINYINT DEFAULT 0, PlataformaQtdMultiplo TINYINT DEFAULT 0, PorcentagemToleranciaUnitaria MONEY,
   PRIMARY KEY (Produto, UN));
-INSERT INTO ProdutoUnidade (Produto, UN) VALUES (1, 'UN'), (2, 'UN'), (3, 'UN'), (4, 'KG'), (5, 'UN');
+INSERT INTO ProdutoUnidade (Produto, UN) VALUES (1, 'UN'), (2, 'UN'), (3, 'UN'), (4, 'KG'), (5, 'UN'), (6, 'L'), (7, 'L');
 CREATE TABLE ProdutoBarra (Barra VARCHAR(20) COLLATE NOCASE PRIMARY KEY, Produto INT, Quantidade MONEY DEFAULT 1,
   UnidadeBarra VARCHAR(6) COLLATE NOCASE, IgnorarNFe TINYINT DEFAULT 0);
 INSERT INTO ProdutoBarra (Barra, Produto, UnidadeBarra) VALUES ('7891000100103', 1, 'UN'), ('7891000200209', 2, 'UN'),
@@ -236,3 +239,55 @@ CREATE TABLE Motivo (Codigo INT PRIMARY KEY, Nome VARCHAR(100) COLLATE NOCASE NO
 INSERT INTO Motivo (Codigo, Nome, Tipo) VALUES (1, 'DESISTENCIA DO CLIENTE', 1);
 CREATE TABLE Textos (Codigo INT PRIMARY KEY, Nome TEXT COLLATE NOCASE);
 CREATE TABLE CompumateModulosContrato (Documento VARCHAR(18) COLLATE NOCASE, Modulo INT);
+
+-- Comandas (frmComanda): o cartão (ComandaCadastro), os itens em aberto (Comanda), a cópia carregada em cada terminal
+-- (ComandaTemp, mesmo Controle), observações, transferências, o histórico das baixas, promoções e tele-entregas.
+-- A comanda se liga na carga com um módulo 86 em CompumateModulosContrato para o documento da filial.
+INSERT INTO ConfigRelatorio VALUES ('TerminalPDVComandaInformarNumeroItem', '1'),
+  ('ConfiguracoesFechamentoCaixaPDV', ',SUPRIMENTO=+,SANGRIA=-,DINHEIRO=+'), ('TerminalPDVCaixaValorMaximoNegativar', '0,01');
+CREATE TABLE ComandaCadastro (Codigo INT PRIMARY KEY, Cliente INT DEFAULT 0, Bloqueada TINYINT DEFAULT 0);
+INSERT INTO ComandaCadastro VALUES (10, 2, 0), (11, 0, 0), (12, 0, 0);
+CREATE TABLE Comanda (Controle FLOAT PRIMARY KEY, Comanda FLOAT, Mesa FLOAT DEFAULT 0, Produto FLOAT, Quantidade MONEY,
+  QuantidadePaga MONEY DEFAULT 0, Rateio INT DEFAULT 1, ValorUnitario MONEY, ValorComplemento MONEY DEFAULT 0, Status INT DEFAULT 0,
+  Encerrada TINYINT DEFAULT 0, Data DATETIME, DataProducaoIni DATETIME, DataProducaoFim DATETIME, DataEntrega DATETIME,
+  ComboQuantidade MONEY DEFAULT 0, ProdutoCombo FLOAT DEFAULT 0, ProdutoComboControle FLOAT DEFAULT 0,
+  Observacao VARCHAR(200) COLLATE NOCASE DEFAULT '', Vendedor INT DEFAULT 0, Guid VARCHAR(40) COLLATE NOCASE,
+  StatusSeparando INT DEFAULT 0, ControleGuid UNIQUEIDENTIFIER, id FLOAT, DataTransmissao DATETIME, DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO Comanda (Controle, Comanda, Produto, Quantidade, ValorUnitario, Encerrada, Data, Vendedor) VALUES
+  (1, 11, 3, 2, 9.99, 1, '2025/01/01 12:00:00.000', 1), (2, 11, 5, 1, 2.75, 1, '2025/01/01 12:05:00.000', 1);
+CREATE TABLE ComandaTemp (Controle FLOAT, PDVTerminal INT, Comanda FLOAT, Mesa FLOAT DEFAULT 0, Produto FLOAT,
+  ProdutoNome VARCHAR(120) COLLATE NOCASE, Quantidade MONEY, QuantidadePaga MONEY DEFAULT 0, Rateio INT DEFAULT 1, ValorUnitario MONEY,
+  ValorComplemento MONEY DEFAULT 0, Status INT DEFAULT 0, Encerrada TINYINT DEFAULT 0, Data DATETIME, DataProducaoIni DATETIME,
+  DataProducaoFim DATETIME, DataEntrega DATETIME, ComboQuantidade MONEY DEFAULT 0, ProdutoCombo FLOAT DEFAULT 0,
+  ProdutoComboControle FLOAT DEFAULT 0, Observacao VARCHAR(200) COLLATE NOCASE DEFAULT '', Vendedor INT DEFAULT 0,
+  Guid VARCHAR(40) COLLATE NOCASE, StatusSeparando INT DEFAULT 0, ControleGuid UNIQUEIDENTIFIER, id FLOAT, DataTransmissao DATETIME,
+  DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE ComandaItemObservacao (Controle FLOAT PRIMARY KEY, ControleComanda FLOAT, Observacao VARCHAR(200) COLLATE NOCASE DEFAULT '',
+  ValorSomSub MONEY DEFAULT 0, Qtde MONEY DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO ComandaItemObservacao (Controle, ControleComanda, Observacao, ValorSomSub, Qtde) VALUES (1, 1, 'SEM GELO', 0, 1);
+CREATE TABLE ComandaTransferencia (Controle FLOAT PRIMARY KEY, ControleComanda FLOAT, Comanda FLOAT, Mesa FLOAT, Produto FLOAT,
+  Quantidade MONEY, QuantidadeTransferida MONEY, Rateio INT, ValorUnitario MONEY, Status INT, Encerrada TINYINT, Data DATETIME,
+  DataProducaoIni DATETIME, DataProducaoFim DATETIME, DataEntrega DATETIME, ComboQuantidade MONEY, ProdutoCombo FLOAT,
+  ProdutoComboControle FLOAT, ControleGuid VARCHAR(40) COLLATE NOCASE, Observacao VARCHAR(200) COLLATE NOCASE, Vendedor INT,
+  Guid VARCHAR(40) COLLATE NOCASE, OperadorOrigem INT, ComandaOrigem FLOAT, MesaOrigem FLOAT, StatusSeparando INT, DataAlt DATETIME,
+  OperadorAlt INT);
+CREATE TABLE ComandaHistorico (Controle FLOAT PRIMARY KEY, Comanda FLOAT, Produto FLOAT, Quantidade MONEY, ValorUnitario MONEY,
+  Encerrada TINYINT, Data DATETIME, DataProducaoIni DATETIME, DataProducaoFim DATETIME, DataEntrega DATETIME, ComboQuantidade MONEY,
+  ProdutoCombo FLOAT, ProdutoComboControle FLOAT, ControleGuid VARCHAR(40) COLLATE NOCASE, DataHoraFechamento DATETIME,
+  ControleMovimentoGuid VARCHAR(40) COLLATE NOCASE, Mesa FLOAT, Vendedor INT, Cliente INT, Status INT, Observacao VARCHAR(200) COLLATE NOCASE,
+  StatusSeparando INT, ValorAdicional MONEY, ValorUnitarioOriginal MONEY, DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE ComandaItemPromo (Produto FLOAT, Brinde FLOAT, QtdeApartirDe MONEY, QtdeBrinde MONEY, Unico TINYINT DEFAULT 0,
+  Quantidade MONEY DEFAULT 0, ApartirDataHora DATETIME, AteDataHora DATETIME);
+CREATE TABLE ComandaTeleEntrega (ComandaTeleEntrega FLOAT PRIMARY KEY, StatusPedido TINYINT DEFAULT 0);
+
+-- Abastecimentos: o programa de automação das bombas grava uma linha por abastecimento, sem ControleMovimentoGuid
+-- até a venda. A tela vira a de abastecimentos com Empresa.TipoEmpresaConfiguracao = 13.
+CREATE TABLE MovimentoCombustivel (Controle FLOAT PRIMARY KEY, DataAbast DATETIME, CodProduto FLOAT, Bico VARCHAR(10) COLLATE NOCASE,
+  Volume MONEY, PrecoUnitario MONEY, TotalPagar MONEY, Status VARCHAR(2) COLLATE NOCASE DEFAULT '00',
+  Abastecimento VARCHAR(100) COLLATE NOCASE DEFAULT '', TempoAbast VARCHAR(20) COLLATE NOCASE DEFAULT '',
+  RegistroMemoria VARCHAR(20) COLLATE NOCASE DEFAULT '', TotalFinal MONEY DEFAULT 0, Checksum VARCHAR(20) COLLATE NOCASE DEFAULT '',
+  ControleMovimentoGuid VARCHAR(40) COLLATE NOCASE, ControleMovimentoItemGuid VARCHAR(40) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO MovimentoCombustivel (Controle, DataAbast, CodProduto, Bico, Volume, PrecoUnitario, TotalPagar, Abastecimento, RegistroMemoria, TotalFinal) VALUES
+  (1, '2025/01/01 08:10:00.000', 6, '01', 15.898, 6.29, 100, 'BOMBA 1', '1001', 100),
+  (2, '2025/01/01 08:20:00.000', 7, '02', 10, 4.59, 45.9, 'BOMBA 1', '1002', 45.9),
+  (3, '2025/01/01 08:30:00.000', 6, '01', 7.95, 6.29, 50.01, 'BOMBA 1', '1003', 50.01);

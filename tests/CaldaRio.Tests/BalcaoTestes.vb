@@ -1,0 +1,315 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports CaldaRio.SQLiteData
+Imports CaldaRio.SQLiteFunctions
+
+''' <summary>
+''' The back-office jobs at the sale screen: the comanda (F2 with the comanda on), the fuel pumps
+''' (F2 at a fuel station), cash in and out (A/B) with the till's cash limits, and the products'
+''' gross weight (Y), on a terminal after the carga with the stand-in back office running.
+''' </summary>
+Public Class BalcaoTestes
+
+    ' The sale screen as TimerLoad leaves it after the login, talking to the back office.
+    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
+        glON = True
+        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
+        vpTela.Show()
+        Do While vpTela.TimerLoad.Enabled
+            Application.DoEvents()
+        Loop
+        Return vpTela
+    End Function
+
+    ' A key on a control, through the form's own (private) handler.
+    Private Sub Tecla(byForm As Form, byHandler As String, byControle As Control, byTecla As Keys)
+        byForm.GetType.GetMethod(byHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(byForm, {byControle, New KeyEventArgs(byTecla)})
+    End Sub
+
+    Private Function Retaguarda(bySql As String, Optional byBase As String = "GERAL") As CentralCompumate.Net.Recordset
+        Dim vpRs As New CentralCompumate.Net.Recordset
+        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", byBase, False, False))
+        Return vpRs
+    End Function
+
+    Private Function Cupom(bySql As String) As RecordsetSQLite
+        Dim vpRs As New RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
+    ' As frmESNumerario leaves a cash in (1) or out (2) of today.
+    Private Sub Numerario(byIndice As Integer, byValor As Decimal)
+        dbCupomLite.Execute("INSERT INTO Autenticacao (Controle, Filial, Data, Hora, Valor, Indice, Descricao, Terminal, Tipo, OperadorAlt) VALUES ('" & Guid.NewGuid.ToString &
+                            "', 1, " & CaldaRio.PDV.glCommander.DataPesquisaHora(Today) & ", " & CaldaRio.PDV.glCommander.DataPesquisaHora(Now) & ", " & byValor.ToString(Globalization.CultureInfo.InvariantCulture) & ", " & byIndice & ", '', 1, '', 1)")
+    End Sub
+
+    <Fact>
+    Public Sub F2AbreAComandaQueRecebeDoisItensEBaixaNaVenda()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
+            ' What the carga writes when the branch has the comanda module (86).
+            GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "ComandaHabilitada", 1, dbLocalLite)
+            vpDialogos.Responder(Of CaldaRio.frmComandaAdicionarItem)(Sub(vpItem)
+                                                                        vpItem.chkGravarDireto.Checked = True
+                                                                        For Each vpProduto In {"1", "3"}
+                                                                            vpItem.txtProduto.Text = vpProduto
+                                                                            Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
+                                                                        Next
+                                                                    End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmComanda)(Sub(vpComanda)
+                                                           vpComanda.txtCodigo.Text = "10"
+                                                           Tecla(vpComanda, "txtCodigo_KeyDown", vpComanda.txtCodigo, Keys.Enter)
+                                                           Assert.Equal("MARIA DA SILVA", vpComanda.lblNomeCliente.Text)
+                                                           vpComanda.ProcessaEvento(Keys.F2)
+                                                           Assert.Equal(2, vpComanda.grd.RowCount)
+                                                           vpComanda.ProcessaEvento(Keys.F4)
+                                                       End Sub)
+            Using vpTela = Tela()
+                vpTela.ProcessaEvento(Keys.F2)
+
+                Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+                Assert.Equal({1D, 3D}, Cupom("SELECT Produto FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
+                Assert.Equal(34.89D, CDec(CaldaRio.PDV.glTblMovimento("TotalNotaCalc")))
+                Assert.Equal(2, CInt(Retaguarda("SELECT COUNT(*) AS N FROM Comanda WHERE Comanda = 10")("N")))
+
+                ' As LayPagamento.Finalizar does once the sale is finished.
+                Assert.True(CaldaRio.PDV.glAdicionandoItensComanda)
+                CaldaRio.My.MyProject.Forms.frmComanda.BaixarComanda(vpControle)
+                vpTela.LimpaTabelaComandaTemp()
+
+                Assert.Equal(2, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaHistorico WHERE Comanda = 10 AND ControleMovimentoGuid = '" & vpControle & "'")("N")))
+                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM Comanda WHERE Comanda = 10")("N")))
+                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTemp")("N")))
+                Assert.Equal(0, CInt(Retaguarda("SELECT Cliente FROM ComandaCadastro WHERE Codigo = 10")("Cliente")))
+            End Using
+            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TransfereUmItemDeComandaEBloqueiaADestino()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
+            vpDialogos.Responder(Of CaldaRio.frmComandaTransferencia)(Sub(vpTransferencia)
+                                                                        vpTransferencia.txtOperadorOrigem.Text = "1"
+                                                                        vpTransferencia.txtComandaDestino.Text = "12"
+                                                                        Tecla(vpTransferencia, "txtComandaDestino_KeyDown", vpTransferencia.txtComandaDestino, Keys.Enter)
+                                                                    End Sub)
+            Try
+            Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
+            glON = True
+            vpComanda.AtualizaTemp(11, True)
+            vpComanda.AtualizaGrid()
+            vpComanda.ProcessaEvento(Keys.Z)
+            vpComanda.grd.Rows(0).Cells("QuantidadeAPagar").Value = 1D
+            vpComanda.ProcessaEvento(Keys.T)
+            vpComanda.txtCodigo.Text = "12"
+            vpComanda.ProcessaEvento(Keys.F10)
+
+            Dim vpOrigem = Retaguarda("SELECT Quantidade, QuantidadePaga FROM Comanda WHERE Comanda = 11 AND Produto = 3")
+            Assert.Equal({2D, 1D}, {CDec(vpOrigem("Quantidade")), CDec(vpOrigem("QuantidadePaga"))})
+            Dim vpDestino = Retaguarda("SELECT Controle, Quantidade, ControleGuid FROM Comanda WHERE Comanda = 12")
+            Assert.Equal(1, vpDestino.RecordCount)
+            Assert.Equal(1D, CDec(vpDestino("Quantidade")))
+            Assert.Equal("SEM GELO", Retaguarda("SELECT Observacao FROM ComandaItemObservacao WHERE ControleComanda = " & vpDestino("Controle"))("Observacao"))
+            Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTransferencia WHERE ComandaOrigem = 11 AND QuantidadeTransferida = 1")("N")))
+            Assert.Equal(1, CInt(Retaguarda("SELECT Bloqueada FROM ComandaCadastro WHERE Codigo = 12")("Bloqueada")))
+            Assert.True(vpComanda.lblBloqueada.Visible)
+            Finally
+                IO.File.WriteAllLines("/tmp/w15/msg.log", vpDialogos.Mensagens)
+                For Each f In IO.Directory.GetFiles(vpCaixa.Pasta.Pasta) : IO.File.Copy(f, "/tmp/w15/" & IO.Path.GetFileName(f).Replace(Chr(92), "_"), True) : Next
+            End Try
+            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The tab's total is what is to pay less gifts and discount; a split row (Rateio) pays its
+    ''' share; the waiter's 10% (G) is truncated to cents and shown on top of the total.
+    ''' </summary>
+    <Fact>
+    Public Sub TotalDaComandaRateioETaxaDeServico()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
+            glON = True
+            vpComanda.AtualizaTemp(11, False)
+            vpComanda.AtualizaGrid()
+            Assert.Equal(22.73, vpComanda.pbTotalAPagar, 2)
+
+            vpComanda.ProcessaEvento(Keys.G)
+            Assert.Equal("Acrés. 10% serv./garçom: 2,27", vpComanda.lblAcrescimo.Text)
+            Assert.Equal("Total: 25,00", vpComanda.lblTotal.Text)
+
+            vpComanda.grd.Rows(0).Cells("Rateio").Value = 2
+            Assert.Equal(1D, CDec(vpComanda.grd.Rows(0).Cells("QuantidadeAPagar").Value))
+            Assert.Equal(12.74, vpComanda.pbTotalAPagar, 2)
+            Assert.Equal("Total: 14,01", vpComanda.lblTotal.Text)
+
+            vpComanda.ProcessaEvento(Keys.G)
+            Assert.Equal("", vpComanda.lblAcrescimo.Text)
+            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F2NoPostoLancaDoisAbastecimentosEOCancelamentoOsDevolve()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
+            ' A fuel station (the branch's company type 13), as the carga would bring it.
+            dbGeralLite.Execute("UPDATE Filial SET TipoEmpresaConfiguracao = 13")
+            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+            vpDialogos.Responder(Of CaldaRio.frmAbastecimentoSelecionaCor)(Sub(vpCor)
+                                                                             vpCor.lstCor.SelectedItem = "Verde"
+                                                                             vpCor.Gravacao()
+                                                                         End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmAbastecimento)(Sub(vpBombas)
+                                                                 Assert.Equal(3, vpBombas.grd.RowCount)
+                                                                 vpBombas.ProcessaEvento(Keys.F8, Nothing)
+                                                                 For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                                                                     vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) <= 2
+                                                                 Next
+                                                                 vpBombas.ProcessaEvento(Keys.F4, Nothing)
+                                                             End Sub)
+            Using vpTela = Tela()
+                vpTela.ProcessaEvento(Keys.F2)
+
+                Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+                Dim vpItens = Cupom("SELECT Controle, Produto, TotalItem FROM MovimentoItem ORDER BY Produto")
+                Assert.Equal(2, vpItens.RecordCount)
+                Assert.Equal({6D, 100D}, {CDec(vpItens("Produto")), Math.Round(CDec(vpItens("TotalItem")), 2)})
+                Dim vpBaixa = Retaguarda("SELECT Controle, ControleMovimentoGuid, ControleMovimentoItemGuid, Status FROM MovimentoCombustivel ORDER BY Controle")
+                For Each vpPar In {(1, 6D), (2, 7D)}
+                    Assert.Equal({vpControle, "01"}, {vpBaixa("ControleMovimentoGuid").ToString, vpBaixa("Status").ToString})
+                    Assert.Equal(Cupom("SELECT Controle FROM MovimentoItem WHERE Produto = " & vpPar.Item2)("Controle").ToString, vpBaixa("ControleMovimentoItemGuid").ToString)
+                    vpBaixa.MoveNext()
+                Next
+                Assert.True(IsDBNull(vpBaixa("ControleMovimentoGuid")))
+                Assert.Equal("Verde", Retaguarda("SELECT Dado FROM ConfigRelatorio WHERE Chave = 'CaldaRioAbastecimentoCorProduto6'")("Dado"))
+
+                Assert.True(New CaldaRio.NFCe().CancelarCupom(CaldaRio.PDV.glTblPDVTerminal("Filial")))
+                CaldaRio.My.MyProject.Forms.frmAbastecimento.CancelarBaixaAbastecimento(vpControle)
+                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM MovimentoCombustivel WHERE ControleMovimentoGuid IS NOT NULL OR Status <> '00'")("N")))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BSangriaAcimaDoDinheiroEmCaixaERecusada()
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos With {.Sim = True}
+            Numerario(1, 100)
+            vpDialogos.Responder(Of CaldaRio.frmESNumerario)(Sub(vpNumerario)
+                                                               vpNumerario.txtValor.Value = 130
+                                                               Tecla(vpNumerario, "frmESNumerario_KeyDown", vpNumerario, Keys.F3)
+                                                           End Sub)
+            Using vpTela = Tela()
+                vpTela.ProcessaEvento(Keys.B)
+            End Using
+
+            Assert.Contains("Valor superior ao valor em caixa!", vpDialogos.Mensagens)
+            Assert.Equal(0, CInt(Cupom("SELECT COUNT(*) FROM Autenticacao WHERE Indice = 2")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The cash the till holds counts each conference line with its sign (cash in +, cash out -)
+    ''' and carries what the operator counted; above TerminalPDVValorMaximoPermitidoCaixa no sale
+    ''' opens until a cash out.
+    ''' </summary>
+    <Fact>
+    Public Sub DinheiroEmCaixaSomaSuprimentoMenosSangriaELimitaANovaVenda()
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos With {.Sim = True}
+            Using vpTela = Tela()
+                Numerario(1, 100)
+                Numerario(2, 30)
+                dbCupomLite.Execute("INSERT INTO FechamentoCaixaResumo (Controle, Filial, Data, Descricao, Valor, Informado, Terminal, Excluido, DataAlt, OperadorAlt) VALUES ('" & Guid.NewGuid.ToString &
+                                    "', 1, " & CaldaRio.PDV.glCommander.DataPesquisaHora(Today) & ", 'SUPRIMENTO INFORMADO', 95, 1, 1, 0, " & CaldaRio.PDV.glCommander.DataPesquisaHora(Now) & ", 1)")
+
+                CaldaRio.PDV.FechamentoCaixaTempCarrega(Today, "", Today, "", 1, 0, False)
+                Assert.Equal(70D, CaldaRio.PDV.FechamentoCaixaTempTotal("Operacao"))
+                Assert.Equal(95D, CDec(Cupom("SELECT Informado FROM TempFechamentoCaixa WHERE FormaPgto = 'SUPRIMENTO'")(0)))
+
+                CaldaRio.PDV.glValorMaximoPermitidoCaixa = 60
+                Assert.False(vpTela.AbrirCupom())
+                Numerario(2, 20)
+                Assert.True(vpTela.AbrirCupom())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub YGravaOPesoBrutoDoProdutoNaRetaguarda()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            glON = True
+            Using vpPeso As New CaldaRio.frmAlterarPeso
+                vpPeso.Show()
+                vpPeso.txtCodigo.Text = "7891000100103"
+                vpPeso.GetType.GetMethod("txtCodigo_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtCodigo, New KeyPressEventArgs(Chr(13))})
+                Assert.Equal("ARROZ TIPO 1 5KG", vpPeso.lblDescricao.Text)
+                Assert.Equal("5,000", vpPeso.txtPesoBruto.Text)
+
+                vpPeso.txtPesoBruto.Text = "5,125"
+                vpPeso.GetType.GetMethod("txtPesoBruto_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtPesoBruto, New KeyPressEventArgs(Chr(13))})
+            End Using
+
+            Assert.Equal(5.125D, CDec(Retaguarda("SELECT PesoBruto FROM Produto WHERE Codigo = 1")("PesoBruto")))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Answers the dialogs the program opens, each once, with the action given for its type (which
+''' may open further dialogs), then closes it; any other dialog is closed (with Sim, by its Yes or
+''' OK button), keeping its text.
+''' </summary>
+Public Class Dialogos
+    Implements IDisposable
+
+    Public Sim As Boolean
+    Public ReadOnly Mensagens As New List(Of String)
+    Private ReadOnly fAcoes As New Dictionary(Of Type, Action(Of Form))
+    Private ReadOnly fVistos As New HashSet(Of Form)
+    Private WithEvents fTimer As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        fTimer.Start()
+    End Sub
+
+    Public Sub Responder(Of T As Form)(byAcao As Action(Of T))
+        fAcoes(GetType(T)) = Sub(vpForm) byAcao(vpForm)
+    End Sub
+
+    Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
+        For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(vpAberto) vpAberto.Modal AndAlso Not fVistos.Contains(vpAberto)).ToList()
+            fVistos.Add(vpForm)
+            ' Run from the form's message loop, not inside this tick, so that the dialogs the
+            ' action opens are answered too.
+            vpForm.BeginInvoke(New MethodInvoker(Sub() Atender(vpForm)))
+        Next
+    End Sub
+
+    Private Sub Atender(byForm As Form)
+        IO.File.AppendAllText("/tmp/w15/dlg.log", "inicio " & byForm.Name & vbLf)
+        If fAcoes.ContainsKey(byForm.GetType) Then
+            Try
+                fAcoes(byForm.GetType)(byForm)
+            Catch ex As Exception
+                Mensagens.Add(ex.ToString)
+                IO.File.AppendAllText("/tmp/w15/dlg.log", ex.ToString & vbLf)
+            End Try
+        Else
+            Mensagens.Add(byForm.Text)
+            Mensagens.AddRange(Todos(byForm).Select(Function(vpControle) vpControle.Text.Trim).Where(Function(vpTexto) vpTexto <> ""))
+            Dim vpBotao = Todos(byForm).OfType(Of Button).FirstOrDefault(Function(vpB) vpB.DialogResult = DialogResult.Yes OrElse vpB.DialogResult = DialogResult.OK OrElse {"Yes", "Sim", "OK"}.Contains(vpB.Text.Replace("&", "")))
+            If Sim AndAlso vpBotao IsNot Nothing Then vpBotao.PerformClick()
+        End If
+        IO.File.AppendAllText("/tmp/w15/dlg.log", "fim " & byForm.Name & " " & byForm.IsDisposed & vbLf)
+        If Not byForm.IsDisposed AndAlso byForm.Visible Then byForm.Close()
+    End Sub
+
+    Private Function Todos(byControle As Control) As IEnumerable(Of Control)
+        Return byControle.Controls.Cast(Of Control).SelectMany(Function(vpFilho) {vpFilho}.Concat(Todos(vpFilho)))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fTimer.Dispose()
+    End Sub
+End Class
