@@ -383,7 +383,6 @@ Partial Public Class frmComanda
                          rsItens.Fields("Quantidade"), rsItens.Fields("Quantidade") * rsItens.Fields("ValorUnitario"), rsItens.Fields("Data"), glCommander.ValNull(lBalancaTipo, ""), 1)
             rsItens.MoveNext()
         Loop
-        fCalculando = False
 
         MyExtensions.OpenService(rsItens, "SELECT DISTINCT Comanda FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " ORDER BY Comanda", "ComandaTemp", "GERAL", False, True, 0)
         Do While Not rsItens.EOF
@@ -393,6 +392,7 @@ Partial Public Class frmComanda
         Loop
         lblComandas.Text = "Comandas: " & lComandas
         AtualizaTotal()
+        fCalculando = False
     End Sub
 
     ''' <summary>

@@ -45,12 +45,16 @@ Partial Public Class frmComanda
                 ' The waiter's service charge of 10% is switched on and off.
                 fUsarAcrecimoServGarcom = Not fUsarAcrecimoServGarcom
                 fAcrescimo = 10
+                fCalculando = True
                 AtualizaTotal()
+                fCalculando = False
             Case Keys.I
                 MontaImpressaoItensConsumidos()
             Case Keys.R
                 RemoverDescontoKGLivre()
+                fCalculando = True
                 AtualizaTotal()
+                fCalculando = False
             Case Keys.T
                 frmComandaTransferencia.ShowDialog()
             Case Keys.Z

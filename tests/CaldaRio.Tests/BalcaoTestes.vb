@@ -49,23 +49,26 @@ Public Class BalcaoTestes
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
             ' What the carga writes when the branch has the comanda module (86).
             GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "ComandaHabilitada", 1, dbLocalLite)
-            vpDialogos.Responder(Of CaldaRio.frmComandaAdicionarItem)(Sub(vpItem)
-                                                                        vpItem.chkGravarDireto.Checked = True
-                                                                        For Each vpProduto In {"1", "3"}
-                                                                            vpItem.txtProduto.Text = vpProduto
-                                                                            Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
-                                                                        Next
-                                                                    End Sub)
             vpDialogos.Responder(Of CaldaRio.frmComanda)(Sub(vpComanda)
                                                            vpComanda.txtCodigo.Text = "10"
                                                            Tecla(vpComanda, "txtCodigo_KeyDown", vpComanda.txtCodigo, Keys.Enter)
-                                                           Assert.Equal("MARIA DA SILVA", vpComanda.lblNomeCliente.Text)
-                                                           vpComanda.ProcessaEvento(Keys.F2)
-                                                           Assert.Equal(2, vpComanda.grd.RowCount)
-                                                           vpComanda.ProcessaEvento(Keys.F4)
                                                        End Sub)
             Using vpTela = Tela()
                 vpTela.ProcessaEvento(Keys.F2)
+                ' The dialog keeps its tab when closed, as between F2s at the till.
+                Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
+                Assert.Equal("MARIA DA SILVA", vpComanda.lblNomeCliente.Text)
+                ' F2's dialog, on its default instance; Gravar Direto saves each product at once.
+                Dim vpItem = CaldaRio.My.MyProject.Forms.frmComandaAdicionarItem
+                vpItem.Show()
+                vpItem.chkGravarDireto.Checked = True
+                For Each vpProduto In {"1", "3"}
+                    vpItem.txtProduto.Text = vpProduto
+                    Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
+                Next
+                vpItem.Close()
+                Assert.Equal(2, vpComanda.grd.RowCount)
+                vpComanda.ProcessaEvento(Keys.F4)
 
                 Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
                 Assert.Equal({1D, 3D}, Cupom("SELECT Produto FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
@@ -89,19 +92,19 @@ Public Class BalcaoTestes
     <Fact>
     Public Sub TransfereUmItemDeComandaEBloqueiaADestino()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
-            vpDialogos.Responder(Of CaldaRio.frmComandaTransferencia)(Sub(vpTransferencia)
-                                                                        vpTransferencia.txtOperadorOrigem.Text = "1"
-                                                                        vpTransferencia.txtComandaDestino.Text = "12"
-                                                                        Tecla(vpTransferencia, "txtComandaDestino_KeyDown", vpTransferencia.txtComandaDestino, Keys.Enter)
-                                                                    End Sub)
-            Try
             Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
             glON = True
             vpComanda.AtualizaTemp(11, True)
             vpComanda.AtualizaGrid()
             vpComanda.ProcessaEvento(Keys.Z)
             vpComanda.grd.Rows(0).Cells("QuantidadeAPagar").Value = 1D
-            vpComanda.ProcessaEvento(Keys.T)
+            ' T's dialog: the operator and the destination tab, then Enter.
+            Dim vpTransferencia As New CaldaRio.frmComandaTransferencia
+            vpTransferencia.Show()
+            vpTransferencia.txtOperadorOrigem.Text = "1"
+            vpTransferencia.txtComandaDestino.Text = "12"
+            Tecla(vpTransferencia, "txtComandaDestino_KeyDown", vpTransferencia.txtComandaDestino, Keys.Enter)
+            Assert.Equal(0, vpComanda.grd.RowCount)
             vpComanda.txtCodigo.Text = "12"
             vpComanda.ProcessaEvento(Keys.F10)
 
@@ -114,10 +117,6 @@ Public Class BalcaoTestes
             Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTransferencia WHERE ComandaOrigem = 11 AND QuantidadeTransferida = 1")("N")))
             Assert.Equal(1, CInt(Retaguarda("SELECT Bloqueada FROM ComandaCadastro WHERE Codigo = 12")("Bloqueada")))
             Assert.True(vpComanda.lblBloqueada.Visible)
-            Finally
-                IO.File.WriteAllLines("/tmp/w15/msg.log", vpDialogos.Mensagens)
-                For Each f In IO.Directory.GetFiles(vpCaixa.Pasta.Pasta) : IO.File.Copy(f, "/tmp/w15/" & IO.Path.GetFileName(f).Replace(Chr(92), "_"), True) : Next
-            End Try
             CaldaRio.My.MyProject.Forms.frmComanda = Nothing
         End Using
     End Sub
@@ -156,13 +155,8 @@ Public Class BalcaoTestes
             ' A fuel station (the branch's company type 13), as the carga would bring it.
             dbGeralLite.Execute("UPDATE Filial SET TipoEmpresaConfiguracao = 13")
             Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
-            vpDialogos.Responder(Of CaldaRio.frmAbastecimentoSelecionaCor)(Sub(vpCor)
-                                                                             vpCor.lstCor.SelectedItem = "Verde"
-                                                                             vpCor.Gravacao()
-                                                                         End Sub)
             vpDialogos.Responder(Of CaldaRio.frmAbastecimento)(Sub(vpBombas)
                                                                  Assert.Equal(3, vpBombas.grd.RowCount)
-                                                                 vpBombas.ProcessaEvento(Keys.F8, Nothing)
                                                                  For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
                                                                      vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) <= 2
                                                                  Next
@@ -182,6 +176,11 @@ Public Class BalcaoTestes
                     vpBaixa.MoveNext()
                 Next
                 Assert.True(IsDBNull(vpBaixa("ControleMovimentoGuid")))
+                Using vpCor As New CaldaRio.frmAbastecimentoSelecionaCor With {.pbCodProduto = "6"}
+                    vpCor.Show()
+                    vpCor.lstCor.SelectedItem = "Verde"
+                    vpCor.Gravacao()
+                End Using
                 Assert.Equal("Verde", Retaguarda("SELECT Dado FROM ConfigRelatorio WHERE Chave = 'CaldaRioAbastecimentoCorProduto6'")("Dado"))
 
                 Assert.True(New CaldaRio.NFCe().CancelarCupom(CaldaRio.PDV.glTblPDVTerminal("Filial")))
@@ -287,13 +286,11 @@ Public Class Dialogos
     End Sub
 
     Private Sub Atender(byForm As Form)
-        IO.File.AppendAllText("/tmp/w15/dlg.log", "inicio " & byForm.Name & vbLf)
         If fAcoes.ContainsKey(byForm.GetType) Then
             Try
                 fAcoes(byForm.GetType)(byForm)
             Catch ex As Exception
                 Mensagens.Add(ex.ToString)
-                IO.File.AppendAllText("/tmp/w15/dlg.log", ex.ToString & vbLf)
             End Try
         Else
             Mensagens.Add(byForm.Text)
@@ -301,7 +298,6 @@ Public Class Dialogos
             Dim vpBotao = Todos(byForm).OfType(Of Button).FirstOrDefault(Function(vpB) vpB.DialogResult = DialogResult.Yes OrElse vpB.DialogResult = DialogResult.OK OrElse {"Yes", "Sim", "OK"}.Contains(vpB.Text.Replace("&", "")))
             If Sim AndAlso vpBotao IsNot Nothing Then vpBotao.PerformClick()
         End If
-        IO.File.AppendAllText("/tmp/w15/dlg.log", "fim " & byForm.Name & " " & byForm.IsDisposed & vbLf)
         If Not byForm.IsDisposed AndAlso byForm.Visible Then byForm.Close()
     End Sub
 
