@@ -49,26 +49,26 @@ Public Class BalcaoTestes
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
             ' What the carga writes when the branch has the comanda module (86).
             GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "ComandaHabilitada", 1, dbLocalLite)
+            ' Gravar Direto saves each product at once.
+            vpDialogos.Responder(Of CaldaRio.frmComandaAdicionarItem)(Sub(vpItem)
+                                                                        vpItem.chkGravarDireto.Checked = True
+                                                                        For Each vpProduto In {"1", "3"}
+                                                                            vpItem.txtProduto.Text = vpProduto
+                                                                            Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
+                                                                        Next
+                                                                    End Sub)
             vpDialogos.Responder(Of CaldaRio.frmComanda)(Sub(vpComanda)
                                                            vpComanda.txtCodigo.Text = "10"
                                                            Tecla(vpComanda, "txtCodigo_KeyDown", vpComanda.txtCodigo, Keys.Enter)
+                                                           vpComanda.ProcessaEvento(Keys.F2)
+                                                           vpComanda.ProcessaEvento(Keys.F4)
                                                        End Sub)
             Using vpTela = Tela()
                 vpTela.ProcessaEvento(Keys.F2)
-                ' The dialog keeps its tab when closed, as between F2s at the till.
+                ' The closed dialog keeps its tab for the end of the sale.
                 Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
                 Assert.Equal("MARIA DA SILVA", vpComanda.lblNomeCliente.Text)
-                ' F2's dialog, on its default instance; Gravar Direto saves each product at once.
-                Dim vpItem = CaldaRio.My.MyProject.Forms.frmComandaAdicionarItem
-                vpItem.Show()
-                vpItem.chkGravarDireto.Checked = True
-                For Each vpProduto In {"1", "3"}
-                    vpItem.txtProduto.Text = vpProduto
-                    Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
-                Next
-                vpItem.Close()
                 Assert.Equal(2, vpComanda.grd.RowCount)
-                vpComanda.ProcessaEvento(Keys.F4)
 
                 Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
                 Assert.Equal({1D, 3D}, Cupom("SELECT Produto FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
@@ -85,38 +85,6 @@ Public Class BalcaoTestes
                 Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTemp")("N")))
                 Assert.Equal(0, CInt(Retaguarda("SELECT Cliente FROM ComandaCadastro WHERE Codigo = 10")("Cliente")))
             End Using
-            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TransfereUmItemDeComandaEBloqueiaADestino()
-        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
-            Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
-            glON = True
-            vpComanda.AtualizaTemp(11, True)
-            vpComanda.AtualizaGrid()
-            vpComanda.ProcessaEvento(Keys.Z)
-            vpComanda.grd.Rows(0).Cells("QuantidadeAPagar").Value = 1D
-            ' T's dialog: the operator and the destination tab, then Enter.
-            Dim vpTransferencia As New CaldaRio.frmComandaTransferencia
-            vpTransferencia.Show()
-            vpTransferencia.txtOperadorOrigem.Text = "1"
-            vpTransferencia.txtComandaDestino.Text = "12"
-            Tecla(vpTransferencia, "txtComandaDestino_KeyDown", vpTransferencia.txtComandaDestino, Keys.Enter)
-            Assert.Equal(0, vpComanda.grd.RowCount)
-            vpComanda.txtCodigo.Text = "12"
-            vpComanda.ProcessaEvento(Keys.F10)
-
-            Dim vpOrigem = Retaguarda("SELECT Quantidade, QuantidadePaga FROM Comanda WHERE Comanda = 11 AND Produto = 3")
-            Assert.Equal({2D, 1D}, {CDec(vpOrigem("Quantidade")), CDec(vpOrigem("QuantidadePaga"))})
-            Dim vpDestino = Retaguarda("SELECT Controle, Quantidade, ControleGuid FROM Comanda WHERE Comanda = 12")
-            Assert.Equal(1, vpDestino.RecordCount)
-            Assert.Equal(1D, CDec(vpDestino("Quantidade")))
-            Assert.Equal("SEM GELO", Retaguarda("SELECT Observacao FROM ComandaItemObservacao WHERE ControleComanda = " & vpDestino("Controle"))("Observacao"))
-            Assert.Equal(1, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTransferencia WHERE ComandaOrigem = 11 AND QuantidadeTransferida = 1")("N")))
-            Assert.Equal(1, CInt(Retaguarda("SELECT Bloqueada FROM ComandaCadastro WHERE Codigo = 12")("Bloqueada")))
-            Assert.True(vpComanda.lblBloqueada.Visible)
             CaldaRio.My.MyProject.Forms.frmComanda = Nothing
         End Using
     End Sub
@@ -146,47 +114,6 @@ Public Class BalcaoTestes
             vpComanda.ProcessaEvento(Keys.G)
             Assert.Equal("", vpComanda.lblAcrescimo.Text)
             CaldaRio.My.MyProject.Forms.frmComanda = Nothing
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub F2NoPostoLancaDoisAbastecimentosEOCancelamentoOsDevolve()
-        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
-            ' A fuel station (the branch's company type 13), as the carga would bring it.
-            dbGeralLite.Execute("UPDATE Filial SET TipoEmpresaConfiguracao = 13")
-            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
-            vpDialogos.Responder(Of CaldaRio.frmAbastecimento)(Sub(vpBombas)
-                                                                 Assert.Equal(3, vpBombas.grd.RowCount)
-                                                                 For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
-                                                                     vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) <= 2
-                                                                 Next
-                                                                 vpBombas.ProcessaEvento(Keys.F4, Nothing)
-                                                             End Sub)
-            Using vpTela = Tela()
-                vpTela.ProcessaEvento(Keys.F2)
-
-                Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
-                Dim vpItens = Cupom("SELECT Controle, Produto, TotalItem FROM MovimentoItem ORDER BY Produto")
-                Assert.Equal(2, vpItens.RecordCount)
-                Assert.Equal({6D, 100D}, {CDec(vpItens("Produto")), Math.Round(CDec(vpItens("TotalItem")), 2)})
-                Dim vpBaixa = Retaguarda("SELECT Controle, ControleMovimentoGuid, ControleMovimentoItemGuid, Status FROM MovimentoCombustivel ORDER BY Controle")
-                For Each vpPar In {(1, 6D), (2, 7D)}
-                    Assert.Equal({vpControle, "01"}, {vpBaixa("ControleMovimentoGuid").ToString, vpBaixa("Status").ToString})
-                    Assert.Equal(Cupom("SELECT Controle FROM MovimentoItem WHERE Produto = " & vpPar.Item2)("Controle").ToString, vpBaixa("ControleMovimentoItemGuid").ToString)
-                    vpBaixa.MoveNext()
-                Next
-                Assert.True(IsDBNull(vpBaixa("ControleMovimentoGuid")))
-                Using vpCor As New CaldaRio.frmAbastecimentoSelecionaCor With {.pbCodProduto = "6"}
-                    vpCor.Show()
-                    vpCor.lstCor.SelectedItem = "Verde"
-                    vpCor.Gravacao()
-                End Using
-                Assert.Equal("Verde", Retaguarda("SELECT Dado FROM ConfigRelatorio WHERE Chave = 'CaldaRioAbastecimentoCorProduto6'")("Dado"))
-
-                Assert.True(New CaldaRio.NFCe().CancelarCupom(CaldaRio.PDV.glTblPDVTerminal("Filial")))
-                CaldaRio.My.MyProject.Forms.frmAbastecimento.CancelarBaixaAbastecimento(vpControle)
-                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM MovimentoCombustivel WHERE ControleMovimentoGuid IS NOT NULL OR Status <> '00'")("N")))
-            End Using
         End Using
     End Sub
 

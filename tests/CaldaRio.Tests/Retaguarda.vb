@@ -27,9 +27,6 @@ Public Class Retaguarda
         ' The service writes a line per request: read on, or a full pipe stops it.
         Threading.Tasks.Task.Run(Sub() fProcesso.StandardOutput.ReadToEnd())
         Url = "http://127.0.0.1:" & vpNumero
-        ' Each call on a fresh connection: a kept-alive one that the service dropped hangs Mono's
-        ' client until its timeout.
-        ServicePointManager.FindServicePoint(New Uri(Url)).MaxIdleTime = 0
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)
     End Sub
