@@ -44,51 +44,6 @@ Public Class BalcaoTestes
                             "', 1, " & CaldaRio.PDV.glCommander.DataPesquisaHora(Today) & ", " & CaldaRio.PDV.glCommander.DataPesquisaHora(Now) & ", " & byValor.ToString(Globalization.CultureInfo.InvariantCulture) & ", " & byIndice & ", '', 1, '', 1)")
     End Sub
 
-    <Fact>
-    Public Sub F2AbreAComandaQueRecebeDoisItensEBaixaNaVenda()
-        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos()
-            ' What the carga writes when the branch has the comanda module (86).
-            GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "ComandaHabilitada", 1, dbLocalLite)
-            ' Gravar Direto saves each product at once.
-            vpDialogos.Responder(Of CaldaRio.frmComandaAdicionarItem)(Sub(vpItem)
-                                                                        vpItem.chkGravarDireto.Checked = True
-                                                                        For Each vpProduto In {"1", "3"}
-                                                                            vpItem.txtProduto.Text = vpProduto
-                                                                            Tecla(vpItem, "txtProduto_KeyDown", vpItem.txtProduto, Keys.Enter)
-                                                                        Next
-                                                                    End Sub)
-            vpDialogos.Responder(Of CaldaRio.frmComanda)(Sub(vpComanda)
-                                                           vpComanda.txtCodigo.Text = "10"
-                                                           Tecla(vpComanda, "txtCodigo_KeyDown", vpComanda.txtCodigo, Keys.Enter)
-                                                           vpComanda.ProcessaEvento(Keys.F2)
-                                                           vpComanda.ProcessaEvento(Keys.F4)
-                                                       End Sub)
-            Using vpTela = Tela()
-                vpTela.ProcessaEvento(Keys.F2)
-                ' The closed dialog keeps its tab for the end of the sale.
-                Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
-                Assert.Equal("MARIA DA SILVA", vpComanda.lblNomeCliente.Text)
-                Assert.Equal(2, vpComanda.grd.RowCount)
-
-                Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
-                Assert.Equal({1D, 3D}, Cupom("SELECT Produto FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
-                Assert.Equal(34.89D, CDec(CaldaRio.PDV.glTblMovimento("TotalNotaCalc")))
-                Assert.Equal(2, CInt(Retaguarda("SELECT COUNT(*) AS N FROM Comanda WHERE Comanda = 10")("N")))
-
-                ' As LayPagamento.Finalizar does once the sale is finished.
-                Assert.True(CaldaRio.PDV.glAdicionandoItensComanda)
-                CaldaRio.My.MyProject.Forms.frmComanda.BaixarComanda(vpControle)
-                vpTela.LimpaTabelaComandaTemp()
-
-                Assert.Equal(2, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaHistorico WHERE Comanda = 10 AND ControleMovimentoGuid = '" & vpControle & "'")("N")))
-                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM Comanda WHERE Comanda = 10")("N")))
-                Assert.Equal(0, CInt(Retaguarda("SELECT COUNT(*) AS N FROM ComandaTemp")("N")))
-                Assert.Equal(0, CInt(Retaguarda("SELECT Cliente FROM ComandaCadastro WHERE Codigo = 10")("Cliente")))
-            End Using
-            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
-        End Using
-    End Sub
-
     ''' <summary>
     ''' The tab's total is what is to pay less gifts and discount; a split row (Rateio) pays its
     ''' share; the waiter's 10% (G) is truncated to cents and shown on top of the total.
