@@ -287,7 +287,10 @@ Public Class LayPagamento
         If byModeloNFe = "55" Then
             If Not RetaguardaCriarPedido(vpControle) Then Return False
         End If
-        Return vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe)
+        If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Return False
+        ' The tab records brought into this sale (frmComanda, F4) are settled under its Controle.
+        If glAdicionandoItensComanda Then frmComanda.BaixarComanda(vpControle) : frmFrenteDeCaixaNova.LimpaTabelaComandaTemp()
+        Return True
     End Function
 
 End Class
