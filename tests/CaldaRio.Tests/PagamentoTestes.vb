@@ -9,6 +9,8 @@ Public Class PagamentoTestes
 
     ' The sale screen shown, as after the login, with the items typed one by one.
     Friend Shared Function Vender(ParamArray byBarras() As String) As CaldaRio.frmFrenteDeCaixaNova
+        ' A new screen, whose TimerLoad runs its start as after the login.
+        CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
         Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
         vpTela.Show()
         Do While vpTela.TimerLoad.Enabled
