@@ -13,12 +13,7 @@ Public Class BalcaoTestes
     ' The sale screen as TimerLoad leaves it after the login, talking to the back office.
     Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
         glON = True
-        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
-        vpTela.Show()
-        Do While vpTela.TimerLoad.Enabled
-            Application.DoEvents()
-        Loop
-        Return vpTela
+        Return PagamentoTestes.Vender()
     End Function
 
     ' A key on a control, through the form's own (private) handler.
@@ -27,16 +22,9 @@ Public Class BalcaoTestes
     End Sub
 
     Private Function Retaguarda(bySql As String, Optional byBase As String = "GERAL") As CentralCompumate.Net.Recordset
-        Dim vpRs As New CentralCompumate.Net.Recordset
-        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", byBase, False, False))
-        Return vpRs
+        Return CaldaRio.Tests.Retaguarda.Ler(bySql, byBase)
     End Function
 
-    Private Function Cupom(bySql As String) As RecordsetSQLite
-        Dim vpRs As New RecordsetSQLite
-        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
-        Return vpRs
-    End Function
 
     ' As frmESNumerario leaves a cash in (1) or out (2) of today.
     Private Sub Numerario(byIndice As Integer, byValor As Decimal)
@@ -85,7 +73,7 @@ Public Class BalcaoTestes
             End Using
 
             Assert.Contains("Valor superior ao valor em caixa!", vpDialogos.Mensagens)
-            Assert.Equal(0, CInt(Cupom("SELECT COUNT(*) FROM Autenticacao WHERE Indice = 2")(0)))
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT COUNT(*) FROM Autenticacao WHERE Indice = 2")(0)))
         End Using
     End Sub
 
@@ -105,7 +93,7 @@ Public Class BalcaoTestes
 
                 CaldaRio.PDV.FechamentoCaixaTempCarrega(Today, "", Today, "", 1, 0, False)
                 Assert.Equal(70D, CaldaRio.PDV.FechamentoCaixaTempTotal("Operacao"))
-                Assert.Equal(95D, CDec(Cupom("SELECT Informado FROM TempFechamentoCaixa WHERE FormaPgto = 'SUPRIMENTO'")(0)))
+                Assert.Equal(95D, CDec(Caixa.Ler("SELECT Informado FROM TempFechamentoCaixa WHERE FormaPgto = 'SUPRIMENTO'")(0)))
 
                 CaldaRio.PDV.glValorMaximoPermitidoCaixa = 60
                 Assert.False(vpTela.AbrirCupom())

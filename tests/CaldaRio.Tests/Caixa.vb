@@ -52,6 +52,13 @@ Public Class Caixa
         Return vpTela
     End Function
 
+    ''' <summary>A query on the terminal's CUPOM base.</summary>
+    Public Shared Function Ler(ByVal bySql As String) As SQLiteData.RecordsetSQLite
+        Dim vpRs As New SQLiteData.RecordsetSQLite
+        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
+        Return vpRs
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pasta.Dispose()
     End Sub

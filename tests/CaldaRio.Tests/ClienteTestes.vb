@@ -10,9 +10,7 @@ Public Class ClienteTestes
 
     ' A query on the back office, as the program reads it.
     Private Function Retaguarda(bySql As String, byBase As String) As CentralCompumate.Net.Recordset
-        Dim vpRs As New CentralCompumate.Net.Recordset
-        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", byBase))
-        Return vpRs
+        Return CaldaRio.Tests.Retaguarda.Ler(bySql, byBase)
     End Function
 
     Private Function Local(bySql As String) As RecordsetSQLite

@@ -26,43 +26,27 @@ Public Class EnvioESelfCheckoutTestes
         Return vpControle
     End Function
 
-    Private Function Tela() As CaldaRio.frmFrenteDeCaixaNova
-        Dim vpTela = CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova
-        vpTela.Show()
-        Do While vpTela.TimerLoad.Enabled
-            Application.DoEvents()
-        Loop
-        Return vpTela
-    End Function
-
     ' A number read from the stand-in back office (CUPOMSMART unless said).
     Private Function Retaguarda(bySql As String, Optional byBase As String = "CUPOMSMART") As Integer
-        Dim vpRs As New CentralCompumate.Net.Recordset
-        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "Contagem", byBase, False, False))
-        Return CInt(vpRs(0))
+        Return CInt(CaldaRio.Tests.Retaguarda.Ler(bySql, byBase)(0))
     End Function
 
-    Private Function Local(bySql As String) As Object
-        Dim vpRs As New RecordsetSQLite
-        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
-        Return vpRs(0)
-    End Function
 
     <Fact>
     Public Sub SEnviaAVendaProntaComItensEPagamentoEAMarcaEnviada()
-        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens(), vpTela = PagamentoTestes.Vender()
             ' Closed while SEFAZ is unreachable, its NFC-e is sent again with the upload.
             vpSefaz.Desligar()
             Dim vpControle = VendaPronta(vpTela)
-            Assert.Equal(8, CInt(Local("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")))
+            Assert.Equal(8, CInt(Caixa.Ler("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")(0)))
             vpSefaz.Ligar()
 
             vpTela.ProcessaEvento(Keys.S)
 
-            Assert.Equal(3, CInt(Local("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")))
+            Assert.Equal(3, CInt(Caixa.Ler("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")(0)))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Controle = '" & vpControle & "'"))
 
-            Assert.Equal(13, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")))
+            Assert.Equal(13, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")(0)))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento WHERE Controle = '" & vpControle & "' AND ECFStatus = 3"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = '" & vpControle & "'"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoCondicaoPgto WHERE ItemControle = '" & vpControle & "' AND Valor = 40 AND Troco = 15.1"))
@@ -81,17 +65,17 @@ Public Class EnvioESelfCheckoutTestes
                                 " INSERT INTO Autenticacao (Controle, valor) VALUES ('a1', 50)")
             CaldaRio.Service.CarregarURL("http://127.0.0.1:1/servico.svc")
             CaldaRio.Threads.ProcessarThreadGeral()
-            Assert.Equal(3, CInt(Local("SELECT ECFStatus FROM Movimento WHERE Controle = 'v1'")))
+            Assert.Equal(3, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento WHERE Controle = 'v1'")(0)))
 
             CaldaRio.Service.CarregarURL(vpServico.Url & "/servico.svc")
             CaldaRio.Threads.ProcessarThreadGeral()
             dbCupomLite.Execute("UPDATE Movimento SET ECFStatus = ECFStatus - 10 WHERE ECFStatus > 10")
             CaldaRio.Threads.ProcessarThreadGeral()
 
-            Assert.Equal("13 0", Local("SELECT GROUP_CONCAT(ECFStatus, ' ') FROM (SELECT ECFStatus FROM Movimento ORDER BY Controle)"))
+            Assert.Equal("13 0", Caixa.Ler("SELECT GROUP_CONCAT(ECFStatus, ' ') FROM (SELECT ECFStatus FROM Movimento ORDER BY Controle)")(0))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = 'v1'"))
-            Assert.Equal(1, CInt(Local("SELECT StatusSincronizacao FROM Autenticacao")))
+            Assert.Equal(1, CInt(Caixa.Ler("SELECT StatusSincronizacao FROM Autenticacao")(0)))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Autenticacao WHERE valor = 50"))
         End Using
     End Sub
@@ -105,7 +89,7 @@ Public Class EnvioESelfCheckoutTestes
             vpCobranca.cmdConfirmarRecebimento.PerformClick()
 
             Assert.Equal(2, Retaguarda("SELECT Status FROM DranolixCobranca WHERE Controle = 1", "GERAL"))
-            Assert.Equal(2, CInt(Local("SELECT Status FROM TempCobrancaCompumate WHERE Controle = 1")))
+            Assert.Equal(2, CInt(Caixa.Ler("SELECT Status FROM TempCobrancaCompumate WHERE Controle = 1")(0)))
         End Using
     End Sub
 
@@ -130,7 +114,7 @@ Public Class EnvioESelfCheckoutTestes
     ''' </summary>
     <Fact>
     Public Sub SelfCheckoutComCPFDoisItensEPagamentoNoPainelDoCliente()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = PagamentoTestes.Vender()
             dbGeralLite.Execute("UPDATE PDVTerminal SET SelfCheckout = 1")
             Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
             vpTela.CarregaConfiguracoes()
@@ -155,8 +139,8 @@ Public Class EnvioESelfCheckoutTestes
 
             vpDinheiro.PerformClick()
 
-            Assert.Equal("2 123.456.789-09 2", Local("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle"))
-            Assert.Equal(CDbl(Local("SELECT SUM(TotalItem) FROM MovimentoItem")), CDbl(Local("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")))
+            Assert.Equal("2 123.456.789-09 2", Caixa.Ler("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle")(0))
+            Assert.Equal(CDbl(Caixa.Ler("SELECT SUM(TotalItem) FROM MovimentoItem")(0)), CDbl(Caixa.Ler("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")(0)))
         End Using
     End Sub
 

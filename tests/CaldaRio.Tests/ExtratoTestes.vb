@@ -11,9 +11,7 @@ Imports CaldaRio.SQLiteFunctions
 Public Class ExtratoTestes
 
     Private Function Retaguarda(bySql As String) As CentralCompumate.Net.Recordset
-        Dim vpRs As New CentralCompumate.Net.Recordset
-        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", "CRP0001"))
-        Return vpRs
+        Return CaldaRio.Tests.Retaguarda.Ler(bySql, "CRP0001")
     End Function
 
     ' The statement as E opens it (the default instance the settlement reads), for customer 2.

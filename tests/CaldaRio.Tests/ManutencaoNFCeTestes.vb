@@ -33,14 +33,9 @@ Public Class ManutencaoNFCeTestes
         Return vpControle
     End Function
 
-    Private Function Ler(ByVal bySql As String) As RecordsetSQLite
-        Dim vpRs As New RecordsetSQLite
-        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
-        Return vpRs
-    End Function
 
     Private Function Nota(ByVal byControle As String) As RecordsetSQLite
-        Return Ler("SELECT * FROM MovimentoNFE WHERE Controle = '" & byControle & "'")
+        Return Caixa.Ler("SELECT * FROM MovimentoNFE WHERE Controle = '" & byControle & "'")
     End Function
 
     ''' <summary>The maintenance screen, open, with the grid's row of the note as current.</summary>
@@ -99,7 +94,7 @@ Public Class ManutencaoNFCeTestes
                 vpTela.grd.CurrentCell = vpTela.grd.Rows(0).Cells("Nota")
                 vpTela.mnRessincronizar.PerformClick()
             End Using
-            Dim vpNota = Ler("SELECT substr(MovimentoNFE.DataNFE, 1, 10) AS DataNFE, Movimento.ECFStatus FROM MovimentoNFE INNER JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle")
+            Dim vpNota = Caixa.Ler("SELECT substr(MovimentoNFE.DataNFE, 1, 10) AS DataNFE, Movimento.ECFStatus FROM MovimentoNFE INNER JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle")
             Assert.Equal(Format(Today, "yyyy/MM/dd"), vpNota("DataNFE").ToString)
             Assert.Equal(3, CInt(vpNota("ECFStatus")))
         End Using
@@ -117,7 +112,7 @@ Public Class ManutencaoNFCeTestes
                 vpTela.mnGerarDanfe.PerformClick()
                 vpTela.ComprovantePresenteToolStripMenuItem.PerformClick()
             End Using
-            Assert.Equal(1, CInt(Ler("SELECT COUNT(*) AS N FROM Impressao WHERE ConteudoTipo = 'CUPOM' AND ControleNota = '" & vpControle & "'")("N")))
+            Assert.Equal(1, CInt(Caixa.Ler("SELECT COUNT(*) AS N FROM Impressao WHERE ConteudoTipo = 'CUPOM' AND ControleNota = '" & vpControle & "'")("N")))
             Assert.Equal(vpImpressos + 1, Directory.GetFiles(vpSpool).Length)
         End Using
     End Sub
@@ -150,10 +145,10 @@ Public Class ManutencaoNFCeTestes
                 vpTela.cmdInutilizar.PerformClick()
                 Assert.StartsWith("102", vpTela.txtRetorno.Text)
             End Using
-            Dim vpVoid = Ler("SELECT COUNT(*) AS N, MIN(ProtocoloInutilizar) AS P FROM MovimentoNFE WHERE Status = 7 AND StatusCancelar = 7 AND NotaNFE > " & vpNumero)
+            Dim vpVoid = Caixa.Ler("SELECT COUNT(*) AS N, MIN(ProtocoloInutilizar) AS P FROM MovimentoNFE WHERE Status = 7 AND StatusCancelar = 7 AND NotaNFE > " & vpNumero)
             Assert.Equal(2, CInt(vpVoid("N")))
             Assert.True(CDbl(vpVoid("P")) > 0)
-            Assert.Equal(0, CInt(Ler("SELECT COUNT(*) AS N FROM NFE WHERE XMLDistribuicaoInutilizacao LIKE '%<cStat>102</cStat>%'")("N")) Mod 2)
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT COUNT(*) AS N FROM NFE WHERE XMLDistribuicaoInutilizacao LIKE '%<cStat>102</cStat>%'")("N")) Mod 2)
         End Using
     End Sub
 
@@ -167,7 +162,7 @@ Public Class ManutencaoNFCeTestes
                 vpTela.cmdConsultar.PerformClick()
                 Assert.StartsWith("SEFAZ não respondeu", vpTela.txtStatus.Text)
             End Using
-            Dim vpStatus = Ler("SELECT Status, cStat FROM NFeStatusServico ORDER BY DataAlt")
+            Dim vpStatus = Caixa.Ler("SELECT Status, cStat FROM NFeStatusServico ORDER BY DataAlt")
             Assert.Equal({3, 107}, {CInt(vpStatus("Status")), CInt(vpStatus("cStat"))})
             vpStatus.MoveNext()
             Assert.Equal(2, CInt(vpStatus("Status")))
@@ -216,7 +211,7 @@ Public Class ManutencaoNFCeTestes
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpTela = vpCaixa.Tela()
             Dim vpControle = Fechar(vpCaixa)
             dbCupomLite.Execute("UPDATE Movimento SET Forcli = 2, DocumentoECF = '12345678909' WHERE Controle = '" & vpControle & "'")
-            Dim vpOriginal = Ler("SELECT Nota, Serie FROM Movimento WHERE Controle = '" & vpControle & "'")
+            Dim vpOriginal = Caixa.Ler("SELECT Nota, Serie FROM Movimento WHERE Controle = '" & vpControle & "'")
             Assert.False(CaldaRio.PDV.glEmVenda)
             Dim vpCopiar As New CaldaRio.frmCopiarMovimento
             vpCopiar.Show()
@@ -224,7 +219,7 @@ Public Class ManutencaoNFCeTestes
             vpCopiar.txtSerie.Text = vpOriginal("Serie").ToString
             vpCopiar.cmdSalvar.PerformClick()
 
-            Dim vpNova = Ler("SELECT Controle, Forcli, DocumentoECF, (SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = Movimento.Controle) AS Itens FROM Movimento WHERE Controle <> '" & vpControle & "'")
+            Dim vpNova = Caixa.Ler("SELECT Controle, Forcli, DocumentoECF, (SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = Movimento.Controle) AS Itens FROM Movimento WHERE Controle <> '" & vpControle & "'")
             Assert.Equal(CaldaRio.PDV.glTblMovimento("Controle").ToString, vpNova("Controle").ToString)
             Assert.Equal({2L, 1L}, {CLng(vpNova("Forcli")), CLng(vpNova("Itens"))})
             Assert.Equal("12345678909", vpNova("DocumentoECF").ToString)

@@ -37,11 +37,6 @@ Public Class PagamentoTestes
         byPagamento.MostraDados(False)
     End Sub
 
-    Friend Shared Function Ler(bySql As String) As RecordsetSQLite
-        Dim vpRs As New RecordsetSQLite
-        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
-        Return vpRs
-    End Function
 
     <Fact>
     Public Sub F4PagaEmDinheiroComTrocoENoCartaoEFechaAVenda()
@@ -59,14 +54,14 @@ Public Class PagamentoTestes
                 CaldaRio.Threads.PausarThreads()
             End Try
 
-            Dim vpPgto = Ler("SELECT CondicaoPgto, Valor, Troco FROM MovimentoCondicaoPgto ORDER BY CondicaoPgto")
+            Dim vpPgto = Caixa.Ler("SELECT CondicaoPgto, Valor, Troco FROM MovimentoCondicaoPgto ORDER BY CondicaoPgto")
             Assert.Equal(2, vpPgto.RecordCount)
             Assert.Equal({1, 20D, 6.61D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
             vpPgto.MoveNext()
             Assert.Equal({2, 20D, 0D}, {CInt(vpPgto("CondicaoPgto")), CDec(vpPgto("Valor")), CDec(vpPgto("Troco"))})
             ' GravarParcelas: the card's instalment, then the cash of a condition with TipoContas.
-            Assert.Equal(40D, CDec(Ler("SELECT SUM(Valor) AS Total FROM MovimentoParcelas")("Total")))
-            Assert.Equal(3, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.Equal(40D, CDec(Caixa.Ler("SELECT SUM(Valor) AS Total FROM MovimentoParcelas")("Total")))
+            Assert.Equal(3, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
             Assert.False(vpTela.pnPagamento.Visible)
             Assert.False(CaldaRio.PDV.glEmVenda)
         End Using
@@ -81,8 +76,8 @@ Public Class PagamentoTestes
             vpPagamento.ProcessaEvento(Keys.F4)
 
             Assert.Equal(-14.9D, vpPagamento.pbTrocoFalta)
-            Assert.Equal(0, Ler("SELECT COUNT(*) FROM MovimentoCondicaoPgto")(0))
-            Assert.Equal(0, CInt(Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.Equal(0, Caixa.Ler("SELECT COUNT(*) FROM MovimentoCondicaoPgto")(0))
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
             Assert.True(vpTela.pnPagamento.Visible)
 
             vpPagamento.ProcessaEvento(Keys.Escape)
@@ -102,7 +97,7 @@ Public Class PagamentoTestes
 
             Assert.Equal(30D, vpPagamento.pbTotalAPagar)
             Assert.Equal(30D, CType(vpPagamento.pnPagamento.Controls(0), CaldaRio.layPagamentoItens).GetValor())
-            Assert.Equal(3.39D, CDec(Ler("SELECT SUM(ValorDescontoRateio) AS Total FROM MovimentoItem")("Total")))
+            Assert.Equal(3.39D, CDec(Caixa.Ler("SELECT SUM(ValorDescontoRateio) AS Total FROM MovimentoItem")("Total")))
         End Using
     End Sub
 
@@ -116,8 +111,8 @@ Public Class PagamentoTestes
             Dim vpPagamento = Pagamento(vpTela)
             vpPagamento.ProcessaEvento(Keys.F2)
 
-            Assert.Equal("ABC1D23", Ler("SELECT PostoPlaca FROM Movimento")("PostoPlaca"))
-            Assert.Equal("ENTREGAR A TARDE", Ler("SELECT Texto FROM MovimentoTexto WHERE OrigemDoTexto = 'Obs Manual'")("Texto"))
+            Assert.Equal("ABC1D23", Caixa.Ler("SELECT PostoPlaca FROM Movimento")("PostoPlaca"))
+            Assert.Equal("ENTREGAR A TARDE", Caixa.Ler("SELECT Texto FROM MovimentoTexto WHERE OrigemDoTexto = 'Obs Manual'")("Texto"))
         End Using
     End Sub
 
@@ -134,14 +129,14 @@ Public Class PagamentoTestes
             CaldaRio.PDV.RatearDesconto(vpControle)
             CaldaRio.PDV.RatearAcrescimo(vpControle)
 
-            Dim vpItens = Ler("SELECT ValorDescontoRateio, ValorAcrescimoRateio FROM MovimentoItem ORDER BY Item")
+            Dim vpItens = Caixa.Ler("SELECT ValorDescontoRateio, ValorAcrescimoRateio FROM MovimentoItem ORDER BY Item")
             Assert.Equal({5.94D, 0.6D}, {CDec(vpItens(0)), CDec(vpItens(1))})
             vpItens.MoveNext()
             Assert.Equal({2.03D, 0.2D}, {CDec(vpItens(0)), CDec(vpItens(1))})
 
             dbCupomLite.Execute("UPDATE MovimentoItem SET NaoPermitirDesconto = 1 WHERE Item = 1")
             CaldaRio.PDV.RatearDesconto(vpControle)
-            Assert.Equal({0D, 5D, 5D}, Ler("SELECT ValorDescontoRateio FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
+            Assert.Equal({0D, 5D, 5D}, Caixa.Ler("SELECT ValorDescontoRateio FROM MovimentoItem ORDER BY Item").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDec(vpLinha(0))).ToArray())
         End Using
     End Sub
 

@@ -16,6 +16,13 @@ Public Class Retaguarda
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)
     End Sub
 
+    ''' <summary>A query on a base of the back office, as the program reads it.</summary>
+    Public Shared Function Ler(ByVal bySql As String, ByVal byBase As String) As CentralCompumate.Net.Recordset
+        Dim vpRs As New CentralCompumate.Net.Recordset
+        Assert.True(CaldaRio.MyExtensions.OpenService(vpRs, bySql, "T", byBase, False, False))
+        Return vpRs
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fServidor.Dispose()
     End Sub

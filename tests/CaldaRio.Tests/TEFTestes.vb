@@ -39,7 +39,7 @@ Public Class TEFTestes
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 2)
             Finalizar(vpTela, 0, 24.9D)
 
-            Dim vpTEF = PagamentoTestes.Ler("SELECT TEFTransacao.* FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem WHERE MovimentoCondicaoPgto.CondicaoPgto = 2")
+            Dim vpTEF = Caixa.Ler("SELECT TEFTransacao.* FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem WHERE MovimentoCondicaoPgto.CondicaoPgto = 2")
             Assert.Equal(1, vpTEF.RecordCount)
             Assert.Equal(24.9D, CDec(vpTEF("Valor")))
             Assert.True(CDbl(vpTEF("NSU")) > 0)
@@ -56,8 +56,8 @@ Public Class TEFTestes
             Finalizar(vpTela, 14.91D, 9.99D)
 
             Assert.Contains("TEF", vpMensagens.Titulos)
-            Assert.Equal(0, PagamentoTestes.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
-            Assert.Equal(0, CInt(PagamentoTestes.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.Equal(0, Caixa.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
             Assert.True(vpTela.pnPagamento.Visible)
         End Using
     End Sub
@@ -69,7 +69,7 @@ Public Class TEFTestes
             dbGeralLite.Execute("UPDATE CondicoesPgto SET PixCertificadoBase64 = 'Q0VSVA==', PixChavePix = 'loja@exemplo.com' WHERE Codigo = 3")
             Finalizar(vpTela, 0, 0, 24.9D)
 
-            Dim vpTEF = PagamentoTestes.Ler("SELECT NomeModalidade, Valor, PrimeiraVia FROM TEFTransacao")
+            Dim vpTEF = Caixa.Ler("SELECT NomeModalidade, Valor, PrimeiraVia FROM TEFTransacao")
             Assert.Equal("PIX", vpTEF("NomeModalidade"))
             Assert.Equal(24.9D, CDec(vpTEF("Valor")))
             Assert.Contains("PIX - PIX", Via(vpTEF("PrimeiraVia")))
@@ -121,7 +121,7 @@ Public Class TEFDiscadoTestes
             End Try
 
             Assert.Matches("^CRT \d+ valor 2490$", vpGerenciador.Pedidos.First())
-            Assert.Equal(2, CInt(PagamentoTestes.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            Assert.Equal(2, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
         End Using
     End Sub
 
@@ -139,7 +139,7 @@ Public Class TEFDiscadoTestes
 
             Assert.True(CaldaRio.TefDiscado.TefVRCRT("venda", 2, 4321, 25.5D, 1, True, "linha-1"))
 
-            Dim vpTEF = PagamentoTestes.Ler("SELECT * FROM TEFTransacao WHERE ControleOrigem = 'linha-1'")
+            Dim vpTEF = Caixa.Ler("SELECT * FROM TEFTransacao WHERE ControleOrigem = 'linha-1'")
             Assert.Equal({998877D, 25.5D}, {CDec(vpTEF("NSU")), CDec(vpTEF("Valor"))})
             Assert.Equal({"Cartão de Crédito Parcelado pelo Estabelecimento", "MASTERCARD", "02", "A1B2C3", "03", "REDE"},
                          {vpTEF("NomeModalidade"), vpTEF("NomeInstituicao"), vpTEF("BandeiraNFCe"), vpTEF("NSUAutorizador"), vpTEF("NumeroParcelas"), vpTEF("CodigoAutorizadora")})
@@ -160,7 +160,7 @@ Public Class TEFDiscadoTestes
             Assert.Contains("NCN 777", vpGerenciador.Pedidos)
             Assert.False(File.Exists(Resposta))
             Assert.Equal(0, CaldaRio.TEF.glTEFDiscadoRealizado)
-            Assert.Equal(0, PagamentoTestes.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
+            Assert.Equal(0, Caixa.Ler("SELECT COUNT(*) FROM TEFTransacao")(0))
         End Using
     End Sub
 

@@ -7,11 +7,6 @@ Imports CaldaRio.SQLiteFunctions
 ''' </summary>
 Public Class VendaTestes
 
-    Private Function Ler(bySql As String) As RecordsetSQLite
-        Dim vpRs As New RecordsetSQLite
-        vpRs.Open(bySql, dbCupomLite, True, 0, 10, 0)
-        Return vpRs
-    End Function
 
     Private Sub Digitar(byTela As CaldaRio.frmFrenteDeCaixaNova, byCodigo As String)
         byTela.txtCodigo.Text = byCodigo
@@ -23,8 +18,8 @@ Public Class VendaTestes
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
             Digitar(vpTela, "7891000100103")
 
-            Assert.Equal(1, Ler("SELECT COUNT(*) FROM Movimento WHERE ECFStatus = 0")(0))
-            Dim vpItem = Ler("SELECT * FROM MovimentoItem")
+            Assert.Equal(1, Caixa.Ler("SELECT COUNT(*) FROM Movimento WHERE ECFStatus = 0")(0))
+            Dim vpItem = Caixa.Ler("SELECT * FROM MovimentoItem")
             Assert.Equal(1, vpItem.RecordCount)
             Assert.Equal(1D, CDec(vpItem("Produto")))
             Assert.Equal("7891000100103", vpItem("BarraItem"))
@@ -42,7 +37,7 @@ Public Class VendaTestes
             Assert.Equal("3 x", vpTela.lblQuantidade.Text)
             Digitar(vpTela, "7891000200209")
 
-            Dim vpItem = Ler("SELECT Quantidade, TotalItem FROM MovimentoItem")
+            Dim vpItem = Caixa.Ler("SELECT Quantidade, TotalItem FROM MovimentoItem")
             Assert.Equal(3D, CDec(vpItem("Quantidade")))
             Assert.Equal(25.47D, CDec(vpItem("TotalItem")))
             Assert.Equal("1 x", vpTela.lblQuantidade.Text)
@@ -56,7 +51,7 @@ Public Class VendaTestes
             Using vpTela = vpCaixa.Tela()
                 Digitar(vpTela, "2000400010478")
 
-                Dim vpItem = Ler("SELECT Produto, Quantidade, TotalItem FROM MovimentoItem")
+                Dim vpItem = Caixa.Ler("SELECT Produto, Quantidade, TotalItem FROM MovimentoItem")
                 Assert.Equal(4D, CDec(vpItem("Produto")))
                 Assert.Equal(1.5D, CDec(vpItem("Quantidade")))
                 Assert.Equal(10.47D, CDec(vpItem("TotalItem")))
@@ -70,10 +65,10 @@ Public Class VendaTestes
             Digitar(vpTela, "7891000500507")
             Digitar(vpTela, "12345678909")
 
-            Dim vpMovimento = Ler("SELECT DocumentoECF, DocumentoDesconto FROM Movimento")
+            Dim vpMovimento = Caixa.Ler("SELECT DocumentoECF, DocumentoDesconto FROM Movimento")
             Assert.Equal("123.456.789-09", vpMovimento("DocumentoDesconto"))
             Assert.Equal("123.456.789-09", vpMovimento("DocumentoECF"))
-            Assert.Equal(1, Ler("SELECT COUNT(*) FROM MovimentoItem")(0))
+            Assert.Equal(1, Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0))
         End Using
     End Sub
 
