@@ -12,7 +12,7 @@ Imports CaldaRio.DranolixServico
 
 Public Module Servidor
 
-    ''' <summary>Abre o serviço em http://127.0.0.1:porta/servico.svc sobre as bases da pasta (criadas da semente se faltarem).</summary>
+    ''' <summary>Abre o serviço em http://127.0.0.1:porta/servico.svc (e os REST de Rest.vb) sobre as bases da pasta (criadas da semente se faltarem).</summary>
     Public Function Iniciar(ByVal porta As Integer, ByVal pasta As String) As ServiceHost
         Dim vServico As New Servico(pasta)
         Dim vHost As New ServiceHost(vServico, New Uri("http://127.0.0.1:" & porta & "/servico.svc"))
@@ -28,6 +28,7 @@ Public Module Servidor
         AddHandler vHost.Closed, Sub() vServico.Fechar()
         AddHandler vHost.Faulted, Sub() vServico.Fechar()
         vHost.Open()
+        Rest.Iniciar(porta)
         Return vHost
     End Function
 
@@ -181,7 +182,7 @@ Public Class Servico
         Dim vTabela As New DataTable(If(String.IsNullOrEmpty(byTabela), "Tabela", byTabela))
         Dim vLinhas As New List(Of Object())
         Dim vTipos As String()
-        Dim vSql = If(Procedimentos.RetornaIDTerminal(bySql, Conexao(vBase), vBase), bySql)
+        Dim vSql = If(If(Procedimentos.RetornaIDTerminal(bySql, Conexao(vBase), vBase), Procedimentos.FidelizacaoCriarPontos(bySql, Conexao(vBase), vBase)), bySql)
         Using vComando As New SQLiteCommand(TSQL.Traduzir(vSql, vBase, Usuario), Conexao(vBase)), vLeitor = vComando.ExecuteReader()
             vTipos = Enumerable.Range(0, vLeitor.FieldCount).Select(Function(i) vLeitor.GetDataTypeName(i)).ToArray
             For i = 0 To vLeitor.FieldCount - 1

@@ -14,7 +14,9 @@ INSERT INTO ProdutoScanntech (Controle, Identificador, Titulo, Descricao, Tipo, 
 CREATE TABLE ScanntechFormaPgto (Controle UNIQUEIDENTIFIER PRIMARY KEY, Identificador FLOAT DEFAULT 0, Descricao VARCHAR(200) COLLATE NOCASE,
   CodigoTipoPago INT DEFAULT 0, CodigoTarjeta INT DEFAULT 0, CodigoMoeda INT DEFAULT 0, Bins VARCHAR(200) COLLATE NOCASE DEFAULT '');
 CREATE TABLE ScanntechFormaPgtoBins (Controle UNIQUEIDENTIFIER PRIMARY KEY, ItemControle UNIQUEIDENTIFIER NOT NULL, Bin FLOAT DEFAULT 0);
+-- Fidelização: sem regra (Pontos a cada Valor), fica desligada; FidelizacaoCriarPontos grava os pontos de cada venda.
 CREATE TABLE FidelizacaoConfig (Pontos MONEY DEFAULT 0, Valor MONEY DEFAULT 0, ImprimeComprovante TINYINT DEFAULT 0);
+CREATE TABLE FidelizacaoPontos (Forcli INT, GuidOrigem UNIQUEIDENTIFIER, Nota INT, Pontos MONEY, Data DATETIME);
 -- Sindicato: valores vigentes; SindEmDia devolve o PercentualDesconto do mais recente ao sócio em dia.
 CREATE TABLE SindValores (Codigo INT, Nome VARCHAR(60) COLLATE NOCASE, TipoContas INT, Data DATETIME, ValorParaSeAssociar TINYINT DEFAULT 0,
   PercentualDesconto MONEY DEFAULT 0);
