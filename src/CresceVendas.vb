@@ -44,6 +44,10 @@ Public Class CresceVendas
             lUrl = "https://demo.apicrescevendas.com"
         End If
 
+        ' CresceVendasURL, when set, names the service's address instead (a stand-in on this machine).
+        Dim lUrlLocal As String = MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "CresceVendasURL", SQLiteFunctions.dbGeralLite)
+        If lUrlLocal <> "" Then lUrl = lUrlLocal
+
         If lEmail <> "" And lToken <> "" And lUrl <> "" Then
             fConfig = New Configuracao With {.email = lEmail, .token = lToken, .url = lUrl}
         End If
@@ -582,7 +586,8 @@ Public Class CresceVendas
 
         ' coupon is the sale's Controle, the same value EnviaCancelamento sends, so both calls
         ' refer to the same sale.
-        lCompra.payment = New Pagamento() With {.coupon = PDV.glTblMovimento("Controle"), .total = Format(PDV.glTblMovimento("ValorNota"), "###,##0.00"), .method = lMethod, .installments = lInstallments, .splits = lSplits, .[date] = DateTime.Now.ToString("yyyy-MM-ddTHH:mm:ss")}
+        ' The total is the sale's computed total (TotalNotaCalc): a till's sale has no ValorNota.
+        lCompra.payment = New Pagamento() With {.coupon = PDV.glTblMovimento("Controle"), .total = Format(PDV.glTblMovimento("TotalNotaCalc"), "###,##0.00"), .method = lMethod, .installments = lInstallments, .splits = lSplits, .[date] = DateTime.Now.ToString("yyyy-MM-ddTHH:mm:ss")}
 
         ' qtdDesconto adds up the quantities written into RefProduto by EnviaCompraInicial. The
         ' extracted text keeps a trailing space, as in "1.5 ", which SQLite still reads as 1.5.

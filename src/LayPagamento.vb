@@ -288,6 +288,8 @@ Public Class LayPagamento
             If Not RetaguardaCriarPedido(vpControle) Then Return False
         End If
         If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Return False
+        ' The customer's loyalty points for the purchase, with the conditions it was paid with.
+        PontosFidelizacao(vpControle, "I", pnPagamento.Controls.Cast(Of layPagamentoItens).Where(Function(vpLinha) vpLinha.GetValor() > 0).Select(Function(vpLinha) New CondicaoPgto With {.Codigo = vpLinha.pbCondicaoPgto, .Valor = vpLinha.GetValor()}).ToList())
         ' The tab records brought into this sale (frmComanda, F4) are settled under its Controle.
         If glAdicionandoItensComanda Then frmComanda.BaixarComanda(vpControle) : frmFrenteDeCaixaNova.LimpaTabelaComandaTemp()
         Return True

@@ -7,6 +7,7 @@ Public Class Mercafacil
     Private ReadOnly fToken As String = ""
     Private ReadOnly fUsuario As String = ""
     Private ReadOnly fSenha As String = ""
+    Private ReadOnly fUrl As String = ""
     ''' <summary>
     ''' Lookup uses the runtime type of the object passed to Request, so each request class sent
     ''' needs its own entry here.
@@ -18,6 +19,7 @@ Public Class Mercafacil
         fToken = byToken
         fUsuario = byUsuario
         fSenha = bySenha
+        fUrl = MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVMercafacilURL", SQLiteFunctions.dbGeralLite)
     End Sub
     Sub EnviaProdutos()
         Dim lsFunction As String = ""
@@ -50,9 +52,9 @@ Public Class Mercafacil
         Dim loOperador As Mercafacil_Operador = New Mercafacil_Operador()
         Try
             lsFunction = "Select Operadores"
-            lsSQL = "SELECT Operadores.Codigo, Operadores.Nome
-                        FROM Operadores
-                        WHERE Operadores.Inativo = 0"
+            lsSQL = "SELECT Operador.Codigo, Operador.Nome
+                        FROM Operador
+                        WHERE Operador.Inativo = 0"
             lrTabela.Open(lsSQL, SQLiteFunctions.dbGeralLite, True, 0, 10, 0)
             lsFunction = "Montando JSON"
             Do While Not lrTabela.EOF
@@ -93,6 +95,8 @@ Public Class Mercafacil
             ' lsFunction is set before each step so the Catch log names the step that failed.
             lsFunction = "Buscando link"
             lsUrl = BuscaUrl(byRegistroEnvio.GetType())
+            ' TerminalPDVMercafacilURL, when set, names the service's address instead (a stand-in on this machine).
+            If fUrl <> "" Then lsUrl = fUrl & New Uri(lsUrl).AbsolutePath
 
             lsFunction = "Envio/Retorno"
 

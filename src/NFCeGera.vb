@@ -117,6 +117,9 @@ Public Class NFCeGera
                    CDbl(Campo(vpInfEvento, "nProt").InnerText), DataSQL(Campo(vpInfEvento, "dhRegEvento").InnerText))
         End If
         Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+        ' The sale's loyalty points and its purchase at the club (CresceVendas) are undone with it.
+        PDV.PontosFidelizacao(byControle, "E")
+        If PDV.glCresceVendasHabilitado Then Call New CresceVendas().Processa(CresceVendas.Tipo.Cancelamento, byControle)
     End Sub
 
     ''' <summary>

@@ -323,6 +323,10 @@ Partial Module PDV
         ' The sale's payment lines are removed before discounts are rewritten, so reopening
         ' payment starts clean.
         dbCupomLite.Execute("DELETE FROM MovimentoCondicaoPgto WHERE ItemControle = '" & Replace(glTblMovimento("Controle").ToString, "'", "''") & "'")
+        ' The club's discounts (CresceVendas) are asked anew on each opening, over the items' own
+        ' prices, before the other discounts that depend on them.
+        RemoveDescontosCresceVendas()
+        If glCresceVendasHabilitado And glCommander.ValNull(glTblMovimento("DocumentoDesconto"), "") <> "" Then Call New CresceVendas().Processa(CresceVendas.Tipo.CompraInicial)
         GravaDescontos()
     End Sub
 

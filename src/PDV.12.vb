@@ -156,9 +156,9 @@ Partial Module PDV
                 mSql += " SET @mInsert = @mInsert + 'INSERT INTO #TempFidelizacao(Forcli, Produto, Quantidade, Totalitem, Nota, Promocao, Operacao, GuidOrigem) "
                 mSql += " VALUES (" & glMovimentoForcli & ","
                 mSql += Trec.Fields("Produto") & ","
-                mSql += Trec.Fields("Quantidade") & ","
-                ' Locale-formatted decimals use a comma, but SQL literals need a dot. For example,
-                ' 12,50 is sent as 12.50.
+                ' Locale-formatted decimals (quantity and total) use a comma, but SQL literals need a
+                ' dot. For example, 12,50 is sent as 12.50.
+                mSql += Replace(Trec.Fields("Quantidade"), ",", ".") & ","
                 mSql += Replace(Trec.Fields("TotalItem"), ",", ".") & ","
                 mSql += glTblMovimento.Fields("Nota") & ","
                 ' The doubled quotes become 'I' once @mInsert is built, so the executed INSERT
@@ -190,6 +190,7 @@ Partial Module PDV
         ' A points slip is printed only for inclusions that earned a positive number of points.
         If Not TrecRet.EOF And byTipo = "I" Then
             If glCommander.ValNull(TrecRet.Fields("PontosCompra"), 0) > 0 Then
+                Trec.MoveFirst()
                 ImprimirPontosFidelizacao(byControleMovimento, glMovimentoForcli, Trec.Fields("ForCliNome"), glCommander.ValNull(TrecRet.Fields("PontosCompra"), 0), glCommander.ValNull(TrecRet.Fields("SaldoPontos"), 0))
             End If
         End If

@@ -434,8 +434,14 @@ Module PDV
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The loyalty slip of a sale (customer, points of this purchase and balance), printed and kept
+    ''' with the sale's print jobs when the back office's rule asks for it.
+    ''' </summary>
     Public Sub ImprimirPontosFidelizacao(ByVal byControleMovimento As String, ByVal byForcli As Long, ByVal byNome As Object, ByVal byPontosCompra As Object, ByVal bySaldoPontos As Object)
-        Throw New NotImplementedException("Fidelização: imprimir pontos (ImprimirPontosFidelizacao)")
+        If Not glImprimirComprovantePontosFidelizacao Then Exit Sub
+        glFiscal.ecf_ImprimirTexto("CLIENTE: " & byForcli & " - " & byNome & vbCrLf & "PONTOS DESTA COMPRA: " & Format(byPontosCompra, "#,##0.##") & vbCrLf &
+                                   "SALDO DE PONTOS: " & Format(bySaldoPontos, "#,##0.##") & vbCrLf, byControleMovimento, 0, True, False, "", "FIDELIZACAO", False, "PONTOS FIDELIZAÇÃO", True)
     End Sub
 
     ''' <summary>

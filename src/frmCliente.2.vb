@@ -179,9 +179,10 @@ Partial Public Class frmCliente
                 End If
 
             Case Keys.F6
-                ' Cresce Vendas is consulted with the customer's document, as at the sale screen.
+                ' The customer's points and balance at Cresce Vendas, asked with the customer's document.
                 If glCresceVendasHabilitado And glCommander.SoNumeros(txtDocumento.Text, "") <> "" Then
-                    frmFrenteDeCaixaNova.ProcuraCliente(glCommander.SoNumeros(txtDocumento.Text, ""))
+                    glCresceVendasDocumento = txtDocumento.Text
+                    Call New CresceVendas().Processa(CresceVendas.Tipo.ConsultarUsuario)
                 End If
 
             Case Keys.Escape

@@ -453,6 +453,14 @@ Partial Public Class frmFrenteDeCaixaNova
         PDV.glImprimirComprovantePontosFidelizacao = False
         If PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVImprimeComprovantePontosFidelizacao", dbGeralLite), 0) = 1 Then PDV.glImprimirComprovantePontosFidelizacao = True
 
+        ' Mercafacil: with its token set, the terminal's operators are sent to it.
+        PDV.glMercafacilToken = PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVMercafacilToken", dbGeralLite), "")
+        PDV.glMercafacil = Nothing
+        If PDV.glMercafacilToken <> "" Then
+            PDV.glMercafacil = New Mercafacil(PDV.glMercafacilToken, PDV.glMercafacilUsuario, PDV.glMercafacilSenha)
+            PDV.glMercafacil.EnviaOperadores()
+        End If
+
         PDV.glValeCreditoDiasValidade = PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "ValeCreditoDiasValidade", dbGeralLite), 0)
 
         PDV.glValeCreditoModoVcto = PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "ValeCreditoModoVctoNovoVale", dbGeralLite), 0)

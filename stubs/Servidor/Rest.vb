@@ -2,8 +2,9 @@
 ' (http://127.0.0.1:porta/crescevendas e /mercafacil, para onde as configurações CresceVendasURL e
 ' TerminalPDVMercafacilURL apontam o programa). CresceVendas (clube de fidelidade, pelo CPF/CNPJ do cliente): a
 ' compra inicial dá 10% de desconto no preço de cada item, a final dá um ponto por real inteiro pago, o cancelamento
-' tira os pontos da compra e a consulta dá o saldo. Mercafacil: recebe os operadores do caixa. Pede as credenciais
-' nos cabeçalhos; os saldos ficam na memória enquanto o serviço roda.
+' tira os pontos da compra e a consulta dá o saldo. Mercafacil: guarda os operadores do caixa que recebe em
+' <pasta>/mercafacil/operadores.json. Pede as credenciais nos cabeçalhos; os saldos ficam na memória enquanto o
+' serviço roda.
 Imports System.Net
 Imports Newtonsoft.Json.Linq
 
@@ -12,8 +13,10 @@ Public Module Rest
     Private ReadOnly fSaldos As New Dictionary(Of String, Decimal)                            ' CPF/CNPJ -> pontos
     Private ReadOnly fCompras As New Dictionary(Of String, KeyValuePair(Of String, Decimal))  ' cupom -> (CPF/CNPJ, pontos)
     Private ReadOnly fCanceladas As New HashSet(Of String)
+    Private fPasta As String
 
-    Public Sub Iniciar(ByVal porta As Integer)
+    Public Sub Iniciar(ByVal porta As Integer, ByVal pasta As String)
+        fPasta = IO.Path.Combine(pasta, "mercafacil")
         Dim vOuvinte As New HttpListener
         vOuvinte.Prefixes.Add("http://*:" & porta & "/crescevendas/")
         vOuvinte.Prefixes.Add("http://*:" & porta & "/mercafacil/")
@@ -93,6 +96,8 @@ Public Module Rest
         If byCaminho <> "/api/v2/operators" Then Return Erro(404, "Recurso não encontrado", "404")
         Dim vOperadores = byPedido("operators").ToList()
         If vOperadores.Any(Function(o) String.IsNullOrEmpty(CStr(o("id"))) OrElse String.IsNullOrEmpty(CStr(o("name")))) Then Return Erro(422, "Operador sem id ou nome", "422")
+        IO.Directory.CreateDirectory(fPasta)
+        IO.File.WriteAllText(IO.Path.Combine(fPasta, "operadores.json"), byPedido("operators").ToString())
         Return New JObject From {{"code", 200}, {"datetime", Now.ToString("yyyy-MM-ddTHH:mm:ss")}, {"msg", vOperadores.Count & " operadores recebidos"},
                                  {"requestId", Guid.NewGuid.ToString}, {"token", byToken}}
     End Function

@@ -28,7 +28,7 @@ Public Module Servidor
         AddHandler vHost.Closed, Sub() vServico.Fechar()
         AddHandler vHost.Faulted, Sub() vServico.Fechar()
         vHost.Open()
-        Rest.Iniciar(porta)
+        Rest.Iniciar(porta, Path.GetFullPath(pasta))
         Return vHost
     End Function
 

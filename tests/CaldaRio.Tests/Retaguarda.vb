@@ -8,10 +8,10 @@ Public Class Retaguarda
 
     Public Const ChaveTerminal As String = "00000000-0000-0000-0000-000000000001"
     Public ReadOnly Url As String
-    Private ReadOnly fServidor As New Substituto("Servidor.exe")
+    Public ReadOnly Servidor As New Substituto("Servidor.exe")
 
     Public Sub New()
-        Url = "http://127.0.0.1:" & fServidor.Porta
+        Url = "http://127.0.0.1:" & Servidor.Porta
         CaldaRio.Service.CarregarURL(Url & "/servico.svc")
         SaveSetting("CaldaRio", "Registro", "Chave", ChaveTerminal)
     End Sub
@@ -24,7 +24,7 @@ Public Class Retaguarda
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        fServidor.Dispose()
+        Servidor.Dispose()
     End Sub
 End Class
 

@@ -11,7 +11,7 @@ Public Class Substituto
 
     Public ReadOnly Porta As Integer
     Public ReadOnly Processo As Process
-    Private ReadOnly fPasta As String = Path.Combine(Path.GetTempPath(), "CaldaRio.Substituto." & Guid.NewGuid.ToString("N"))
+    Public ReadOnly Pasta As String = Path.Combine(Path.GetTempPath(), "CaldaRio.Substituto." & Guid.NewGuid.ToString("N"))
 
     Public Sub New(ByVal byPrograma As String)
         Dim vpPorta As New TcpListener(IPAddress.Loopback, 0)
@@ -19,7 +19,7 @@ Public Class Substituto
         Porta = CType(vpPorta.LocalEndpoint, IPEndPoint).Port
         vpPorta.Stop()
         Dim vpExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, byPrograma)
-        Processo = Process.Start(New ProcessStartInfo("mono", """" & vpExe & """ " & Porta & " """ & fPasta & """") With {
+        Processo = Process.Start(New ProcessStartInfo("mono", """" & vpExe & """ " & Porta & " """ & Pasta & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True, .RedirectStandardError = True})
         Processo.BeginErrorReadLine()
         Processo.StandardOutput.ReadLine()
@@ -32,7 +32,7 @@ Public Class Substituto
         If Not Processo.HasExited Then Processo.Kill()
         Processo.WaitForExit()
         Try
-            Directory.Delete(fPasta, True)
+            Directory.Delete(Pasta, True)
         Catch
         End Try
     End Sub
