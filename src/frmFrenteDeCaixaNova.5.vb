@@ -453,10 +453,12 @@ Partial Public Class frmFrenteDeCaixaNova
         PDV.glImprimirComprovantePontosFidelizacao = False
         If PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVImprimeComprovantePontosFidelizacao", dbGeralLite), 0) = 1 Then PDV.glImprimirComprovantePontosFidelizacao = True
 
-        ' Mercafacil: with its token set, the terminal's operators are sent to it.
+        ' Mercafacil: once its token is set, the terminal's operators are sent to it (once, not at
+        ' every sale, which reads these settings again).
         PDV.glMercafacilToken = PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVMercafacilToken", dbGeralLite), "")
-        PDV.glMercafacil = Nothing
-        If PDV.glMercafacilToken <> "" Then
+        If PDV.glMercafacilToken = "" Then
+            PDV.glMercafacil = Nothing
+        ElseIf PDV.glMercafacil Is Nothing Then
             PDV.glMercafacil = New Mercafacil(PDV.glMercafacilToken, PDV.glMercafacilUsuario, PDV.glMercafacilSenha)
             PDV.glMercafacil.EnviaOperadores()
         End If
