@@ -17,6 +17,7 @@ Public Module Rest
 
     Public Sub Iniciar(ByVal porta As Integer, ByVal pasta As String)
         fPasta = IO.Path.Combine(pasta, "mercafacil")
+        ' O prefixo * usa o soquete que o ServiceHost já abriu nesta porta (com 127.0.0.1 o Mono tentaria abrir outro).
         Dim vOuvinte As New HttpListener
         vOuvinte.Prefixes.Add("http://*:" & porta & "/crescevendas/")
         vOuvinte.Prefixes.Add("http://*:" & porta & "/mercafacil/")
