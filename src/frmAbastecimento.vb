@@ -78,7 +78,7 @@ Public Class frmAbastecimento
         End If
 
         If KeyCode = 27 Then  'Esc
-            Me.Dispose()
+            Me.Close()
         End If
 
         If KeyCode = Keys.Space Then  'Space
@@ -278,7 +278,7 @@ Public Class frmAbastecimento
 
         If pbControleAbast <> "" Then
             Call LerMovimento("")
-            Me.Dispose()
+            Me.Close()
         Else
             MsgBox("Nenhum abastecimento selecionado!", MsgBoxStyle.Critical, "Mensagem")
         End If
@@ -364,6 +364,8 @@ Public Class frmAbastecimento
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             .RowHeadersVisible = False
             .MultiSelect = False
+            ' Mono sizes no row to its font (AutoSizeRowsMode) and draws no text taller than the row.
+            .RowTemplate.Height = grd.DefaultCellStyle.Font.Height + 10
 
             'Controle
             .Columns.Add("Controle", "Controle")
@@ -572,7 +574,6 @@ Public Class frmAbastecimento
     End Sub
 
     Private Sub grd_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellValueChanged
-        grd.EndEdit()
         fTotalSelecionado = 0
         For lIndex As Integer = 0 To grd.RowCount - 1
             If grd.Rows(lIndex).Cells("Selecao").Value = True Then

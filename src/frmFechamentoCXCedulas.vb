@@ -114,6 +114,8 @@ Public Class frmFechamentoCXCedulas
         grdGrid.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         grdGrid.RowHeadersVisible = False
         grdGrid.MultiSelect = False
+        ' Mono sizes no row to its font (AutoSizeRowsMode) and draws no text taller than the row.
+        grdGrid.RowTemplate.Height = grdGrid.DefaultCellStyle.Font.Height + 10
 
         ' The hidden Auto column must stay first, because Excluir reads the row key from Cells(0).
         grdGrid.Columns.Add("Auto", "Auto")
