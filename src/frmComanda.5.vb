@@ -225,7 +225,7 @@ Partial Public Class frmComanda
                 While Not rsItemObservacao.EOF
                     ' Each observation row of the open tab item is re-pointed at the new history
                     ' id and inserted as a new row.
-                    rsItemObservacao.Fields("ControleComanda").Value = GravarComandaHistorico
+                    rsItemObservacao.Fields("ControleComanda") = GravarComandaHistorico
                     rsItemObservacao.EndAdd()
 
                     ' A fresh guid is used for each observation row, and that insert repeats until

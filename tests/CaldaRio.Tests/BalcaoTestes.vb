@@ -26,10 +26,111 @@ Public Class BalcaoTestes
     End Function
 
 
+    ' The rows of a back-office table (and filter).
+    Private Function Contar(byTabela As String) As Integer
+        Return CInt(Retaguarda("SELECT COUNT(*) AS N FROM " & byTabela)("N"))
+    End Function
+
+
     ' As frmESNumerario leaves a cash in (1) or out (2) of today.
     Private Sub Numerario(byIndice As Integer, byValor As Decimal)
         dbCupomLite.Execute("INSERT INTO Autenticacao (Controle, Filial, Data, Hora, Valor, Indice, Descricao, Terminal, Tipo, OperadorAlt) VALUES ('" & Guid.NewGuid.ToString &
                             "', 1, " & CaldaRio.PDV.glCommander.DataPesquisaHora(Today) & ", " & CaldaRio.PDV.glCommander.DataPesquisaHora(Now) & ", " & byValor.ToString(Globalization.CultureInfo.InvariantCulture) & ", " & byIndice & ", '', 1, '', 1)")
+    End Sub
+
+    ''' <summary>
+    ''' F4 in the comanda brings the tab's quantities into the sale; the payment that closes the
+    ''' sale settles them into the tab's history under the sale's Controle and frees the loaded tabs.
+    ''' </summary>
+    <Fact>
+    Public Sub F4DaComandaVendeOsItensEAVendaPagaBaixaAComanda()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos(), vpTela = Tela()
+            CaldaRio.PDV.glComandaHabilitada = True
+            vpDialogos.Responder(Of CaldaRio.frmComanda)(Sub(vpComanda)
+                                                           vpComanda.txtCodigo.Text = "11"
+                                                           Tecla(vpComanda, "txtCodigo_KeyDown", vpComanda.txtCodigo, Keys.Enter)
+                                                           vpComanda.ProcessaEvento(Keys.F4)
+                                                       End Sub)
+            vpTela.ProcessaEvento(Keys.F2)
+            Dim vpPagamento = PagamentoTestes.Pagamento(vpTela)
+            Assert.Equal(22.73D, vpPagamento.pbTotalAPagar)
+
+            Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+            PagamentoTestes.Finalizar(vpPagamento)
+
+            Assert.Equal(2, Contar("ComandaHistorico WHERE Comanda = 11 AND ControleMovimentoGuid = '" & vpControle & "'"))
+            Assert.Equal(0, Contar("Comanda WHERE Comanda = 11"))
+            Assert.Equal(0, Contar("ComandaTemp"))
+            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' T moves what is to pay to another tab (its notes go along, the source keeps the rest as
+    ''' paid) and F10 blocks the tab typed.
+    ''' </summary>
+    <Fact>
+    Public Sub TTransfereUmItemDeComandaEF10BloqueiaADestino()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
+            Dim vpComanda = CaldaRio.My.MyProject.Forms.frmComanda
+            glON = True
+            vpComanda.AtualizaTemp(11, True)
+            vpComanda.AtualizaGrid()
+            vpComanda.ProcessaEvento(Keys.Z)
+            vpComanda.grd.Rows(0).Cells("QuantidadeAPagar").Value = 1D
+            ' T's dialog: the operator and the destination tab, then Enter.
+            Using vpTransferencia As New CaldaRio.frmComandaTransferencia
+                vpTransferencia.Show()
+                vpTransferencia.txtOperadorOrigem.Text = "1"
+                vpTransferencia.txtComandaDestino.Text = "12"
+                Tecla(vpTransferencia, "txtComandaDestino_KeyDown", vpTransferencia.txtComandaDestino, Keys.Enter)
+            End Using
+            Assert.Equal(0, vpComanda.grd.RowCount)
+            vpComanda.txtCodigo.Text = "12"
+            vpComanda.ProcessaEvento(Keys.F10)
+
+            Dim vpOrigem = Retaguarda("SELECT Quantidade, QuantidadePaga FROM Comanda WHERE Comanda = 11 AND Produto = 3")
+            Assert.Equal({2D, 1D}, {CDec(vpOrigem("Quantidade")), CDec(vpOrigem("QuantidadePaga"))})
+            Dim vpDestino = Retaguarda("SELECT Controle, Quantidade FROM Comanda WHERE Comanda = 12")
+            Assert.Equal(1D, CDec(vpDestino("Quantidade")))
+            Assert.Equal("SEM GELO", Retaguarda("SELECT Observacao FROM ComandaItemObservacao WHERE ControleComanda = " & vpDestino("Controle"))("Observacao"))
+            Assert.Equal(1, Contar("ComandaTransferencia WHERE ComandaOrigem = 11 AND QuantidadeTransferida = 1"))
+            Assert.Equal(1, CInt(Retaguarda("SELECT Bloqueada FROM ComandaCadastro WHERE Codigo = 12")("Bloqueada")))
+            CaldaRio.My.MyProject.Forms.frmComanda = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' At a fuel station F4 on the marked pump rows sells each as an item of its amount (litres
+    ''' from amount over price) and ties each row to its own item of the sale.
+    ''' </summary>
+    <Fact>
+    Public Sub F4NoPostoVendeAsBombasMarcadasCadaUmaComSeuItem()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            ' A fuel station, as the carga would bring it, whose till sells fractions of a litre.
+            GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "TerminalPDVPermiteVendaFracionada", 1, dbGeralLite)
+            Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
+                dbGeralLite.Execute("UPDATE Filial SET TipoEmpresaConfiguracao = 13")
+                Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+                vpBombas.Show()
+                For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                    vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) <= 2
+                Next
+                vpBombas.ProcessaEvento(Keys.F4, Nothing)
+
+                Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
+                Dim vpItens = Caixa.Ler("SELECT Controle, TotalItem FROM MovimentoItem ORDER BY Produto")
+                Assert.Equal(2, vpItens.RecordCount)
+                Dim vpBaixa = Retaguarda("SELECT ControleMovimentoGuid, ControleMovimentoItemGuid FROM MovimentoCombustivel ORDER BY Controle")
+                For Each vpTotal In {100D, 45.9D}
+                    Assert.Equal(vpTotal, Math.Round(CDec(vpItens("TotalItem")), 2))
+                    Assert.Equal({vpControle, vpItens("Controle").ToString}, {vpBaixa("ControleMovimentoGuid").ToString, vpBaixa("ControleMovimentoItemGuid").ToString})
+                    vpItens.MoveNext()
+                    vpBaixa.MoveNext()
+                Next
+                Assert.True(IsDBNull(vpBaixa("ControleMovimentoGuid")))
+            End Using
+        End Using
     End Sub
 
     ''' <summary>
