@@ -230,6 +230,7 @@ Public Class LayPagamento
 
         frmFrenteDeCaixaNova.LimpaCampos()
         frmFrenteDeCaixaNova.IniciarVenda()
+        frmFrenteDeCaixaNova.txtCodigo.Focus()
     End Sub
 
     ''' <summary>
