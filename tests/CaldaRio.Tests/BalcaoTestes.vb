@@ -56,7 +56,7 @@ Public Class BalcaoTestes
             Assert.Equal(22.73D, vpPagamento.pbTotalAPagar)
 
             Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
-            PagamentoTestes.Finalizar(vpPagamento)
+            vpPagamento.ProcessaEvento(Keys.F4)
 
             Assert.Equal(2, Contar("ComandaHistorico WHERE Comanda = 11 AND ControleMovimentoGuid = '" & vpControle & "'"))
             Assert.Equal(0, Contar("Comanda WHERE Comanda = 11"))

@@ -30,17 +30,6 @@ Public Class PagamentoTestes
         Return byTela.pnPagamento.Controls(0)
     End Function
 
-    ' F4 on the payment screen. The next sale pauses the background workers the login starts;
-    ' they stay paused after.
-    Friend Shared Sub Finalizar(byPagamento As CaldaRio.LayPagamento)
-        CaldaRio.Threads.IniciarThreads()
-        Try
-            byPagamento.ProcessaEvento(Keys.F4)
-        Finally
-            CaldaRio.Threads.PausarThreads()
-        End Try
-    End Sub
-
     Friend Shared Sub Pagar(byPagamento As CaldaRio.LayPagamento, ParamArray byValores() As Decimal)
         For i = 0 To byValores.Length - 1
             CType(byPagamento.pnPagamento.Controls(i), CaldaRio.layPagamentoItens).SetValor(byValores(i), True, "")
@@ -57,7 +46,13 @@ Public Class PagamentoTestes
             Pagar(vpPagamento, 20, 20)
             Assert.Equal(6.61D, vpPagamento.pbTrocoFalta)
 
-            Finalizar(vpPagamento)
+            ' The next sale pauses the background workers the login starts; they stay paused after.
+            CaldaRio.Threads.IniciarThreads()
+            Try
+                vpPagamento.ProcessaEvento(Keys.F4)
+            Finally
+                CaldaRio.Threads.PausarThreads()
+            End Try
 
             Dim vpPgto = Caixa.Ler("SELECT CondicaoPgto, Valor, Troco FROM MovimentoCondicaoPgto ORDER BY CondicaoPgto")
             Assert.Equal(2, vpPgto.RecordCount)
