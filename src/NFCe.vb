@@ -758,8 +758,10 @@ Public Class NFCe
             PDV.glCommander.GravarLog("Fim Impressão: " & Now(), True, "", "")
         End If
 
-        ' TEF conclusion runs after every close that gets this far, for both models.
-        If PDV.glTblPDVTerminal.Item("TEFDedicado") >= 2 Then
+        ' TEF conclusion runs after every close that gets this far, for both models, but a CFOP
+        ' 5949 coupon's (PDV.GerarCupomTEFTransacao) transaction was confirmed before it.
+        If byCFOP5949 Then
+        ElseIf PDV.glTblPDVTerminal.Item("TEFDedicado") >= 2 Then
             TEFNovo.TEFNovoConcluirOperacao()
         Else
             If TEF.glTEFs.Count > 0 Or TEF.glTEFDiscadoRealizado = 1 Or TEF.glTEFDiscadoRealizado = 2 Or TEF.glTEFDiscadoRealizado = 4 Then

@@ -280,7 +280,7 @@ Public Class NFCeGera
             Dim vpLiquido = vpProd - vpDesc + vpOutro
             Dim vpBarra = If(Len(vpItem("BarraItem").ToString) >= 8, vpItem("BarraItem").ToString, "SEM GTIN")
             wXml.Append("<det nItem=""" & vpItem("Item") & """><prod>" & Tag("cProd", vpItem("Produto")) & Tag("cEAN", vpBarra) & Tag("xProd", vpItem("Descricao")) &
-                     Tag("NCM", vpItem("NCM")) & Tag("CFOP", If(vpItem("NaturezaItem").ToString = "", "5102", vpItem("NaturezaItem"))) & Tag("uCom", vpItem("UN")) &
+                     Tag("NCM", vpItem("NCM")) & Tag("CFOP", If(vpItem("NaturezaItem").ToString = "", "5102", Left(vpItem("NaturezaItem"), 4))) & Tag("uCom", vpItem("UN")) &
                      Tag("qCom", Numero(vpQuantidade, "0.0000")) & Tag("vUnCom", Numero(vpProd / vpQuantidade, "0.00########")) & Tag("vProd", Numero(vpProd)) &
                      Tag("cEANTrib", vpBarra) & Tag("uTrib", vpItem("UN")) & Tag("qTrib", Numero(vpQuantidade, "0.0000")) & Tag("vUnTrib", Numero(vpProd / vpQuantidade, "0.00########")))
             If vpDesc > 0 Then wXml.Append(Tag("vDesc", Numero(vpDesc)))

@@ -339,17 +339,52 @@ Module PDV
 
     ''' <summary>
     ''' The CFOP 5949 coupon of a TEF transaction taken apart from a sale (ControleOrigem 999999999
-    ''' for a title, 999999998 otherwise). A transaction of a sale's payment line has its sale's
-    ''' NFC-e already, so TEFConfirmar and TEFNovo's printing, which call this for every
-    ''' transaction, get nothing for it. Making the coupon itself is not written yet.
+    ''' for a title, 999999998 otherwise): a 5949X sale of the terminal's 5949 product
+    ''' (TerminalPDVValePresenteCodigo) for the transaction's amount, paid by it on the first PIX
+    ''' or card condition, closed as NFC-e. The transaction's ControleOrigem becomes that payment
+    ''' line, as frmUtilizaDadosTransacaoAnterior links one; the title's customer that PDV.AbreTEF
+    ''' kept (R$ 10.000 or more) goes on the note. A transaction of a sale's payment line has its
+    ''' sale's NFC-e already, so TEFConfirmar and TEFNovo's printing, which call this for every
+    ''' transaction, get nothing for it; while a sale is open the coupon waits for
+    ''' frmNFCeManutencao's Gerar Cupom TEF.
     ''' </summary>
     Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
-        Using vpCmd As New SQLiteCommand("SELECT ControleOrigem FROM TEFTransacao WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+        Dim vpTEF As New DataTable
+        Using vpCmd As New SQLiteCommand("SELECT Valor, NomeModalidade FROM TEFTransacao WHERE Controle = @Controle AND ControleOrigem IN ('999999999', '999999998')", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
             vpCmd.Parameters.AddWithValue("@Controle", byControle)
-            Dim vpOrigem As String = glCommander.ValNull(vpCmd.ExecuteScalar(), "")
-            If vpOrigem <> "999999999" And vpOrigem <> "999999998" Then Exit Sub
+            Using vpLeitor = vpCmd.ExecuteReader()
+                vpTEF.Load(vpLeitor)
+            End Using
         End Using
-        Throw New NotImplementedException("TEF: gerar cupom da transação (GerarCupomTEFTransacao)")
+        If vpTEF.Rows.Count = 0 Or glEmVenda Then Exit Sub
+
+        If Not GravarMovimento(True) Then Exit Sub
+        glItemContador = 1
+        frmFrenteDeCaixaNova.pbPrecoAlterado = vpTEF.Rows(0)("Valor")
+        Dim vpItem As String = If(frmFrenteDeCaixaNova.ProcuraProduto(CStr(glProdutoValePresente)), frmFrenteDeCaixaNova.GravarMovimentoItem(), "")
+        frmFrenteDeCaixaNova.LimpaCamposItem()
+        If vpItem = "" Then
+            CancelarMovimentoNFCe(glTblPDVTerminal("Filial"))
+            Exit Sub
+        End If
+
+        Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, ObsLivre, DataAlt, OperadorAlt)" &
+                                         " SELECT @Linha, @Movimento, Codigo, @Valor, 0, 0, 0, '', @DataAlt, @OperadorAlt FROM PDV.CondicoesPgto WHERE IndiceFormaPgto = @IndiceFormaPgto ORDER BY PDVOrdem, Codigo LIMIT 1;" &
+                                         " UPDATE TEFTransacao SET ControleOrigem = @Linha, DataAlt = @DataAlt, OperadorAlt = @OperadorAlt WHERE Controle = @Controle;" &
+                                         " UPDATE Movimento SET Forcli = @Forcli, DocumentoECF = (SELECT Documento FROM PDV.Forcli WHERE Codigo = @Forcli) WHERE Controle = @Movimento AND @Forcli <> 0", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Linha", Guid.NewGuid.ToString)
+            vpCmd.Parameters.AddWithValue("@Movimento", glTblMovimento("Controle").ToString)
+            vpCmd.Parameters.AddWithValue("@Valor", vpTEF.Rows(0)("Valor"))
+            vpCmd.Parameters.AddWithValue("@IndiceFormaPgto", If(vpTEF.Rows(0)("NomeModalidade").ToString = "PIX", 10, 8))
+            vpCmd.Parameters.AddWithValue("@DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+            vpCmd.Parameters.AddWithValue("@OperadorAlt", glCodigoOperador)
+            vpCmd.Parameters.AddWithValue("@Controle", byControle)
+            vpCmd.Parameters.AddWithValue("@Forcli", Val(glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "ExtratoClienteCupom5949Filial" & gltblFilial("Codigo") & "Terminal" & glTblPDVTerminal("Codigo"), dbGeralLite), "")))
+            vpCmd.ExecuteNonQuery()
+        End Using
+
+        Dim vpNFCe As New NFCe
+        vpNFCe.FecharCupom(glTblMovimento("Controle").ToString, False, True, False, True)
     End Sub
 
     Public Sub RatearDesconto(ByVal byMovimentoControle As String)

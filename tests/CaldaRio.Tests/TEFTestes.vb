@@ -76,6 +76,29 @@ Public Class TEFTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A title paid by card on the TEF library (PDV.AbreTEF) gets its CFOP 5949 coupon: a 5949X sale
+    ''' of the terminal's 5949 product for the amount, paid by that transaction, authorised.
+    ''' </summary>
+    <Fact>
+    Public Sub CartaoDeTituloGeraOCupom5949DaTransacao()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            dbGeralLite.Execute("INSERT OR REPLACE INTO ConfigRelatorio (Chave, Dado) VALUES ('TerminalPDVValePresenteCodigo', '1')")
+            dbGeralLite.Execute("UPDATE PDVTerminal SET TEFDedicado = 2")
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = PagamentoTestes.Vender()
+                Assert.True(CaldaRio.PDV.AbreTEF(0, 30D, "CARTAO CREDITO"))
+            End Using
+
+            Dim vpCupom = Caixa.Ler("SELECT Movimento.Natureza, MovimentoItem.Produto, MovimentoItem.TotalItem, MovimentoCondicaoPgto.CondicaoPgto, MovimentoNFE.Status, NFE.Xml" &
+                                    " FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem" &
+                                    " INNER JOIN Movimento ON Movimento.Controle = MovimentoCondicaoPgto.ItemControle INNER JOIN MovimentoItem ON MovimentoItem.ItemControle = Movimento.Controle" &
+                                    " INNER JOIN MovimentoNFE ON MovimentoNFE.Controle = Movimento.Controle INNER JOIN NFE ON NFE.Controle = Movimento.Controle WHERE TEFTransacao.Valor = 30")
+            Assert.Equal({"5949X", "1", "30", "2", "3"}, {vpCupom("Natureza"), vpCupom("Produto").ToString, vpCupom("TotalItem").ToString, vpCupom("CondicaoPgto").ToString, vpCupom("Status").ToString})
+            Assert.Contains("<CFOP>5949</CFOP>", vpCupom("Xml").ToString)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
