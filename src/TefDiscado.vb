@@ -340,7 +340,7 @@ Module TefDiscado
                             End If
 
                             'Imprime Comprovante
-                            Do While TEFDiscadoImprimir(byCaption) = False
+                            Do While TEFDiscadoImprimir() = False
                                 PDV.BlockInput(False)
                                 If MsgBox("Impressora não responde, tentar novamente?", vbQuestion + vbYesNo) = vbNo Then
                                     lCancelouTransacao = True
@@ -1660,7 +1660,7 @@ Retorna_0:
                                 End If
                             Loop
                         Else
-                            Do While TEFDiscadoImprimir(byCaption) = False
+                            Do While TEFDiscadoImprimir() = False
                                 PDV.BlockInput(False)
                                 If MsgBox("Impressora não responde, tentar novamente?", vbQuestion + vbYesNo) = vbNo Then
                                     lCancelarTransacao = True
@@ -2330,7 +2330,7 @@ Retorna_0:
                         System.Threading.Thread.Sleep(1000)
 
                         'Imprime Comprovante
-                        Do While TEFDiscadoImprimir(byCaption) = False
+                        Do While TEFDiscadoImprimir() = False
                             PDV.BlockInput(False)
                             If MsgBox("Impressora não responde, tentar novamente?", vbQuestion + vbYesNo) = vbNo Then
                                 lCancelarTransacao = True

@@ -244,18 +244,23 @@ Public Class ManutencaoNFCeTestes
 
 End Class
 
-''' <summary>Answers Yes to the message box the program asks (MsgBox with Yes/No).</summary>
+''' <summary>
+''' Answers Yes to the message box the program asks (MsgBox with Yes/No); with bySomente, only to
+''' dialogs of that type.
+''' </summary>
 Public Class ResponderSim
     Implements IDisposable
 
     Private WithEvents fTimer As New Timer With {.Interval = 200}
+    Private ReadOnly fSomente As Type
 
-    Public Sub New()
+    Public Sub New(Optional bySomente As Type = Nothing)
+        fSomente = If(bySomente, GetType(Form))
         fTimer.Start()
     End Sub
 
     Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
-        For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not TypeOf f Is CaldaRio.frmLogin).ToList()
+        For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not TypeOf f Is CaldaRio.frmLogin AndAlso fSomente.IsInstanceOfType(f)).ToList()
             vpForm.DialogResult = DialogResult.Yes
         Next
     End Sub

@@ -77,6 +77,28 @@ Public Class TEFTestes
     End Sub
 
     ''' <summary>
+    ''' A terminal without TEF in a shop with a handheld POS (PDVTerminal TEFDedicado 4): the card
+    ''' line goes to GERAL..TEFCaldaRioPOS once Sim is answered, the stand-in service approves it and
+    ''' its TEFTransacao becomes the line's.
+    ''' </summary>
+    <Fact>
+    Public Sub CartaoNaSmartPOSAprovadoPeloServicoViraATransacaoDaLinha()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSim As New ResponderSim(GetType(CaldaRio.frmMensagem))
+            glON = True
+            dbGeralLite.Execute("INSERT INTO PDVTerminal (Codigo, Filial, Nome, ListaPreco, TEFDedicado) VALUES (2, 1, 'SMART POS', 1, 4)")
+            ' Without a window manager the handheld's dialog is never activated, which starts its worker.
+            Using vpTela = PagamentoTestes.Vender("7891000100103"), vpAtivar As New Timer With {.Interval = 300, .Enabled = True}
+                AddHandler vpAtivar.Tick, Sub() Application.OpenForms.OfType(Of CaldaRio.frmTEFSmartPOS).ToList().ForEach(Sub(f) f.GetType.GetMethod("frmTEFSmartPOS_Activated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty}))
+                Finalizar(vpTela, 0, 24.9D)
+            End Using
+
+            Dim vpTEF = Caixa.Ler("SELECT TEFTransacao.Valor, TEFTransacao.NomeInstituicao FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem WHERE MovimentoCondicaoPgto.CondicaoPgto = 2")
+            Assert.Equal({24.9D, "SMART POS"}, {CDec(vpTEF("Valor")), vpTEF("NomeInstituicao")})
+            Assert.Equal(1, CInt(Retaguarda.Ler("SELECT COUNT(*) FROM TEFCaldaRioPOS WHERE TEFTransacaoControle > 0", "GERAL")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A title paid by card on the TEF library (PDV.AbreTEF) gets its CFOP 5949 coupon: a 5949X sale
     ''' of the terminal's 5949 product for the amount, paid by that transaction, authorised.
     ''' </summary>
@@ -169,6 +191,24 @@ Public Class TEFDiscadoTestes
             Assert.Equal(New Date(2026, 12, 14, 15, 30, 45), CDate(vpTEF("DataHoraTransacao")))
             Assert.Contains("CNF 4321", vpGerenciador.Pedidos)
             Assert.False(File.Exists(Resposta))
+        End Using
+    End Sub
+
+    ''' <summary>F at the sale screen opens the file exchange's menu, whose 2 runs ADM with the manager and confirms it.</summary>
+    <Fact>
+    Public Sub FNaVendaAbreOMenuDaTrocaDeArquivosEO2FazOAdministrativo()
+        Using vpCaixa As New Caixa(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1), vpMenu As New Timer With {.Interval = 200, .Enabled = True}
+            AddHandler vpMenu.Tick, Sub()
+                                        Dim vpForm = Application.OpenForms.OfType(Of CaldaRio.frmTEFDiscado).FirstOrDefault()
+                                        If vpForm Is Nothing Then Return
+                                        vpMenu.Stop()
+                                        vpForm.ProcessaEvento("2")
+                                        vpForm.Close()
+                                    End Sub
+            vpTela.ProcessaEvento(Keys.F)
+
+            Assert.Matches("^ADM \d+$", vpGerenciador.Pedidos.First())
+            Assert.Equal("CNF " & vpGerenciador.Pedidos.First().Substring(4), vpGerenciador.Pedidos.Last())
         End Using
     End Sub
 
