@@ -90,6 +90,7 @@ Module TEF
 
         fControleTEF = 0
         fControleCondicao = (glTEFDiscadoRealizado = 0)
+        glTEFDiscadoRealizado = 0
     End Sub
 
     Public Sub TEFConfirmar()

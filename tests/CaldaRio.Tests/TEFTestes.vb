@@ -167,6 +167,8 @@ Public Class TEFDiscadoTestes
 
             Assert.Matches("^CRT \d+ valor 2490$", vpGerenciador.Pedidos.First())
             Assert.Equal(2, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            ' Concluded (CNF), the next card may use the manager again.
+            Assert.Equal(0, CaldaRio.TEF.glTEFDiscadoRealizado)
         End Using
     End Sub
 
