@@ -182,11 +182,10 @@ Public Class frmUtilizaDadosTransacaoAnterior
 
         'Controle
         Me.grdGrid.Columns.Add("Controle", "Controle")
-        ' Width 0 and hidden, but still bound and read by name in Confirma.
+        ' Hidden, but still bound and read by name in Confirma.
         With Me.grdGrid.Columns("Controle")
             .ReadOnly = True
             .DataPropertyName = "Controle"
-            .Width = 0
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

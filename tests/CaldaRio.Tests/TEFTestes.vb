@@ -34,6 +34,18 @@ Public Class TEFTestes
         Return Text.Encoding.GetEncoding("IBM860").GetString(Convert.FromBase64String(byBase64))
     End Function
 
+    ' Runs byAcao once on the dialog of type T when it opens; unlike Responder, the others stay open.
+    Friend Shared Function NaAbertura(Of T As Form)(byAcao As Action(Of T)) As Timer
+        Dim vpTimer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler vpTimer.Tick, Sub()
+                                     Dim vpForm = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                     If vpForm Is Nothing Then Return
+                                     vpTimer.Stop()
+                                     byAcao(vpForm)
+                                 End Sub
+        Return vpTimer
+    End Function
+
     <Fact>
     Public Sub BibliotecaTEFAprovaOCartaoEGravaATransacaoDaLinha()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 2)
@@ -199,18 +211,41 @@ Public Class TEFDiscadoTestes
     ''' <summary>F at the sale screen opens the file exchange's menu, whose 2 runs ADM with the manager and confirms it.</summary>
     <Fact>
     Public Sub FNaVendaAbreOMenuDaTrocaDeArquivosEO2FazOAdministrativo()
-        Using vpCaixa As New Caixa(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1), vpMenu As New Timer With {.Interval = 200, .Enabled = True}
-            AddHandler vpMenu.Tick, Sub()
-                                        Dim vpForm = Application.OpenForms.OfType(Of CaldaRio.frmTEFDiscado).FirstOrDefault()
-                                        If vpForm Is Nothing Then Return
-                                        vpMenu.Stop()
-                                        vpForm.ProcessaEvento("2")
-                                        vpForm.Close()
-                                    End Sub
+        Using vpCaixa As New Caixa(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1),
+              vpMenu = TEFTestes.NaAbertura(Of CaldaRio.frmTEFDiscado)(Sub(vpForm)
+                                                                          vpForm.ProcessaEvento("2")
+                                                                          vpForm.Close()
+                                                                      End Sub)
             vpTela.ProcessaEvento(Keys.F)
 
             Assert.Matches("^ADM \d+$", vpGerenciador.Pedidos.First())
             Assert.Equal("CNF " & vpGerenciador.Pedidos.First().Substring(4), vpGerenciador.Pedidos.Last())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A title paid by card through the file exchange keeps its transaction apart (999999999); N,
+    ''' Ir, Gerar Cupom TEF lists it and Enter makes its CFOP 5949 coupon.
+    ''' </summary>
+    <Fact>
+    Public Sub GerarCupomTEFDaManutencaoFazOCupomDoCartaoDeTitulo()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpGerenciador As New GerenciadorTEF()
+            dbGeralLite.Execute("INSERT OR REPLACE INTO ConfigRelatorio (Chave, Dado) VALUES ('TerminalPDVValePresenteCodigo', '1')")
+            dbGeralLite.Execute("UPDATE PDVTerminal SET TEFDiscado = 1")
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = PagamentoTestes.Vender(), vpManutencao As New CaldaRio.frmNFCeManutencao
+                Assert.True(CaldaRio.PDV.AbreTEF(0, 30D, "CARTAO CREDITO"))
+                Assert.Equal("999999999", Caixa.Ler("SELECT ControleOrigem FROM TEFTransacao")(0))
+
+                Using vpEscolher = TEFTestes.NaAbertura(Of CaldaRio.frmUtilizaDadosTransacaoAnterior)(Sub(vpForm) vpForm.Confirma())
+                    vpManutencao.Show()
+                    vpManutencao.GerarCupomTEFToolStripMenuItem.PerformClick()
+                End Using
+            End Using
+
+            Dim vpCupom = Caixa.Ler("SELECT Movimento.Natureza, MovimentoNFE.Status FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem" &
+                                    " INNER JOIN Movimento ON Movimento.Controle = MovimentoCondicaoPgto.ItemControle INNER JOIN MovimentoNFE ON MovimentoNFE.Controle = Movimento.Controle")
+            Assert.Equal({"5949X", "3"}, {vpCupom("Natureza"), vpCupom("Status").ToString})
         End Using
     End Sub
 
