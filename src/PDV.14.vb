@@ -342,11 +342,11 @@ Module PDV
     ''' for a title, 999999998 otherwise): a 5949X sale of the terminal's 5949 product
     ''' (TerminalPDVValePresenteCodigo) for the transaction's amount, paid by it on the first PIX
     ''' or card condition, closed as NFC-e. The transaction's ControleOrigem becomes that payment
-    ''' line, as frmUtilizaDadosTransacaoAnterior links one; the title's customer that PDV.AbreTEF
-    ''' kept (R$ 10.000 or more) goes on the note. A transaction of a sale's payment line has its
-    ''' sale's NFC-e already, so TEFConfirmar and TEFNovo's printing, which call this for every
-    ''' transaction, get nothing for it; while a sale is open the coupon waits for
-    ''' frmNFCeManutencao's Gerar Cupom TEF.
+    ''' line, as frmUtilizaDadosTransacaoAnterior links one, and goes to the back office again; the
+    ''' title's customer that PDV.AbreTEF kept (R$ 10.000 or more) goes on the note. A transaction
+    ''' of a sale's payment line has its sale's NFC-e already, so TEFConfirmar and TEFNovo's
+    ''' printing, which call this for every transaction, get nothing for it; while a sale is open
+    ''' the coupon waits for frmNFCeManutencao's Gerar Cupom TEF.
     ''' </summary>
     Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
         Dim vpTEF As New DataTable
@@ -370,7 +370,7 @@ Module PDV
 
         Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, ObsLivre, DataAlt, OperadorAlt)" &
                                          " SELECT @Linha, @Movimento, Codigo, @Valor, 0, 0, 0, '', @DataAlt, @OperadorAlt FROM PDV.CondicoesPgto WHERE IndiceFormaPgto = @IndiceFormaPgto ORDER BY PDVOrdem, Codigo LIMIT 1;" &
-                                         " UPDATE TEFTransacao SET ControleOrigem = @Linha, DataAlt = @DataAlt, OperadorAlt = @OperadorAlt WHERE Controle = @Controle;" &
+                                         " UPDATE TEFTransacao SET ControleOrigem = @Linha, StatusSincronizacao = 0, DataAlt = @DataAlt, OperadorAlt = @OperadorAlt WHERE Controle = @Controle;" &
                                          " UPDATE Movimento SET Forcli = @Forcli, DocumentoECF = (SELECT Documento FROM PDV.Forcli WHERE Codigo = @Forcli) WHERE Controle = @Movimento AND @Forcli <> 0", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
             vpCmd.Parameters.AddWithValue("@Linha", Guid.NewGuid.ToString)
             vpCmd.Parameters.AddWithValue("@Movimento", glTblMovimento("Controle").ToString)
