@@ -34,6 +34,18 @@ Public Class TEFTestes
         Return Text.Encoding.GetEncoding("IBM860").GetString(Convert.FromBase64String(byBase64))
     End Function
 
+    ' Runs byAcao once on the dialog of type T when it opens; unlike Responder, the others stay open.
+    Friend Shared Function NaAbertura(Of T As Form)(byAcao As Action(Of T)) As Timer
+        Dim vpTimer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler vpTimer.Tick, Sub()
+                                     Dim vpForm = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                     If vpForm Is Nothing Then Return
+                                     vpTimer.Stop()
+                                     byAcao(vpForm)
+                                 End Sub
+        Return vpTimer
+    End Function
+
     <Fact>
     Public Sub BibliotecaTEFAprovaOCartaoEGravaATransacaoDaLinha()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Venda("TEFDedicado", 2)
@@ -73,6 +85,51 @@ Public Class TEFTestes
             Assert.Equal("PIX", vpTEF("NomeModalidade"))
             Assert.Equal(24.9D, CDec(vpTEF("Valor")))
             Assert.Contains("PIX - PIX", Via(vpTEF("PrimeiraVia")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A terminal without TEF in a shop with a handheld POS (PDVTerminal TEFDedicado 4): the card
+    ''' line goes to GERAL..TEFCaldaRioPOS once Sim is answered, the stand-in service approves it and
+    ''' its TEFTransacao becomes the line's.
+    ''' </summary>
+    <Fact>
+    Public Sub CartaoNaSmartPOSAprovadoPeloServicoViraATransacaoDaLinha()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSim As New ResponderSim(GetType(CaldaRio.frmMensagem))
+            glON = True
+            dbGeralLite.Execute("INSERT INTO PDVTerminal (Codigo, Filial, Nome, ListaPreco, TEFDedicado) VALUES (2, 1, 'SMART POS', 1, 4)")
+            ' Without a window manager the handheld's dialog is never activated, which starts its worker.
+            Using vpTela = PagamentoTestes.Vender("7891000100103"), vpAtivar As New Timer With {.Interval = 300, .Enabled = True}
+                AddHandler vpAtivar.Tick, Sub() Application.OpenForms.OfType(Of CaldaRio.frmTEFSmartPOS).ToList().ForEach(Sub(f) f.GetType.GetMethod("frmTEFSmartPOS_Activated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty}))
+                Finalizar(vpTela, 0, 24.9D)
+            End Using
+
+            Dim vpTEF = Caixa.Ler("SELECT TEFTransacao.Valor, TEFTransacao.NomeInstituicao FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem WHERE MovimentoCondicaoPgto.CondicaoPgto = 2")
+            Assert.Equal({24.9D, "SMART POS"}, {CDec(vpTEF("Valor")), vpTEF("NomeInstituicao")})
+            Assert.Equal(1, CInt(Retaguarda.Ler("SELECT COUNT(*) FROM TEFCaldaRioPOS WHERE TEFTransacaoControle > 0", "GERAL")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A title paid by card on the TEF library (PDV.AbreTEF) gets its CFOP 5949 coupon: a 5949X sale
+    ''' of the terminal's 5949 product for the amount, paid by that transaction, authorised.
+    ''' </summary>
+    <Fact>
+    Public Sub CartaoDeTituloGeraOCupom5949DaTransacao()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens()
+            dbGeralLite.Execute("INSERT OR REPLACE INTO ConfigRelatorio (Chave, Dado) VALUES ('TerminalPDVValePresenteCodigo', '1')")
+            dbGeralLite.Execute("UPDATE PDVTerminal SET TEFDedicado = 2")
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = PagamentoTestes.Vender()
+                Assert.True(CaldaRio.PDV.AbreTEF(0, 30D, "CARTAO CREDITO"))
+            End Using
+
+            Dim vpCupom = Caixa.Ler("SELECT Movimento.Natureza, MovimentoItem.Produto, MovimentoItem.TotalItem, MovimentoCondicaoPgto.CondicaoPgto, MovimentoNFE.Status, NFE.Xml" &
+                                    " FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem" &
+                                    " INNER JOIN Movimento ON Movimento.Controle = MovimentoCondicaoPgto.ItemControle INNER JOIN MovimentoItem ON MovimentoItem.ItemControle = Movimento.Controle" &
+                                    " INNER JOIN MovimentoNFE ON MovimentoNFE.Controle = Movimento.Controle INNER JOIN NFE ON NFE.Controle = Movimento.Controle WHERE TEFTransacao.Valor = 30")
+            Assert.Equal({"5949X", "1", "30", "2", "3"}, {vpCupom("Natureza"), vpCupom("Produto").ToString, vpCupom("TotalItem").ToString, vpCupom("CondicaoPgto").ToString, vpCupom("Status").ToString})
+            Assert.Contains("<CFOP>5949</CFOP>", vpCupom("Xml").ToString)
         End Using
     End Sub
 
@@ -122,6 +179,8 @@ Public Class TEFDiscadoTestes
 
             Assert.Matches("^CRT \d+ valor 2490$", vpGerenciador.Pedidos.First())
             Assert.Equal(2, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+            ' Concluded (CNF), the next card may use the manager again.
+            Assert.Equal(0, CaldaRio.TEF.glTEFDiscadoRealizado)
         End Using
     End Sub
 
@@ -146,6 +205,47 @@ Public Class TEFDiscadoTestes
             Assert.Equal(New Date(2026, 12, 14, 15, 30, 45), CDate(vpTEF("DataHoraTransacao")))
             Assert.Contains("CNF 4321", vpGerenciador.Pedidos)
             Assert.False(File.Exists(Resposta))
+        End Using
+    End Sub
+
+    ''' <summary>F at the sale screen opens the file exchange's menu, whose 2 runs ADM with the manager and confirms it.</summary>
+    <Fact>
+    Public Sub FNaVendaAbreOMenuDaTrocaDeArquivosEO2FazOAdministrativo()
+        Using vpCaixa As New Caixa(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1),
+              vpMenu = TEFTestes.NaAbertura(Of CaldaRio.frmTEFDiscado)(Sub(vpForm)
+                                                                          vpForm.ProcessaEvento("2")
+                                                                          vpForm.Close()
+                                                                      End Sub)
+            vpTela.ProcessaEvento(Keys.F)
+
+            Assert.Matches("^ADM \d+$", vpGerenciador.Pedidos.First())
+            Assert.Equal("CNF " & vpGerenciador.Pedidos.First().Substring(4), vpGerenciador.Pedidos.Last())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A title paid by card through the file exchange keeps its transaction apart (999999999); N,
+    ''' Ir, Gerar Cupom TEF lists it and Enter makes its CFOP 5949 coupon.
+    ''' </summary>
+    <Fact>
+    Public Sub GerarCupomTEFDaManutencaoFazOCupomDoCartaoDeTitulo()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpGerenciador As New GerenciadorTEF()
+            dbGeralLite.Execute("INSERT OR REPLACE INTO ConfigRelatorio (Chave, Dado) VALUES ('TerminalPDVValePresenteCodigo', '1')")
+            dbGeralLite.Execute("UPDATE PDVTerminal SET TEFDiscado = 1")
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = PagamentoTestes.Vender(), vpManutencao As New CaldaRio.frmNFCeManutencao
+                Assert.True(CaldaRio.PDV.AbreTEF(0, 30D, "CARTAO CREDITO"))
+                Assert.Equal("999999999", Caixa.Ler("SELECT ControleOrigem FROM TEFTransacao")(0))
+
+                Using vpEscolher = TEFTestes.NaAbertura(Of CaldaRio.frmUtilizaDadosTransacaoAnterior)(Sub(vpForm) vpForm.Confirma())
+                    vpManutencao.Show()
+                    vpManutencao.GerarCupomTEFToolStripMenuItem.PerformClick()
+                End Using
+            End Using
+
+            Dim vpCupom = Caixa.Ler("SELECT Movimento.Natureza, MovimentoNFE.Status FROM TEFTransacao INNER JOIN MovimentoCondicaoPgto ON MovimentoCondicaoPgto.Controle = TEFTransacao.ControleOrigem" &
+                                    " INNER JOIN Movimento ON Movimento.Controle = MovimentoCondicaoPgto.ItemControle INNER JOIN MovimentoNFE ON MovimentoNFE.Controle = Movimento.Controle")
+            Assert.Equal({"5949X", "3"}, {vpCupom("Natureza"), vpCupom("Status").ToString})
         End Using
     End Sub
 
