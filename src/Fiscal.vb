@@ -41,6 +41,8 @@ Public Class Fiscal
     Public Sub ecf_ImprimirComprovantes(ByVal byControle As String, ByVal byVisualizar As Boolean, ByVal byImprimirTEF As Boolean)
         Dim vpNFCe As New NFCe
         If byImprimirTEF Then
+            ' The TEF library's slips (TEFDedicado 2 or more) are printed by TEFNovoConcluirOperacao.
+            If PDV.glTblPDVTerminal.Item("TEFDedicado") >= 2 Then Exit Sub
             For Each vpVia In NFCeGera.Ler(dbCupomLite, "SELECT TEFTransacao.SegundaVia, TEFTransacao.PrimeiraVia FROM MovimentoCondicaoPgto INNER JOIN TEFTransacao ON TEFTransacao.ControleOrigem = MovimentoCondicaoPgto.Controle" &
                                   " WHERE MovimentoCondicaoPgto.ItemControle = @p0 ORDER BY TEFTransacao.DataAlt", byControle).Rows.Cast(Of DataRow)().SelectMany(Function(r) {r("SegundaVia"), r("PrimeiraVia")})
                 vpNFCe.GravaImpressao(byControle, PDV.glCommander.ValNull(vpVia, ""), "TEF")

@@ -59,6 +59,8 @@ Public Class TEFTestes
             Assert.Contains("CREDITO - CARTAO CREDITO", Via(vpTEF("PrimeiraVia")))
             Assert.Contains("VALOR: R$ 24,90", Via(vpTEF("SegundaVia")))
             Assert.Single(CaldaRio.TEFNovo.glTEFNovo.Confirmadas.Where(Function(vpT) vpT.pbNSU = vpTEF("NSU").ToString))
+            ' Both copies are printed once, by the library's conclusion.
+            Assert.Equal(2, Caixa.Ler("SELECT * FROM Impressao WHERE ConteudoTipo = 'TEF'").RecordCount)
         End Using
     End Sub
 
