@@ -1,5 +1,7 @@
 ' Parte do substituto do serviço central da retaguarda: os procedimentos armazenados que o extrato do cliente,
-' a liquidação e os contatos chamam (RetornaIDTerminal, Exclusao), rodados aqui sobre as bases SQLite.
+' a liquidação e os contatos chamam (RetornaIDTerminal, Exclusao), e os lotes T-SQL da NF-e da retaguarda (F9 no
+' pagamento: o pedido com CriaPedido, CriaPedidoItens, CriaPedidoFim; a NF-e com ImprimirCupomVerificar,
+' ImprimirCupomGerar, BuscaCodigoStatusTipo, GravaHistoricoPedido), rodados aqui sobre as bases SQLite.
 Imports System.Data.SQLite
 Imports System.Text.RegularExpressions
 
@@ -19,15 +21,12 @@ Public Module Procedimentos
     Public Function RetornaIDTerminal(ByVal bySql As String, ByVal byConexao As SQLiteConnection, ByVal byBase As String) As String
         Dim m = LoteRetornaID.Match(If(bySql, ""))
         If Not m.Success Then Return Nothing
-        Dim vTabela = TSQL.Esquema("GERAL", byBase) & ".SequenciaTerminal"
-        Using vTransacao = byConexao.BeginTransaction(), vComando As New SQLiteCommand("INSERT OR IGNORE INTO " & vTabela & " (Terminal, Ultimo) VALUES (@Terminal, 0); " &
-                                                                                    "UPDATE " & vTabela & " SET Ultimo = Ultimo + 1 WHERE Terminal = @Terminal; " &
-                                                                                    "SELECT Ultimo FROM " & vTabela & " WHERE Terminal = @Terminal", byConexao, vTransacao)
-            vComando.Parameters.AddWithValue("@Terminal", CLng(m.Groups(2).Value))
-            Dim vNumero = Convert.ToInt64(vComando.ExecuteScalar())
-            vTransacao.Commit()
-            Return "SELECT " & vNumero & " AS " & m.Groups(3).Value
-        End Using
+        Return "SELECT " & ProximoID(byConexao, byBase, CLng(m.Groups(2).Value)) & " AS " & m.Groups(3).Value
+    End Function
+
+    Private Function ProximoID(ByVal byConexao As SQLiteConnection, ByVal byBase As String, ByVal byTerminal As Object) As Long
+        Return Convert.ToInt64(Rodar(byConexao, byBase, "INSERT OR IGNORE INTO GERAL..SequenciaTerminal (Terminal, Ultimo) VALUES (@p0, 0); " &
+                                     "UPDATE GERAL..SequenciaTerminal SET Ultimo = Ultimo + 1 WHERE Terminal = @p0; SELECT Ultimo FROM GERAL..SequenciaTerminal WHERE Terminal = @p0", byTerminal))
     End Function
 
     ''' <summary>Exclusao 'BASE', 'Tabela', 'where', n: o DELETE da tabela da base com o where recebido (Nothing se o SQL não é esse lote).</summary>
@@ -35,6 +34,134 @@ Public Module Procedimentos
         Dim m = LoteExclusao.Match(If(bySql, ""))
         If Not m.Success Then Return Nothing
         Return "DELETE FROM " & m.Groups(1).Value & ".dbo." & m.Groups(2).Value & " " & m.Groups(3).Value.Replace("''", "'")
+    End Function
+
+    ' Os procedimentos dos lotes: cada um recebe os valores dos argumentos (os OUTPUT com o valor da variável) e põe
+    ' nas posições OUTPUT o que devolve.
+    Private ReadOnly Procedimento As New Dictionary(Of String, Action(Of SQLiteConnection, String, Object()))(StringComparer.OrdinalIgnoreCase) From {
+        {"RetornaIDTerminal", Sub(c, b, a) a(1) = ProximoID(c, b, a(0))},
+        {"Exclusao", Sub(c, b, a) Rodar(c, b, "DELETE FROM " & a(0) & ".dbo." & a(1) & " " & a(2))},
+        {"CriaPedido", Sub(c, b, a) ' @Controle OUTPUT, filial, cliente, natureza, condição, lista, pedido do cliente, representante, nível, operador
+                           a(0) = ProximoID(c, b, 0)
+                           Rodar(c, b, "INSERT INTO GERAL..Movimento (Controle, Filial, Forcli, Natureza, CondicaoPgto, ListaPreco, PedidoCliente, Representante, Nivel, Data, DataAlt, OperadorAlt)" &
+                                 " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, GETDATE(), GETDATE(), @p9)", a)
+                       End Sub},
+        {"CriaPedidoItens", Sub(c, b, a) ' pedido, produto, quantidade, unitário, UN, estoque, desconto, % desconto, operador, @Item OUTPUT, ...
+                                a(9) = ProximoID(c, b, 0)
+                                Rodar(c, b, "INSERT INTO GERAL..MovimentoItem (Controle, ItemControle, Item, Produto, Descricao, Quantidade, ValorUnitario, UN, ValorDesconto, PercDesconto, TotalItem, DataAlt, OperadorAlt)" &
+                                      " SELECT @p9, @p0, (SELECT COUNT(*) + 1 FROM GERAL..MovimentoItem WHERE ItemControle = @p0), Codigo, Nome, @p2, @p3, @p4, @p6, @p7, ROUND(@p2 * @p3 - @p6, 2), GETDATE(), @p8" &
+                                      " FROM GERAL..Produto WHERE Codigo = @p1", a)
+                            End Sub},
+        {"CriaPedidoFim", Sub(c, b, a) Rodar(c, b, "UPDATE GERAL..Movimento SET ValorProdutos = (SELECT IFNULL(SUM(TotalItem), 0) FROM GERAL..MovimentoItem WHERE ItemControle = @p0)," &
+                                             " ValorNota = ROUND((SELECT IFNULL(SUM(TotalItem), 0) FROM GERAL..MovimentoItem WHERE ItemControle = @p0) - IFNULL(ValorDesconto, 0) + IFNULL(ValorAcrescimo, 0), 2)," &
+                                             " PedidoFinalizado = 1, DataAlt = GETDATE(), OperadorAlt = @p1 WHERE Controle = @p0", a)},
+        {"ImprimirCupomVerificar", Sub(c, b, a) ' filial, terminal, operador, pedido, @Mensagem OUTPUT, tipo: por que o pedido não pode ter NF-e, ou NULL
+                                       a(4) = Rodar(c, b, "SELECT CASE WHEN Movimento.Controle IS NULL THEN 'Pedido não encontrado.'" &
+                                                    " WHEN NOT EXISTS (SELECT 1 FROM GERAL..MovimentoItem WHERE ItemControle = Movimento.Controle) THEN 'Pedido sem itens.'" &
+                                                    " WHEN IFNULL(Movimento.Nota, 0) <> 0 THEN 'Pedido já tem a NF-e ' || Movimento.Nota || '.'" &
+                                                    " WHEN LENGTH(IFNULL(Forcli.Documento, '')) < 11 THEN 'Cliente sem CPF ou CNPJ: a NF-e exige o destinatário.' END" &
+                                                    " FROM (SELECT 1) LEFT JOIN GERAL..Movimento ON Movimento.Controle = @p3 LEFT JOIN GERAL..Forcli ON Forcli.Codigo = Movimento.Forcli", a)
+                                   End Sub},
+        {"ImprimirCupomGerar", Sub(c, b, a) ' filial, terminal, operador, pedido, ...: a NF-e seguinte da série da filial, gerada (Status 8) para o emissor
+                                   Rodar(c, b, "INSERT INTO GERAL..MovimentoNFE (Controle, ControleOriginal, FilialNFE, NotaNFE, SerieNFE, DataNFE, ModeloNFe, Ambiente, Versao, tpEmis, Status, DataAlt, OperadorAlt)" &
+                                         " SELECT @p3, @p3, Codigo, (SELECT IFNULL(MAX(NotaNFE), 0) + 1 FROM GERAL..MovimentoNFE WHERE FilialNFE = Codigo AND SerieNFE = Filial.SerieNFE)," &
+                                         " SerieNFE, GETDATE(), 55, 2, '4.00', 1, 8, GETDATE(), @p2 FROM CRP0001..Filial WHERE Codigo = @p0;" &
+                                         " UPDATE GERAL..Movimento SET Nota = (SELECT NotaNFE FROM GERAL..MovimentoNFE WHERE Controle = @p3), Serie = (SELECT SerieNFE FROM GERAL..MovimentoNFE WHERE Controle = @p3), Especie = '55' WHERE Controle = @p3", a)
+                               End Sub},
+        {"BuscaCodigoStatusTipo", Sub(c, b, a) a(1) = Rodar(c, b, "SELECT Codigo FROM GERAL..StatusPedido WHERE Tipo = @p0 ORDER BY Codigo LIMIT 1", a)},
+        {"GravaHistoricoPedido", Sub(c, b, a) Rodar(c, b, "INSERT INTO GERAL..HistoricoPedido (Movimento, Status, Texto, Data, Operador) VALUES (@p2, @p3, @p5, GETDATE(), @p0)", a)}}
+
+    ''' <summary>
+    ''' Um lote T-SQL que começa por DECLARE e só chama (EXEC) procedimentos daqui, rodado comando a comando: DECLARE,
+    ''' SET @v = expressão, SELECT @v = ... [FROM ...], IF condição BEGIN / END ELSE BEGIN / END, EXEC, CREATE TABLE #t
+    ''' (tabela temporária) e os demais comandos traduzidos por TSQL, com as variáveis como parâmetros. Devolve o último
+    ''' SELECT sem atribuição, a rodar com byVariaveis, ou Nothing se o SQL não é um lote desses.
+    ''' </summary>
+    Public Function Lote(ByVal bySql As String, ByVal byConexao As SQLiteConnection, ByVal byBase As String, ByRef byVariaveis As Dictionary(Of String, Object)) As String
+        Dim vLiterais As New List(Of String)
+        Dim s = TSQL.Mascarar(If(bySql, ""), vLiterais)
+        If Not Regex.IsMatch(s, "^\s*DECLARE\b", Opcoes) OrElse Regex.Matches(s, "\bEXEC\s+(?:\w+\.\.)?(\w+)", Opcoes).Cast(Of Match).Any(Function(e) Not Procedimento.ContainsKey(e.Groups(1).Value)) Then Return Nothing
+        Dim vVariaveis As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Dim vLinhas As Long = 0, vFinal As String = Nothing
+        Dim vBlocos As New Stack(Of Boolean)
+        ' Um comando (ainda mascarado) em SQLite, com @@ROWCOUNT e as variáveis que cita.
+        Dim Comando = Function(c As String)
+                          Dim vSql = TSQL.Traduzir(TSQL.Desmascarar(Regex.Replace(c.Replace("@@ROWCOUNT", vLinhas.ToString), "#(\w+)", "temp.$1"), vLiterais), byBase, Servico.Usuario)
+                          Dim vComando As New SQLiteCommand(vSql, byConexao)
+                          For Each v In vVariaveis.Where(Function(p) Regex.IsMatch(vSql, "@" & p.Key & "\b", Opcoes))
+                              vComando.Parameters.AddWithValue("@" & v.Key, v.Value)
+                          Next
+                          Return vComando
+                      End Function
+        Dim Valor = Function(e As String) As Object
+                        If e.Trim = "" Then Return DBNull.Value
+                        Using vComando = Comando("SELECT " & e)
+                            Return Normal(vComando.ExecuteScalar())
+                        End Using
+                    End Function
+        For Each c In Regex.Split(s, "^\s*(?=(?:DECLARE|SET|SELECT|IF|EXEC|UPDATE|INSERT|DELETE|CREATE|END)\b)", Opcoes Or RegexOptions.Multiline).Select(Function(t) t.Trim).Where(Function(t) t <> "")
+            Dim m = Regex.Match(c, "^IF\s+(.+)\s+BEGIN$", Opcoes Or RegexOptions.Singleline)
+            Dim vAtivo = vBlocos.All(Function(b) b)
+            If m.Success Then
+                vBlocos.Push(vAtivo AndAlso CLng(Valor("CASE WHEN " & m.Groups(1).Value & " THEN 1 ELSE 0 END")) = 1)
+            ElseIf Regex.IsMatch(c, "^END\s+ELSE\s+BEGIN$", Opcoes) Then
+                vBlocos.Push(Not vBlocos.Pop())
+            ElseIf Regex.IsMatch(c, "^END$", Opcoes) Then
+                vBlocos.Pop()
+            ElseIf Not vAtivo Then
+            ElseIf Regex.IsMatch(c, "^DECLARE\s", Opcoes) Then
+                vVariaveis(Regex.Match(c, "@(\w+)").Groups(1).Value) = DBNull.Value
+            ElseIf Regex.IsMatch(c, "^SET\s+@", Opcoes) Then
+                m = Regex.Match(c, "^SET\s+@(\w+)\s*=\s*(.*)$", Opcoes Or RegexOptions.Singleline)
+                vVariaveis(m.Groups(1).Value) = Valor(m.Groups(2).Value)
+            ElseIf Regex.IsMatch(c, "^EXEC\s", Opcoes) Then
+                m = Regex.Match(c, "^EXEC\s+(?:\w+\.\.)?(\w+)\s*(.*)$", Opcoes Or RegexOptions.Singleline)
+                Dim vArgumentos = TSQL.DividirArgumentos(m.Groups(2).Value)
+                Dim vSaidas = vArgumentos.Select(Function(a) Regex.Match(a, "^@(\w+)\s+OUTPUT$", Opcoes)).ToList
+                Dim vValores = vArgumentos.Select(Function(a, i) If(vSaidas(i).Success, vVariaveis(vSaidas(i).Groups(1).Value), Valor(a))).ToArray
+                Procedimento(m.Groups(1).Value)(byConexao, byBase, vValores)
+                For i = 0 To vSaidas.Count - 1
+                    If vSaidas(i).Success Then vVariaveis(vSaidas(i).Groups(1).Value) = Normal(vValores(i))
+                Next
+            ElseIf Regex.IsMatch(c, "^SELECT\s+@\w+\s*=", Opcoes) Then
+                ' SELECT @a = x, @b = y FROM ...: cada linha atribui (fica a última); @@ROWCOUNT as conta.
+                m = Regex.Match(c, "^SELECT\s+(.*?)(\s+FROM\b.*)?$", Opcoes Or RegexOptions.Singleline)
+                Dim vAtribuicoes = TSQL.DividirArgumentos(m.Groups(1).Value).Select(Function(a) Regex.Match(a, "^@(\w+)\s*=\s*(.*)$", Opcoes Or RegexOptions.Singleline)).ToList
+                vLinhas = 0
+                Using vComando = Comando("SELECT " & String.Join(", ", vAtribuicoes.Select(Function(a) a.Groups(2).Value)) & m.Groups(2).Value), vLeitor = vComando.ExecuteReader()
+                    While vLeitor.Read()
+                        vLinhas += 1
+                        For i = 0 To vAtribuicoes.Count - 1
+                            vVariaveis(vAtribuicoes(i).Groups(1).Value) = Normal(vLeitor.GetValue(i))
+                        Next
+                    End While
+                End Using
+            ElseIf Regex.IsMatch(c, "^SELECT\s", Opcoes) Then
+                vFinal = TSQL.Desmascarar(c, vLiterais)
+            Else
+                Using vComando = Comando(Regex.Replace(c, "^CREATE\s+TABLE\s+#(\w+)", "DROP TABLE IF EXISTS temp.$1; CREATE TEMP TABLE $1", Opcoes))
+                    vLinhas = vComando.ExecuteNonQuery()
+                End Using
+            End If
+        Next
+        byVariaveis = vVariaveis
+        Return vFinal
+    End Function
+
+    ''' <summary>Um valor lido como o lote o guarda: decimal como double (o SQLite grava decimal como texto).</summary>
+    Private Function Normal(ByVal byValor As Object) As Object
+        If TypeOf byValor Is Decimal Then Return CDbl(byValor)
+        Return If(byValor, DBNull.Value)
+    End Function
+
+    ''' <summary>Roda o SQL dos procedimentos (T-SQL traduzido por TSQL) com os valores em @p0, @p1, ...; devolve a primeira coluna.</summary>
+    Private Function Rodar(ByVal byConexao As SQLiteConnection, ByVal byBase As String, ByVal bySql As String, ParamArray byValores() As Object) As Object
+        Using vComando As New SQLiteCommand(TSQL.Traduzir(bySql, byBase, Servico.Usuario), byConexao)
+            For i = 0 To byValores.Length - 1
+                vComando.Parameters.AddWithValue("@p" & i, byValores(i))
+            Next
+            Return Normal(vComando.ExecuteScalar())
+        End Using
     End Function
 
 End Module

@@ -83,6 +83,7 @@ Public Class Servico
             File.WriteAllBytes(vMiniatura, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
         End If
         IniciarSmartPOS()
+        IniciarFilas()
     End Sub
 
     Private Function Arquivo(ByVal byBase As String) As String
@@ -181,8 +182,9 @@ Public Class Servico
         Dim vTabela As New DataTable(If(String.IsNullOrEmpty(byTabela), "Tabela", byTabela))
         Dim vLinhas As New List(Of Object())
         Dim vTipos As String()
-        Dim vSql = If(Procedimentos.RetornaIDTerminal(bySql, Conexao(vBase), vBase), bySql)
-        Using vComando As New SQLiteCommand(TSQL.Traduzir(vSql, vBase, Usuario), Conexao(vBase)), vLeitor = vComando.ExecuteReader()
+        Dim vVariaveis As New Dictionary(Of String, Object)
+        Dim vSql = If(If(Procedimentos.RetornaIDTerminal(bySql, Conexao(vBase), vBase), Procedimentos.Lote(bySql, Conexao(vBase), vBase, vVariaveis)), bySql)
+        Using vComando As New SQLiteCommand(TSQL.Traduzir(vSql, vBase, Usuario), Conexao(vBase)), vLeitor = Parametros(vComando, vVariaveis).ExecuteReader()
             vTipos = Enumerable.Range(0, vLeitor.FieldCount).Select(Function(i) vLeitor.GetDataTypeName(i)).ToArray
             For i = 0 To vLeitor.FieldCount - 1
                 Dim vNome = vLeitor.GetName(i), n = 1
@@ -212,6 +214,13 @@ Public Class Servico
             vTabela.Rows.Add(vValores.Select(Function(v, i) Converter(v, vTabela.Columns(i).DataType)).ToArray)
         Next
         Return vTabela
+    End Function
+
+    Private Shared Function Parametros(ByVal byComando As SQLiteCommand, ByVal byVariaveis As Dictionary(Of String, Object)) As SQLiteCommand
+        For Each v In byVariaveis
+            byComando.Parameters.AddWithValue("@" & v.Key, v.Value)
+        Next
+        Return byComando
     End Function
 
     ''' <summary>Tipo .NET do tipo declarado no estilo do SQL Server; sem tipo declarado (expressão), o dos valores.</summary>

@@ -9,7 +9,7 @@ Imports System.Text.RegularExpressions
 Public Module TSQL
 
     ''' <summary>As bases da retaguarda; cada conexão tem uma delas como main e as outras anexadas com estes nomes.</summary>
-    Public ReadOnly Bases As String() = {"GERAL", "CRP0001", "POCKET", "CUPOMSMART", "DIVERSOS", "LMC0001"}
+    Public ReadOnly Bases As String() = {"GERAL", "CRP0001", "POCKET", "CUPOMSMART", "DIVERSOS", "LMC0001", "DOCE", "NFE"}
 
     Public Class LoteNaoSuportado
         Inherits Exception
@@ -69,11 +69,12 @@ Public Module TSQL
                                                                                 End Function)
         s = TrocarApply(s)
 
-        ' CONVERT(varchar(n), x) -> CAST(x AS TEXT): só para texto, sem estilo.
+        ' CONVERT(varchar(n), x) -> CAST(x AS TEXT), CONVERT(numeric, x) -> CAST(x AS NUMERIC): sem estilo; TRY_CAST -> CAST.
         s = TrocarFuncao(s, "CONVERT", Function(a)
-                                           If a.Count <> 2 OrElse Not Regex.IsMatch(a(0), "^n?(var)?char\b", Opcoes) Then Throw New LoteNaoSuportado("CONVERT só é suportado para texto, sem estilo.")
-                                           Return "CAST(" & a(1) & " AS TEXT)"
+                                           If a.Count <> 2 OrElse Not Regex.IsMatch(a(0), "^(n?(var)?char|numeric)\b", Opcoes) Then Throw New LoteNaoSuportado("CONVERT só é suportado para texto ou numeric, sem estilo.")
+                                           Return "CAST(" & a(1) & If(Regex.IsMatch(a(0), "^numeric", Opcoes), " AS NUMERIC)", " AS TEXT)")
                                        End Function)
+        s = Regex.Replace(s, "\bTRY_CAST\s*\(", "CAST(", Opcoes)
         ' O + junto de um literal de texto (não numérico) concatena: ||.
         Dim vTexto = Function(i As String) Not Double.TryParse(vLiterais(CInt(i)).Trim("'"c), NumberStyles.Float, CultureInfo.InvariantCulture, Nothing)
         s = Regex.Replace(s, Marca(-1).Replace("-1", "(\d+)") & "\s*\+", Function(m) If(vTexto(m.Groups(1).Value), m.Value.TrimEnd("+"c) & "||", m.Value))
@@ -146,12 +147,12 @@ Public Module TSQL
         Return Marca(byLiterais.Count - 1)
     End Function
 
-    Private Function Desmascarar(ByVal byTexto As String, ByVal byLiterais As List(Of String)) As String
+    Friend Function Desmascarar(ByVal byTexto As String, ByVal byLiterais As List(Of String)) As String
         Return Regex.Replace(byTexto, ChrW(&HA7) & "(\d+)" & ChrW(&HA7), Function(m) byLiterais(CInt(m.Groups(1).Value)))
     End Function
 
     ''' <summary>Troca cada literal '...' (N'...' perde o N) por uma marca e tira os comentários -- e /* */.</summary>
-    Private Function Mascarar(ByVal bySql As String, ByVal byLiterais As List(Of String)) As String
+    Friend Function Mascarar(ByVal bySql As String, ByVal byLiterais As List(Of String)) As String
         Dim sb As New StringBuilder, i = 0, n = bySql.Length
         While i < n
             Dim c = bySql(i)
@@ -203,7 +204,7 @@ Public Module TSQL
         Throw New LoteNaoSuportado("Parênteses sem fechamento no SQL.")
     End Function
 
-    Private Function DividirArgumentos(ByVal s As String) As List(Of String)
+    Friend Function DividirArgumentos(ByVal s As String) As List(Of String)
         Dim vLista As New List(Of String), nivel = 0, ini = 0
         For i = 0 To s.Length - 1
             If s(i) = "("c Then nivel += 1

@@ -140,6 +140,29 @@ Public Class PagamentoTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' F9: the back office turns the sale into an order and issues its NF-e (model 55), whose authorisation the
+    ''' till waits for and copies.
+    ''' </summary>
+    <Fact>
+    Public Sub F9EmiteANFeDaRetaguardaParaOCliente()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            glON = True
+            Dim vpTela = Vender("7891000100103", "7891000200209")
+            dbCupomLite.Execute("UPDATE Movimento SET Forcli = 2")
+            Dim vpPagamento = Pagamento(vpTela)
+            Pagar(vpPagamento, 40)
+            vpPagamento.ProcessaEvento(Keys.F9)
+
+            Dim vpNota = Caixa.Ler("SELECT ModeloNFe, Status, NotaNFE, Chave FROM MovimentoNFE")
+            Assert.Equal({55, 3, 1}, {CInt(vpNota("ModeloNFe")), CInt(vpNota("Status")), CInt(vpNota("NotaNFE"))})
+            Assert.Equal(44, vpNota("Chave").ToString.Length)
+            Dim vpPedido = Retaguarda.Ler("SELECT ValorNota, Forcli, (SELECT COUNT(*) FROM MovimentoItem) AS Itens FROM Movimento", "GERAL")
+            Assert.Equal({33.39D, 2D, 2D}, {CDec(vpPedido("ValorNota")), CDec(vpPedido("Forcli")), CDec(vpPedido("Itens"))})
+            Assert.False(vpTela.pnPagamento.Visible)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>

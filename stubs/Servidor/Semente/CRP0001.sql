@@ -14,7 +14,7 @@ CREATE TABLE Filial (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, Ra
   CaldaRioLogoTelaBase64 TEXT COLLATE NOCASE DEFAULT '', CaldaRioCor VARCHAR(20) COLLATE NOCASE DEFAULT '',
   CaldaRioCorItens VARCHAR(20) COLLATE NOCASE DEFAULT '', Pis MONEY DEFAULT 0, Cofins MONEY DEFAULT 0, NaoCalculaIPI TINYINT DEFAULT 0,
   SubtrairICMSBasePisCofinsVendas TINYINT DEFAULT 0, SubtrairSTcompraBasePisCofinsVendas TINYINT DEFAULT 0,
-  ConfiguracaoCSTPIS TINYINT DEFAULT 0, UsarNFE TINYINT DEFAULT 0, SerieNFE VARCHAR(3) COLLATE NOCASE DEFAULT '1',
+  ConfiguracaoCSTPIS TINYINT DEFAULT 0, UsarNFE TINYINT DEFAULT 1, SerieNFE VARCHAR(3) COLLATE NOCASE DEFAULT '1',
   NFCeQRCodeVersao VARCHAR(10) COLLATE NOCASE DEFAULT '2', CBS MONEY DEFAULT 0, RamoAtividadeFilial TINYINT DEFAULT 0);
 INSERT INTO Filial (Codigo, Nome, RazaoSocial, Endereco, Bairro, Cidade, CodigoCidade, CEP, UF, Fone, Documento, IE,
   NumeroEndereco, CNAE, CodigoRegimeTributario, NFCeTokenID, NFCeToken, Pis, Cofins, CertificadoSenha, CertificadoBase64)

@@ -100,7 +100,7 @@ CREATE TABLE Forcli (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, Ra
   LimiteCredito MONEY DEFAULT 0, CodPais SMALLINT DEFAULT 1058, Inativo TINYINT DEFAULT 0, ClassificacaoICMS TINYINT DEFAULT 0,
   Observacoes TEXT COLLATE NOCASE DEFAULT '', DataRevisaoCadastro DATETIME, DiaDoVcto TINYINT DEFAULT 0,
   BloquearVenda TINYINT DEFAULT 0, Senha VARCHAR(10) COLLATE NOCASE DEFAULT '', PermiteDescontoPrecoPromocional SMALLINT DEFAULT 0,
-  NFeNFCeValorUnitarioLiquido TINYINT DEFAULT 0, Grupo INT DEFAULT 0, DataNasc DATETIME,
+  NFeNFCeValorUnitarioLiquido TINYINT DEFAULT 0, Grupo INT DEFAULT 0, DataNasc DATETIME, Natureza VARCHAR(10) COLLATE NOCASE DEFAULT '',
   Fax VARCHAR(20) COLLATE NOCASE DEFAULT '', EmailNFe VARCHAR(200) COLLATE NOCASE DEFAULT '', EmailCTe VARCHAR(200) COLLATE NOCASE DEFAULT '');
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF) VALUES (1, 'CONSUMIDOR FINAL', 'CONSUMIDOR FINAL', 'SAO PAULO', 3550308, 'SP');
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro, Cidade, CodigoCidade, CEP, UF, DDDFone, Fone,
@@ -156,7 +156,7 @@ CREATE TABLE ProdutoUnidade (Produto INT, UN VARCHAR(6) COLLATE NOCASE, Quantida
   PRIMARY KEY (Produto, UN));
 INSERT INTO ProdutoUnidade (Produto, UN) VALUES (1, 'UN'), (2, 'UN'), (3, 'UN'), (4, 'KG'), (5, 'UN'), (6, 'L'), (7, 'L');
 CREATE TABLE ProdutoBarra (Barra VARCHAR(20) COLLATE NOCASE PRIMARY KEY, Produto INT, Quantidade MONEY DEFAULT 1,
-  UnidadeBarra VARCHAR(6) COLLATE NOCASE, IgnorarNFe TINYINT DEFAULT 0);
+  UnidadeBarra VARCHAR(6) COLLATE NOCASE, IgnorarNFe TINYINT DEFAULT 0, BarraTexto VARCHAR(20) COLLATE NOCASE DEFAULT '');
 INSERT INTO ProdutoBarra (Barra, Produto, UnidadeBarra) VALUES ('7891000100103', 1, 'UN'), ('7891000200209', 2, 'UN'),
   ('7891000300305', 3, 'UN'), ('7891000400401', 4, 'KG'), ('7891000500507', 5, 'UN');
 CREATE TABLE ProdutoCreditoST (Filial INT, Produto INT, ST MONEY, QuantidadeAtual MONEY);
@@ -209,7 +209,8 @@ CREATE TABLE TEFTransacao (Controle INT PRIMARY KEY, DataHoraTransacao DATETIME,
   CodigoAutorizadora VARCHAR(10) COLLATE NOCASE, NomeInstituicao VARCHAR(50) COLLATE NOCASE, NumeroParcelas VARCHAR(10) COLLATE NOCASE,
   BandeiraNFCe VARCHAR(10) COLLATE NOCASE, NumeroAutorizacaoNFCe VARCHAR(150) COLLATE NOCASE, PrimeiraVia TEXT, SegundaVia TEXT,
   Filial INT, Terminal INT, Origem TINYINT DEFAULT 0, Alterado TINYINT DEFAULT 1, Confirmar TINYINT DEFAULT 1,
-  StatusSincronizacao TINYINT DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
+  StatusSincronizacao TINYINT DEFAULT 0, ControleOrigem FLOAT, CNPJCredenciadoraNFCe VARCHAR(50) COLLATE NOCASE DEFAULT '',
+  DataAlt DATETIME, OperadorAlt INT, DataTransmissao DATETIME);
 CREATE TABLE Portador (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, Banco VARCHAR(10) COLLATE NOCASE);
 CREATE TABLE ConvenioBanco (Banco INT, Tipo TINYINT DEFAULT 0, Inativo TINYINT DEFAULT 0, CertificadoBase64 TEXT COLLATE NOCASE DEFAULT '',
   CertificadoSenha VARCHAR(50) COLLATE NOCASE DEFAULT '', ChaveMaster VARCHAR(200) COLLATE NOCASE DEFAULT '',
@@ -370,3 +371,30 @@ INSERT INTO MovimentoCombustivel (Controle, DataAbast, CodProduto, Bico, Volume,
   (1, '2025/01/01 08:10:00.000', 6, '01', 15.898, 6.29, 100, 'BOMBA 1', '1001', 100),
   (2, '2025/01/01 08:20:00.000', 7, '02', 10, 4.59, 45.9, 'BOMBA 1', '1002', 45.9),
   (3, '2025/01/01 08:30:00.000', 6, '01', 7.95, 6.29, 50.01, 'BOMBA 1', '1003', 50.01);
+
+-- Os pedidos que o F9 do pagamento cria (NF-e modelo 55 da retaguarda), os status e o histórico do pedido, e a NF-e
+-- de cada pedido (Status 8 gerada, até o emissor de NF-e autorizar: 3).
+CREATE TABLE Movimento (Controle INT PRIMARY KEY, Filial INT, Forcli INT, Natureza VARCHAR(10) COLLATE NOCASE, CondicaoPgto INT,
+  ListaPreco INT, PedidoCliente VARCHAR(100) COLLATE NOCASE, Representante INT, Nivel TINYINT, Data DATETIME, DataEntrega DATETIME,
+  Comprovantes VARCHAR(200) COLLATE NOCASE DEFAULT '', PedidoFinalizado TINYINT DEFAULT 0, IndicadorPresenca INT DEFAULT 0,
+  ValorProdutos MONEY DEFAULT 0, ValorAcrescimo MONEY DEFAULT 0, ValorDesconto MONEY DEFAULT 0, ValorNota MONEY DEFAULT 0,
+  Transportadora INT DEFAULT 0, TipoFrete TINYINT DEFAULT 0, Nota INT DEFAULT 0, Serie VARCHAR(3) COLLATE NOCASE DEFAULT '',
+  Especie VARCHAR(3) COLLATE NOCASE DEFAULT '', DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE MovimentoItem (Controle INT PRIMARY KEY, ItemControle INT, Item INT, Produto INT, Descricao VARCHAR(120) COLLATE NOCASE,
+  Quantidade MONEY, ValorUnitario MONEY, UN VARCHAR(6) COLLATE NOCASE, ValorDesconto MONEY DEFAULT 0, PercDesconto MONEY DEFAULT 0,
+  TotalItem MONEY DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE MovimentoCondicaoPgto (Controle INT PRIMARY KEY, ItemControle INT, CondicaoPgto INT, Valor MONEY, ValorDesconto MONEY DEFAULT 0,
+  ValorAcrescimo MONEY DEFAULT 0, Troco MONEY DEFAULT 0, DataVcto DATETIME, DataAlt DATETIME, OperadorAlt INT, DataTransmissao DATETIME);
+CREATE TABLE StatusPedido (Codigo INT PRIMARY KEY, Nome VARCHAR(30) COLLATE NOCASE, Tipo TINYINT);
+INSERT INTO StatusPedido VALUES (1, 'DIGITADO', 1), (2, 'FATURADO', 2);
+CREATE TABLE HistoricoPedido (Controle INTEGER PRIMARY KEY, Movimento INT, Status INT, Texto VARCHAR(200) COLLATE NOCASE, Data DATETIME, Operador INT);
+CREATE TABLE MovimentoNFE (Controle INT PRIMARY KEY, ControleOriginal INT, FilialNFE INT, NotaNFE INT, SerieNFE VARCHAR(3) COLLATE NOCASE,
+  DataNFE DATETIME, ModeloNFe INT, Ambiente INT, Versao VARCHAR(10) COLLATE NOCASE, tpEmis INT, Status INT, StatusCancelar INT DEFAULT 0,
+  DANFE INT DEFAULT 0, Chave VARCHAR(44) COLLATE NOCASE DEFAULT '', Protocolo VARCHAR(20) COLLATE NOCASE DEFAULT '', DataProtocolo DATETIME,
+  MensagemErro TEXT COLLATE NOCASE DEFAULT '', DataAlt DATETIME, OperadorAlt INT);
+
+-- Consulta GTIN: as consultas que os terminais enfileiram (Status 0), respondidas (3, ou 2 erro) pela consulta de GTIN; os NCM.
+CREATE TABLE ConsultaGTIN (Controle INT PRIMARY KEY, Filial INT, GTIN VARCHAR(14) COLLATE NOCASE, Status TINYINT DEFAULT 0,
+  xProd VARCHAR(120) COLLATE NOCASE DEFAULT '', NCM VARCHAR(10) COLLATE NOCASE DEFAULT '', CEST VARCHAR(10) COLLATE NOCASE DEFAULT '',
+  MensagemConsulta VARCHAR(200) COLLATE NOCASE DEFAULT '', DataAlt DATETIME, OperadorAlt INT);
+CREATE TABLE LivNCM (NCM VARCHAR(10) COLLATE NOCASE PRIMARY KEY, Nome VARCHAR(200) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT);
