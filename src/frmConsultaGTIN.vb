@@ -469,9 +469,10 @@ Public Class frmConsultaGTIN
         With grd.Columns("Controle")
             .ReadOnly = True
             .DataPropertyName = "Controle"
-            ' This column stays visible at zero width because the refresh makes one of its cells
-            ' the current cell, and a hidden column's cell cannot be current.
-            .Width = 0
+            ' This column stays visible at the least width a column takes (2) because the refresh
+            ' makes one of its cells the current cell, and a hidden column's cell cannot be current.
+            .MinimumWidth = 2
+            .Width = 2
             .Visible = True
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

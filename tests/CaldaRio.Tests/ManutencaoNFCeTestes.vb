@@ -242,6 +242,26 @@ Public Class ManutencaoNFCeTestes
         End Using
     End Sub
 
+    ''' <summary>Ir, Consulta GTIN: the note's barcodes are queued in the back office, whose GTIN lookup answers them.</summary>
+    <Fact>
+    Public Sub ConsultaGTINDaNotaRespondidaNaRetaguarda()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpRetaguarda As New Retaguarda(),
+              vpResponder As New Responder(Of CaldaRio.frmConsultaGTIN)(Sub(vpForm) vpForm.cmdConsultarGTINNota.PerformClick())
+            Dim vpControle = Fechar(vpCaixa)
+            glON = True
+            Using vpTela = Abrir(vpControle)
+                vpTela.mnConsultaGTIN.PerformClick()
+            End Using
+            Dim vpConsulta = Retaguarda.Ler("SELECT Status, xProd, NCM FROM ConsultaGTIN WHERE GTIN = '7891000100103'", "GERAL")
+            For i = 1 To 20
+                If vpConsulta("Status") <> 0 Then Exit For
+                Threading.Thread.Sleep(250)
+                vpConsulta = Retaguarda.Ler("SELECT Status, xProd, NCM FROM ConsultaGTIN WHERE GTIN = '7891000100103'", "GERAL")
+            Next
+            Assert.Equal({"3", "ARROZ TIPO 1 5KG", "10063021"}, {vpConsulta("Status").ToString, vpConsulta("xProd"), vpConsulta("NCM")})
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers Yes to the message box the program asks (MsgBox with Yes/No).</summary>
