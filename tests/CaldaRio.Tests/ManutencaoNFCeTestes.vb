@@ -9,12 +9,13 @@ Imports CaldaRio.SQLiteFunctions
 ''' </summary>
 Public Class ManutencaoNFCeTestes
 
-    ''' <summary>A sale of product 1 paid in cash, closed by FecharCupom; returns its Controle.</summary>
-    Private Function Fechar(ByVal byCaixa As Caixa) As String
+    ''' <summary>A sale of product 1 paid in cash, closed by FecharCupom; returns its Controle. byOnline: the back office answers from then on.</summary>
+    Private Function Fechar(ByVal byCaixa As Caixa, Optional ByVal byOnline As Boolean = False) As String
         Dim vpTela = byCaixa.Tela()
         vpTela.txtCodigo.Text = "7891000100103"
         vpTela.AdicionarItem()
-        Return Pagar(CaldaRio.PDV.glTblMovimento("Controle").ToString)
+        Fechar = Pagar(CaldaRio.PDV.glTblMovimento("Controle").ToString)
+        If byOnline Then glON = True
     End Function
 
     ''' <summary>The sale (product 1) paid with 24,90 in cash and closed by FecharCupom; returns its Controle.</summary>
@@ -247,18 +248,34 @@ Public Class ManutencaoNFCeTestes
     Public Sub ConsultaGTINDaNotaRespondidaNaRetaguarda()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpRetaguarda As New Retaguarda(),
               vpResponder As New Responder(Of CaldaRio.frmConsultaGTIN)(Sub(vpForm) vpForm.cmdConsultarGTINNota.PerformClick())
-            Dim vpControle = Fechar(vpCaixa)
-            glON = True
-            Using vpTela = Abrir(vpControle)
+            Using vpTela = Abrir(Fechar(vpCaixa, True))
                 vpTela.mnConsultaGTIN.PerformClick()
             End Using
-            Dim vpConsulta = Retaguarda.Ler("SELECT Status, xProd, NCM FROM ConsultaGTIN WHERE GTIN = '7891000100103'", "GERAL")
+            Dim vpConsulta As CentralCompumate.Net.Recordset = Nothing
             For i = 1 To 20
-                If vpConsulta("Status") <> 0 Then Exit For
                 Threading.Thread.Sleep(250)
                 vpConsulta = Retaguarda.Ler("SELECT Status, xProd, NCM FROM ConsultaGTIN WHERE GTIN = '7891000100103'", "GERAL")
+                If vpConsulta("Status") <> 0 Then Exit For
             Next
             Assert.Equal({"3", "ARROZ TIPO 1 5KG", "10063021"}, {vpConsulta("Status").ToString, vpConsulta("xProd"), vpConsulta("NCM")})
+        End Using
+    End Sub
+
+    ''' <summary>Buscar Cupom Retaguarda brings back a note sent to the back office and lost at the till.</summary>
+    <Fact>
+    Public Sub CupomEnviadoEPerdidoVoltaDaRetaguarda()
+        Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpRetaguarda As New Retaguarda(),
+              vpResponder As New Responder(Of CaldaRio.frmBuscaCuponsRetaguarda)(Sub(vpForm) vpForm.cmdBuscar.PerformClick())
+            Dim vpControle = Fechar(vpCaixa, True)
+            vpCaixa.Tela().ProcessaEvento(Keys.S)
+            For Each vpTabela In {"Movimento", "MovimentoItem", "MovimentoNFE"}
+                dbCupomLite.Execute("DELETE FROM " & vpTabela & " WHERE " & If(vpTabela = "MovimentoItem", "ItemControle", "Controle") & " = '" & vpControle & "'")
+            Next
+            Using vpTela = Abrir()
+                vpTela.cmdBuscarCupomRetaguarda.PerformClick()
+            End Using
+            Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+            Assert.Equal(1, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = '" & vpControle & "'")(0)))
         End Using
     End Sub
 
