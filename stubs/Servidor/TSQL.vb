@@ -1,7 +1,7 @@
 ' Parte do substituto do serviço central da retaguarda: traduz o T-SQL que o programa envia para o SQLite.
 ' Só as formas que as consultas do login e da carga usam (ver Traduzir); um lote que não dá para rodar
 ' (DECLARE, IF, @@ROWCOUNT, EXEC) é recusado com LoteNaoSuportado, que o serviço devolve como falha, menos os
-' procedimentos que Procedimentos troca por consultas.
+' procedimentos que Procedimentos troca por consultas e os lotes que Procedimentos.Lote roda comando a comando.
 Imports System.Globalization
 Imports System.Text
 Imports System.Text.RegularExpressions
