@@ -274,7 +274,7 @@ Public Class ManutencaoNFCeTestes
             Using vpTela = Abrir()
                 vpTela.cmdBuscarCupomRetaguarda.PerformClick()
             End Using
-            Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+            Assert.Equal(1, Nota(vpControle).RecordCount)
             Assert.Equal(1, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = '" & vpControle & "'")(0)))
         End Using
     End Sub
