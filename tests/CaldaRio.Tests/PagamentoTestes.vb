@@ -163,6 +163,24 @@ Public Class PagamentoTestes
         End Using
     End Sub
 
+    ''' <summary>F9 for a sale whose customer has no CPF or CNPJ: the back office refuses the NF-e, the sale stays open.</summary>
+    <Fact>
+    Public Sub F9SemDocumentoDoClienteNaoFechaAVenda()
+        Dim vpMensagem As String = ""
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpOK As New Responder(Of CaldaRio.frmMensagem)(Sub(vpForm)
+                                                                                                                          vpMensagem &= vpForm.lblMensagem.Text
+                                                                                                                          vpForm.cmdBotao1.PerformClick()
+                                                                                                                      End Sub)
+            glON = True
+            Dim vpTela = Vender("7891000100103")
+            Pagamento(vpTela).ProcessaEvento(Keys.F9)
+
+            Assert.Contains("CPF ou CNPJ", vpMensagem)
+            Assert.True(vpTela.pnPagamento.Visible)
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
