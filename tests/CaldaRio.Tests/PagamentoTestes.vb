@@ -145,6 +145,47 @@ Public Class PagamentoTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' F9: the back office turns the sale into an order and issues its NF-e (model 55), whose authorisation the
+    ''' till waits for and copies.
+    ''' </summary>
+    <Fact>
+    Public Sub F9EmiteANFeDaRetaguardaParaOCliente()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            glON = True
+            Dim vpTela = Vender("7891000100103", "7891000200209")
+            dbCupomLite.Execute("UPDATE Movimento SET Forcli = 2")
+            Dim vpPagamento = Pagamento(vpTela)
+            Pagar(vpPagamento, 40)
+            vpPagamento.ProcessaEvento(Keys.F9)
+
+            Dim vpNota = Caixa.Ler("SELECT ModeloNFe, Status, NotaNFE, Chave FROM MovimentoNFE")
+            Assert.Equal({55, 3, 1}, {CInt(vpNota("ModeloNFe")), CInt(vpNota("Status")), CInt(vpNota("NotaNFE"))})
+            Assert.Equal(44, vpNota("Chave").ToString.Length)
+            Dim vpPedido = Retaguarda.Ler("SELECT ValorNota, Forcli, (SELECT COUNT(*) FROM MovimentoItem) AS Itens FROM Movimento", "GERAL")
+            Assert.Equal({33.39D, 2D, 2D}, {CDec(vpPedido("ValorNota")), CDec(vpPedido("Forcli")), CDec(vpPedido("Itens"))})
+            Assert.False(vpTela.pnPagamento.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>F9 for a sale whose customer has no CPF or CNPJ: the back office refuses the NF-e, the sale stays open.</summary>
+    <Fact>
+    Public Sub F9SemDocumentoDoClienteNaoFechaAVenda()
+        Dim vpMensagem As String = ""
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpOK As New Responder(Of CaldaRio.frmMensagem)(Sub(vpForm)
+                                                                                                                          vpMensagem &= vpForm.lblMensagem.Text
+                                                                                                                          vpForm.cmdBotao1.PerformClick()
+                                                                                                                      End Sub)
+            glON = True
+            Dim vpTela = Vender("7891000100103")
+            Pagamento(vpTela).ProcessaEvento(Keys.F9)
+
+            Assert.Contains("CPF ou CNPJ", vpMensagem)
+            Assert.True(vpTela.pnPagamento.Visible)
+            Assert.Equal(0, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento")("ECFStatus")))
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
