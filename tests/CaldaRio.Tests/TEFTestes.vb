@@ -216,6 +216,8 @@ Public Class TEFDiscadoTestes
         Using vpCaixa As New Caixa(), vpGerenciador As New GerenciadorTEF(), vpTela = TEFTestes.Venda("TEFDiscado", 1),
               vpMenu = TEFTestes.NaAbertura(Of CaldaRio.frmTEFDiscado)(Sub(vpForm)
                                                                           vpForm.ProcessaEvento("2")
+                                                                          ' A tick inside PDV.DoEvents finds the keyboard locked, which refuses the close.
+                                                                          CaldaRio.PDV.glTecladoBloqueado = False
                                                                           vpForm.Close()
                                                                       End Sub)
             vpTela.ProcessaEvento(Keys.F)
