@@ -290,6 +290,11 @@ Public Class LayPagamento
         If Not vpNFCe.FecharCupom(vpControle, True, byGerarNFCe, False, False, byModeloNFe) Then Return False
         ' The tab records brought into this sale (frmComanda, F4) are settled under its Controle.
         If glAdicionandoItensComanda Then frmComanda.BaixarComanda(vpControle) : frmFrenteDeCaixaNova.LimpaTabelaComandaTemp()
+        ' Instalments of a condition whose account type prints a boleto become titles on the back office, whose boletos follow.
+        Using vpCmd As New SQLiteCommand("SELECT 1 FROM MovimentoParcelas INNER JOIN PDV.CondicoesPgto AS CondicoesPgto ON CondicoesPgto.Codigo = MovimentoParcelas.CondicaoPgto WHERE MovimentoParcelas.ItemControle = @Controle AND CondicoesPgto.ImprimeBoleto = 1", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Controle", vpControle)
+            If vpCmd.ExecuteScalar() IsNot Nothing Then GerarBoleto(vpControle)
+        End Using
         Return True
     End Function
 

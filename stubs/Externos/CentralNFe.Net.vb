@@ -116,8 +116,11 @@ Namespace CentralNFe.Net
             Return Binario(t.ToString() & If(cabecalhoRodape, Rodape(), ""))
         End Function
 
+        ''' <summary>The boleto slip around its image (base64, which MontarPDF puts below the text): header, title and footer.</summary>
         Public Function ImprimirBoletoBinario(imagem64 As String) As String
-            Throw New NotImplementedException("Impressão de boleto (PDFNFCeNovo.ImprimirBoletoBinario) - a issue dos boletos escreve o renderizador")
+            If String.IsNullOrEmpty(imagem64) Then Return ""
+            Convert.FromBase64String(imagem64)
+            Return ImprimirTextoBinario("", "BOLETO", "", True)
         End Function
 
         Private Function Cabecalho() As String

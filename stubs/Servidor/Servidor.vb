@@ -178,6 +178,8 @@ Public Class Servico
     ''' <summary>Roda a consulta e monta a tabela com tipos .NET tirados do tipo declarado da coluna (ou dos valores).</summary>
     Private Function Consultar(ByVal bySql As String, ByVal byBase As String, ByVal byTabela As String) As DataTable
         Dim vBase = NomeBase(byBase)
+        Dim vBoleto = Procedimentos.CobrancaGerar(bySql, Conexao("GERAL"), fPasta)
+        If vBoleto IsNot Nothing Then Return vBoleto
         Dim vTabela As New DataTable(If(String.IsNullOrEmpty(byTabela), "Tabela", byTabela))
         Dim vLinhas As New List(Of Object())
         Dim vTipos As String()
@@ -281,7 +283,7 @@ Public Class Servico
         Dim vChave = byGuid.ToString & ControlChars.Lf & vBase & ControlChars.Lf & bySql
         Dim vResposta As Long
         If byGuid <> Guid.Empty AndAlso fLotes.TryGetValue(vChave, vResposta) Then Return vResposta
-        Dim vSql = TSQL.Traduzir(If(Procedimentos.Exclusao(bySql), bySql), vBase, Usuario)
+        Dim vSql = TSQL.Traduzir(If(If(Procedimentos.Exclusao(bySql), Procedimentos.AcumulaCaldaRioMovimento(bySql)), bySql), vBase, Usuario)
         Dim vConexao = Conexao(vBase)
         Using vTransacao = vConexao.BeginTransaction(), vComando As New SQLiteCommand(vSql, vConexao, vTransacao)
             If Regex.IsMatch(vSql, "@Controle\b", RegexOptions.IgnoreCase) Then

@@ -32,6 +32,8 @@ CREATE TABLE TipoContas (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE
 INSERT INTO TipoContas VALUES (1, 'DINHEIRO', 2, -1, 1, 0), (2, 'CARTAO', 2, -1, 1, 0), (3, 'PIX', 2, -1, 1, 0), (4, 'CHEQUE', 2, -1, 1, 1),
   (10, 'VENDA A PRAZO', 1, 1, 1, 0), (60, 'DESCONTO', 2, -1, 1, 0), (65, 'JUROS', 3, 1, 1, 0),
   (66, 'TROCO', 3, 0, 1, 0);
+ALTER TABLE TipoContas ADD ImprimeBoleto TINYINT DEFAULT 0;
+INSERT INTO TipoContas (Codigo, Nome, Grupo, TipoAcao, ImprimeBoleto) VALUES (11, 'BOLETO', 1, 1, 1);
 CREATE TABLE Titulo (Controle INT PRIMARY KEY, Titulo INT, Forcli INT, RecPag TINYINT DEFAULT 0, Filial INT DEFAULT 1,
   Serie VARCHAR(5) COLLATE NOCASE DEFAULT '', ControleNotaGuid VARCHAR(40) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT);
 INSERT INTO Titulo (Controle, Titulo, Forcli, RecPag, Filial, Serie) VALUES (1, 1001, 2, 0, 1, 'PDV'), (2, 1002, 2, 0, 1, 'PDV');

@@ -8,7 +8,8 @@ CREATE TABLE Movimento (Controle VARCHAR(36) PRIMARY KEY, Filial INTEGER, ECFSta
   LiberadoEst INTEGER, Autorizado INTEGER, BaseIcms FLOAT, ValorIcms FLOAT, TotalCofins FLOAT, TotalPIS FLOAT,
   TotalvFCP FLOAT, DataHoraEmissao DATETIME, DataHoraEstoque DATETIME, ValorOutros FLOAT, CresceVendas INTEGER,
   DocumentoDesconto VARCHAR, Transportadora INTEGER, PostoPlaca VARCHAR, PostoKm VARCHAR, PostoFrota VARCHAR,
-  PostoMotorista VARCHAR, IndicadorPresenca INTEGER, vNFTot FLOAT, DataAlt DATETIME, OperadorAlt INTEGER);
+  PostoMotorista VARCHAR, IndicadorPresenca INTEGER, vNFTot FLOAT, DataAlt DATETIME, OperadorAlt INTEGER,
+  ControleEstoque INTEGER DEFAULT 0);
 CREATE TABLE MovimentoItem (Controle VARCHAR(36) PRIMARY KEY, ItemControle VARCHAR(36), Item INTEGER, Produto FLOAT,
   Tipo INTEGER, Descricao VARCHAR(200), Quantidade FLOAT, QuantidadeUn FLOAT, QuantidadeCaixa FLOAT,
   ValorUnitario FLOAT, ValorUnitarioAux FLOAT, ValorUnitarioInformado FLOAT, TotalItem FLOAT, ValorCustoRepos FLOAT,

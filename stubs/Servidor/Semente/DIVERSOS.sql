@@ -14,6 +14,14 @@ INSERT INTO ProdutoScanntech (Controle, Identificador, Titulo, Descricao, Tipo, 
 CREATE TABLE ScanntechFormaPgto (Controle UNIQUEIDENTIFIER PRIMARY KEY, Identificador FLOAT DEFAULT 0, Descricao VARCHAR(200) COLLATE NOCASE,
   CodigoTipoPago INT DEFAULT 0, CodigoTarjeta INT DEFAULT 0, CodigoMoeda INT DEFAULT 0, Bins VARCHAR(200) COLLATE NOCASE DEFAULT '');
 CREATE TABLE ScanntechFormaPgtoBins (Controle UNIQUEIDENTIFIER PRIMARY KEY, ItemControle UNIQUEIDENTIFIER NOT NULL, Bin FLOAT DEFAULT 0);
+-- Promoção Scanntech só no cartão de crédito de BIN 411111: 10% no guaraná.
+INSERT INTO ProdutoScanntech (Controle, Identificador, Titulo, Descricao, Tipo, Autor, CondicaoQuantidade, CondicaoNome, CondicaoBarra,
+  BeneficioQuantidade, BeneficioNome, BeneficioBarra, Preco, Desconto, Paga, DataInicio, DataFim, LimitePromocao)
+  VALUES ('5c1e0b6a-0000-4000-8000-000000000002', 2, '10% NO CARTAO', 'GUARANA 10% NO CARTAO VISA', 'DESCUENTO_VARIABLE', 'SCANNTECH', 1,
+  'REFRIGERANTE GUARANA 2L', '7891000800805', 0, '', '0', 0, 10, 0, '2020/01/01 00:00:00.000', '2099/12/31 23:59:59.000', 0);
+INSERT INTO ScanntechFormaPgto (Controle, Identificador, Descricao, CodigoTipoPago, Bins)
+  VALUES ('5c1e0b6a-0000-4000-8000-000000000003', 2, 'VISA CREDITO - 10% NO GUARANA', 10, '411111');
+INSERT INTO ScanntechFormaPgtoBins VALUES ('5c1e0b6a-0000-4000-8000-000000000004', '5c1e0b6a-0000-4000-8000-000000000003', 411111);
 CREATE TABLE FidelizacaoConfig (Pontos MONEY DEFAULT 0, Valor MONEY DEFAULT 0, ImprimeComprovante TINYINT DEFAULT 0);
 -- Sindicato: valores vigentes; SindEmDia devolve o PercentualDesconto do mais recente ao sócio em dia.
 CREATE TABLE SindValores (Codigo INT, Nome VARCHAR(60) COLLATE NOCASE, TipoContas INT, Data DATETIME, ValorParaSeAssociar TINYINT DEFAULT 0,

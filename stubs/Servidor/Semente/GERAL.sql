@@ -141,24 +141,26 @@ INSERT INTO Produto (Codigo, Nome, Unidade, BalancaTipo, NCM, Grupo, PesoBruto, 
   (4, 'BANANA PRATA KG', 'KG', 'P', '08039000', 3, 1, 6, 6),
   (5, 'SABONETE 90G', 'UN', '', '34011190', 4, 0.09, 1, 1),
   (6, 'GASOLINA COMUM', 'L', '', '27101259', 1, 0, 1, 1),
-  (7, 'ETANOL HIDRATADO', 'L', '', '22071090', 1, 0, 1, 1);
+  (7, 'ETANOL HIDRATADO', 'L', '', '22071090', 1, 0, 1, 1),
+  (8, 'REFRIGERANTE GUARANA 2L', 'UN', '', '22021000', 2, 2, 1, 1);
 CREATE TABLE ProdutoFilial (Produto INT, Filial INT, CustoReposicao MONEY DEFAULT 0, CustoCompraInformado MONEY DEFAULT 0,
   CustoCompra MONEY DEFAULT 0, CustoMedio MONEY DEFAULT 0, PIS MONEY DEFAULT 0, COFINS MONEY DEFAULT 0,
   PisValorUnidade MONEY DEFAULT 0, CofinsValorUnidade MONEY DEFAULT 0, PercICMSefet MONEY DEFAULT 0, PercRedICMSefet MONEY DEFAULT 0,
   PRIMARY KEY (Produto, Filial));
 INSERT INTO ProdutoFilial (Produto, Filial, CustoCompra, CustoMedio, PIS, COFINS) VALUES (1, 1, 18, 18, 0.65, 3),
   (2, 1, 6, 6, 0.65, 3), (3, 1, 6.5, 6.5, 0.65, 3), (4, 1, 3.2, 3.2, 0, 0), (5, 1, 1.5, 1.5, 0.65, 3),
-  (6, 1, 5.2, 5.2, 0.65, 3), (7, 1, 3.9, 3.9, 0.65, 3);
+  (6, 1, 5.2, 5.2, 0.65, 3), (7, 1, 3.9, 3.9, 0.65, 3), (8, 1, 5, 5, 0.65, 3);
 CREATE TABLE ProdutoAux (Produto INT PRIMARY KEY, VendaComBarra TINYINT DEFAULT 0, ReceitaAgronomica SMALLINT DEFAULT 0);
 CREATE TABLE ProdutoUnidade (Produto INT, UN VARCHAR(6) COLLATE NOCASE, Quantidade MONEY DEFAULT 1, QtdMinVenda MONEY DEFAULT 0,
   QtdMaxVenda MONEY DEFAULT 0, QtdMultiploVenda MONEY DEFAULT 0, PlataformaMinVenda TINYINT DEFAULT 0,
   PlataformaMaxVenda TINYINT DEFAULT 0, PlataformaQtdMultiplo TINYINT DEFAULT 0, PorcentagemToleranciaUnitaria MONEY,
   PRIMARY KEY (Produto, UN));
-INSERT INTO ProdutoUnidade (Produto, UN) VALUES (1, 'UN'), (2, 'UN'), (3, 'UN'), (4, 'KG'), (5, 'UN'), (6, 'L'), (7, 'L');
+INSERT INTO ProdutoUnidade (Produto, UN) VALUES (1, 'UN'), (2, 'UN'), (3, 'UN'), (4, 'KG'), (5, 'UN'), (6, 'L'), (7, 'L'), (8, 'UN');
 CREATE TABLE ProdutoBarra (Barra VARCHAR(20) COLLATE NOCASE PRIMARY KEY, Produto INT, Quantidade MONEY DEFAULT 1,
   UnidadeBarra VARCHAR(6) COLLATE NOCASE, IgnorarNFe TINYINT DEFAULT 0);
 INSERT INTO ProdutoBarra (Barra, Produto, UnidadeBarra) VALUES ('7891000100103', 1, 'UN'), ('7891000200209', 2, 'UN'),
-  ('7891000300305', 3, 'UN'), ('7891000400401', 4, 'KG'), ('7891000500507', 5, 'UN');
+  ('7891000300305', 3, 'UN'), ('7891000400401', 4, 'KG'), ('7891000500507', 5, 'UN'),
+  ('7891000800805', 8, 'UN');
 CREATE TABLE ProdutoCreditoST (Filial INT, Produto INT, ST MONEY, QuantidadeAtual MONEY);
 CREATE TABLE ProdutoUF (Controle INT PRIMARY KEY, Produto INT, UF VARCHAR(2) COLLATE NOCASE,
   CodigoBeneficioFiscal VARCHAR(10) COLLATE NOCASE, CSTBenef VARCHAR(3) COLLATE NOCASE);
@@ -200,7 +202,8 @@ CREATE TABLE TabelaCST_IBS_CBS (Codigo VARCHAR(5) COLLATE NOCASE PRIMARY KEY, De
 -- Pagamento: condições (dinheiro, cartão, PIX, cheque), tipos de conta, portadores e convênios bancários.
 CREATE TABLE TipoContasGeral (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, TipoAcao INT DEFAULT 0,
   Grupo TINYINT DEFAULT 0, ImprimeBoleto TINYINT DEFAULT 0);
-INSERT INTO TipoContasGeral VALUES (1, 'DINHEIRO', 0, 1, 0), (2, 'CARTAO', 0, 2, 0), (3, 'PIX', 0, 3, 0), (4, 'CHEQUE', 0, 4, 0);
+INSERT INTO TipoContasGeral VALUES (1, 'DINHEIRO', 0, 1, 0), (2, 'CARTAO', 0, 2, 0), (3, 'PIX', 0, 3, 0), (4, 'CHEQUE', 0, 4, 0),
+  (11, 'BOLETO', 1, 1, 1);
 -- SmartPOS: the payments a terminal hands to the handheld POS, and the transactions the POS app writes back.
 CREATE TABLE TEFCaldaRioPOS (Controle VARCHAR(50) COLLATE NOCASE PRIMARY KEY, TEFTransacaoControle FLOAT, DataHora DATETIME,
   Terminal INT, TerminalSequencia INT, CondicaoPgto INT, Valor MONEY, Origem TINYINT DEFAULT 0, DataAlt DATETIME, OperadorAlt INT);
@@ -226,6 +229,9 @@ CREATE TABLE CondicoesPgto (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOC
 INSERT INTO CondicoesPgto (Codigo, Nome, IndiceFormaPgto, TipoContas, IndiceNFe, TipoCartao, PDVTeclaAtalho, PDVOrdem) VALUES
   (1, 'DINHEIRO', 3, 1, 1, 0, 'D', 1), (2, 'CARTAO CREDITO', 8, 2, 3, 3, 'C', 2), (3, 'PIX', 10, 3, 17, 122, 'P', 3),
   (4, 'CHEQUE', 2, 4, 2, 0, 'Q', 4);
+-- A prazo no boleto (30 e 60 dias): as parcelas viram títulos da retaguarda, cujo boleto sai depois da venda.
+INSERT INTO CondicoesPgto (Codigo, Nome, IndiceFormaPgto, TipoContas, IndiceNFe, TipoCartao, PDVTeclaAtalho, PDVOrdem, Parcelas, Dias1, Dias2)
+  VALUES (5, 'BOLETO 30/60', 5, 11, 15, 0, 'B', 5, 2, 30, 60);
 CREATE TABLE CondicoesPgtoValidacao (Guid UNIQUEIDENTIFIER PRIMARY KEY, CondicoesPgtoCodigo SMALLINT DEFAULT 0,
   Campo VARCHAR(50) COLLATE NOCASE DEFAULT '', Codigo VARCHAR(50) COLLATE NOCASE DEFAULT '');
 CREATE TABLE Convenio (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, PercDesconto MONEY DEFAULT 0,
@@ -266,7 +272,7 @@ INSERT INTO DranolixCobranca VALUES (1, 1, 0, '2025/01', 0, '2025/01/10', '23790
 -- Cliente, extrato e liquidação: listas de pesquisa, operador e tipos da liquidação, vale troco devolvido, contatos,
 -- permissões do formulário ExtratoCliente, CEP, e a sequência do procedimento RetornaIDTerminal.
 INSERT INTO ConfigRelatorio VALUES ('TIPOTROCO', '66'), ('TIPOPGTODINHEIRO', '1'), ('LiquidacaoMultiplaDeTitulos', '0'),
-  ('DiasMulta', '0'), ('DiasCarenciaJuro', '0');
+  ('DiasMulta', '0'), ('DiasCarenciaJuro', '0'), ('TerminalPDVGerarBoletoCaldaRio', '1');
 INSERT INTO ListaPesquisa (Codigo, NomeLista, Titulo, Base, Tabela, [FROM], [WHERE], WhereParam, Observacao, [ORDER], PesquisarPor, ListaGrande, FROMSQL, NDigitosPesquisa, [GROUP]) VALUES
   (2, 'FORCLI', 'Clientes', 'GERAL', 'Forcli', 'Forcli', 'Forcli.Inativo = 0', '', '', 'Forcli.Nome', 'Forcli.Nome', 0, '', 0, ''),
   (3, 'FILIAL', 'Filiais', 'CRP0001', 'Filial', 'Filial', 'Filial.Inativo = 0', '', '', 'Filial.Nome', 'Filial.Nome', 0, '', 0, ''),
