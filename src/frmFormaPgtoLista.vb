@@ -141,7 +141,6 @@ Public Class frmFormaPgtoLista
 
             .ReadOnly = True
             .DataPropertyName = "Identificador"
-            .Width = 0
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -171,7 +170,6 @@ Public Class frmFormaPgtoLista
 
             .ReadOnly = True
             .DataPropertyName = "Controle"
-            .Width = 0
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -186,7 +184,6 @@ Public Class frmFormaPgtoLista
 
             .ReadOnly = True
             .DataPropertyName = "CodigoTipoPago"
-            .Width = 0
             .Visible = False
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

@@ -21,7 +21,7 @@ Public Class CargaTestes
 
             Assert.Equal(2, Contar("select count(*) from Operador"))
             Assert.Equal(8, Contar("select count(*) from Produto"))
-            Assert.Equal(7, Contar("select count(*) from ListaPreco where Lista = 1"))
+            Assert.Equal(8, Contar("select count(*) from ListaPreco where Lista = 1"))
             Assert.Equal(1, Contar("select count(*) from PDVTerminal where ChaveRegistro = '" & Retaguarda.ChaveTerminal & "'"))
 
             Assert.True(Basico.ValidaOperador("1", "1"))

@@ -73,4 +73,64 @@ Public Class OutrosPagamentosTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A sale on the boleto condition (two instalments): once the upload sends it, the back office
+    ''' makes its title, and the boletos of the instalments are shown merged, or printed raw in mode 2.
+    ''' </summary>
+    <Theory, InlineData(0, "_tela.pdf"), InlineData(2, ".bin")>
+    Public Sub VendaNoBoletoImprimeOBoletoDeCadaParcelaDoTitulo(byTipoImpressao As Integer, byArquivo As String)
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpEnvio As New Timer With {.Interval = 300}
+            dbGeralLite.Execute("UPDATE PDVTerminal SET TipoImpressaoBoleto = " & byTipoImpressao)
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            glON = True
+            CaldaRio.PDV.glCommander.IDTerminal = 1
+            ' The upload's round (every 10 s after the login) while the boleto waits for it, which starts when
+            ' its form is activated (no window manager here does it); other dialogs are closed.
+            AddHandler vpEnvio.Tick, Sub()
+                                         CaldaRio.Threads.ProcessarThreadGeral()
+                                         For Each vpForm In Application.OpenForms.Cast(Of Form).Where(Function(vpF) vpF.Modal).ToList()
+                                             If TypeOf vpForm Is CaldaRio.frmBoletoGerar Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vpForm, {EventArgs.Empty}) Else vpForm.Close()
+                                         Next
+                                     End Sub
+            vpEnvio.Start()
+            Using vpTela = Vender("7891000100103", "12345678909")
+                Dim vpPagamento = Pagamento(vpTela)
+                PagamentoTestes.Pagar(vpPagamento, 0, 0, 0, 0, 24.9D)
+                vpPagamento.Finalizar(False, "65")
+            End Using
+
+            Dim vpControle = Caixa.Ler("SELECT Controle FROM Movimento WHERE ECFStatus = 12")(0)
+            Assert.Equal(2, Retaguarda.Ler("SELECT TituloParcelas.Valor FROM CRP0001..Titulo INNER JOIN CRP0001..TituloParcelas ON TituloParcelas.ControleTitulo = Titulo.Controle WHERE TituloParcelas.Tipo = 11 AND TituloParcelas.Valor = 12.45 AND Titulo.ControleNotaGuid = '" & vpControle & "'", "CRP0001").RecordCount)
+            Dim vpArquivo = Assert.Single(Directory.GetFiles(Path.Combine(vpCaixa.Pasta.Pasta, "spool"), "*" & byArquivo))
+            If byTipoImpressao = 0 Then
+                Assert.Equal(2, New iTextSharp.text.pdf.PdfReader(vpArquivo).NumberOfPages)
+            Else
+                ' The slips' printer text, then the cut (GS V B 0).
+                Dim vpTexto = Text.Encoding.GetEncoding(860).GetString(File.ReadAllBytes(vpArquivo))
+                Assert.Contains("PARCELA 2 DO TÍTULO", vpTexto)
+                Assert.EndsWith(ChrW(&H1D) & "VB" & ChrW(0), vpTexto)
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The guaraná's 10% holds on the Visa credit card of BIN 411111 only: chosen at F4, it discounts
+    ''' the item; the BIN of the first card is checked when the sale closes and kept on its payments,
+    ''' or the close is refused when that card is not one of the promotion's.
+    ''' </summary>
+    <Theory, InlineData(411111, "411111", 2), InlineData(522222, "", 0)>
+    Public Sub PromocaoScanntechDoCartaoConfereOBinAoFechar(byBin As Integer, byObsLivre As String, byECFStatus As Integer)
+        Using vpCaixa As New Caixa(), vpLista As New Responder(Of CaldaRio.frmFormaPgtoLista)(Sub(vpForm) vpForm.Confirmar())
+            dbGeralLite.Execute("UPDATE ScanntechFormaPgtoBins SET Bin = " & byBin & "; UPDATE PDVTerminal SET TEFDedicado = 2")
+            CaldaRio.PDV.CarregaConfiguracaoTerminal()
+            Using vpTela = PagamentoTestes.Vender("7891000800805")
+                TEFTestes.Finalizar(vpTela, 0, 7.2D)
+
+                Assert.Equal({0.8D}, Itens("ValorDesconto"))
+                Assert.Equal(byObsLivre, Caixa.Ler("SELECT IFNULL(ObsLivre, '') FROM MovimentoCondicaoPgto")(0))
+                Assert.Equal(byECFStatus, CInt(Caixa.Ler("SELECT ECFStatus % 10 FROM Movimento")(0)))
+            End Using
+        End Using
+    End Sub
+
 End Class

@@ -19,7 +19,7 @@ Public Class TEFTestes
     ' Finishes the sale later (NFC-e not generated) with the amounts per line (D, C, P, Q); the
     ' receipts' printing may stop it, and a sale that ends stops at the next one's PausarThreads,
     ' since the fixture starts no background workers.
-    Private Shared Function Finalizar(byTela As CaldaRio.frmFrenteDeCaixaNova, ParamArray byValores() As Decimal) As CaldaRio.LayPagamento
+    Friend Shared Function Finalizar(byTela As CaldaRio.frmFrenteDeCaixaNova, ParamArray byValores() As Decimal) As CaldaRio.LayPagamento
         Dim vpPagamento = PagamentoTestes.Pagamento(byTela)
         PagamentoTestes.Pagar(vpPagamento, byValores)
         Try
