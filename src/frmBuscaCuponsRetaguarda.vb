@@ -33,7 +33,9 @@ Public Class frmBuscaCuponsRetaguarda
     Private Sub Copiar(ByVal byControle As String)
         For Each vpTabela In fTabelas
             Dim vpLinhas As New SQLiteData.RecordsetSQLite
-            If Not vpLinhas.OpenService("SELECT * FROM " & vpTabela(0) & " WHERE " & vpTabela(1) & " = '" & Replace(byControle, "'", "''") & "'", vpTabela(0), "CUPOMSMART", False, True) Then Return
+            ' The till's own columns: the back office's copy may hold more.
+            Dim vpColunas = String.Join(", ", NFCeGera.Ler(dbCupomLite, "SELECT name FROM pragma_table_info(@p0)", vpTabela(0)).Rows.Cast(Of DataRow).Select(Function(vpColuna) "[" & vpColuna(0).ToString & "]"))
+            If Not vpLinhas.OpenService("SELECT " & vpColunas & " FROM " & vpTabela(0) & " WHERE " & vpTabela(1) & " = '" & Replace(byControle, "'", "''") & "'", vpTabela(0), "CUPOMSMART", False, True) Then Return
             NFCeGera.Gravar(dbCupomLite, "DELETE FROM " & vpTabela(0) & " WHERE " & vpTabela(1) & " = @p0", byControle)
             Do While Not vpLinhas.EOF
                 vpLinhas.EndAdd()
