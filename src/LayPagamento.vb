@@ -226,6 +226,20 @@ Public Class LayPagamento
             Exit Sub
         End If
 
+        ' Each cheque line (IndiceFormaPgto 2) is registered on the back office (frmCheques), and the
+        ' vouchers a voucher line (6) takes are tied to the sale (frmValeTroco); either left undone
+        ' leaves the sale open here.
+        For Each vpLinha As layPagamentoItens In pnPagamento.Controls
+            If vpLinha.GetValor() > 0 And vpLinha.pbIndiceFormaPgto = 2 Then
+                glChequeCadastrado = False
+                Call New frmCheques With {.pbCodigoForcli = glTblMovimento("Forcli"), .pbValor = vpLinha.GetValor()}.ShowDialog()
+                If Not glChequeCadastrado Then Exit Sub
+            End If
+        Next
+        If pnPagamento.Controls.Cast(Of layPagamentoItens).Any(Function(vpPgto) vpPgto.GetValor() > 0 And vpPgto.pbIndiceFormaPgto = 6) Then
+            If New frmValeTroco With {.pbGuidNotaRetorno = glTblMovimento("Controle").ToString}.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End If
+
         If Not GravarPagamento(pnPagamento, byGerarNFCe, byModeloNFe) Then Exit Sub
 
         frmFrenteDeCaixaNova.LimpaCampos()

@@ -31,9 +31,10 @@ Public Class frmCheques
         If txtForcli.Text = 0 Then
             MsgBox("Cliente não informado!", vbInformation, "Mensagem")
             Close()
+            Exit Sub
         End If
 
-        If txtForcli.Tabela("TipoDocumento") = 1 Then 'cnpj
+        If txtForcli.Tabela("TipoDocumento") = 0 Then 'cnpj
             TipoDocumento1.SelectedIndex = 0
             txtCliente.Mascara = "__.___.___/____-__"
             txtCliente.Value = txtForcli.Tabela("Documento")
@@ -304,7 +305,7 @@ Public Class frmCheques
         End If
     End Sub
 
-    Private Sub txtBanco_LostFocus(sender As Object, e As EventArgs)
+    Private Sub txtBanco_LostFocus(sender As Object, e As EventArgs) Handles txtBanco.LostFocus
         On Error Resume Next
         txtConsultaCMC7.Text = RETORNACMC7(txtBanco.Text, txtAgencia.Text, txtConta.Text, txtCheque.Text, txtComp.Text, CLng(Mid(cmbTipoCheque.Items(cmbTipoCheque.SelectedIndex), 1, 1)))
         If Err.Number > 0 Then
@@ -318,8 +319,8 @@ Public Class frmCheques
         On Error GoTo 0
     End Sub
 
-    Private Sub txtBanco_TextChanged(sender As Object, e As EventArgs)
-        If Len(txtBanco) >= 30 Then
+    Private Sub txtBanco_TextChanged(sender As Object, e As EventArgs) Handles txtBanco.TextChanged
+        If Len(txtBanco.Text) >= 30 Then
             Dim C7 As String
             C7 = " "
             C7 = C7 & "<" 'inicio
@@ -924,7 +925,7 @@ Public Class frmCheques
             cmdListaCliente.Enabled = False
             TxtNomeCliente.Enabled = False
 
-            If txtForcli.Tabela("TipoDocumento") = 1 Then 'cnpj
+            If txtForcli.Tabela("TipoDocumento") = 0 Then 'cnpj
                 TipoDocumento1.SelectedIndex = 0
                 txtCliente.Mascara = "__.___.___/____-__"
                 txtCliente.Value = txtForcli.Tabela("Documento")

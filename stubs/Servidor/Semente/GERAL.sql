@@ -293,6 +293,15 @@ ALTER TABLE ValeTroco ADD OperadorRetorno INT DEFAULT 0;
 ALTER TABLE ValeTroco ADD ValorUtilizado MONEY DEFAULT 0;
 ALTER TABLE ValeTroco ADD DataAlt DATETIME;
 ALTER TABLE ValeTroco ADD OperadorAlt INT;
+-- Cheques da venda (frmCheques) e o vale troco como pagamento: a condição VALE TROCO e o vale 5001 da cliente 2.
+CREATE TABLE Cheques (Controle INT PRIMARY KEY, RecPag TINYINT, Filial INT, Documento VARCHAR(18) COLLATE NOCASE,
+  NomeEmitente VARCHAR(60) COLLATE NOCASE, Banco INT, Agencia INT, Conta FLOAT, Cheque INT, Comp INT, TipoCheque TINYINT, DataVcto DATETIME,
+  Observacao VARCHAR(200) COLLATE NOCASE, DataVctoOriginal DATETIME, Data DATETIME, Valor MONEY, CodigoForcli INT, Nome VARCHAR(60) COLLATE NOCASE,
+  Lote INT, BancoDestino INT, Serie VARCHAR(10) COLLATE NOCASE, CMC7 VARCHAR(40) COLLATE NOCASE, Convenio INT, DataAlt DATETIME, OperadorAlt INT);
+INSERT INTO CondicoesPgto (Codigo, Nome, IndiceFormaPgto, TipoContas, IndiceNFe, TipoCartao, PDVTeclaAtalho, PDVOrdem) VALUES
+  (5, 'VALE TROCO', 6, 0, 5, 0, 'V', 5);
+INSERT INTO ValeTroco (NumVale, Data, Filial, Caixa, Terminal, Forcli, Valor, Obs, GeradoPor, OperadorEmissao, GuidNotaEmissao)
+  VALUES (5001, '2025/01/02', 1, 1, 1, 2, 20, '', '2', 1, 'b6a7f1d2-0c3e-4d5f-8a9b-1c2d3e4f5a6b');
 CREATE TABLE CRPEmpresa (Codigo INT PRIMARY KEY, EmpresaCTB INT DEFAULT 0, ContaJuroR INT DEFAULT 0, ContaJuroP INT DEFAULT 0);
 INSERT INTO CRPEmpresa (Codigo) VALUES (1);
 CREATE TABLE Situacao (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE);
