@@ -81,6 +81,10 @@ Public Class frmLiquidacaoCadastro
             txtDataPgto.Focus()
             Exit Sub
         End If
+        ' The credit voucher type takes the vouchers tied to this terminal's key (frmValeTroco); Gravacao redeems them.
+        If Val(cmbTipo.Text) = glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "TIPOBAIXAVALECREDITO", dbGeralLite), "**") Then
+            If New frmValeTroco With {.pbGuidNotaRetorno = glTblPDVTerminal("ChaveRegistro")}.ShowDialog() <> DialogResult.OK Then Exit Sub
+        End If
 
         lReg.Add("", Nothing, Recordset.TP.Auto)
         lReg.Add("IDTerminal", glCommander.IDTerminal, Recordset.TP.NUMERO)

@@ -67,6 +67,41 @@ Public Class ExtratoTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 1002/2 left at 15,00 and paid with the credit voucher type (5) and voucher 5001 of 20,00: the
+    ''' voucher is used for 15,00 and the 5,00 of change (minimum 1) issue a new voucher, printed.
+    ''' </summary>
+    <Fact>
+    Public Sub LiquidacaoComValeCreditoEmiteValeDoTroco()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos(), vpTela = Extrato()
+            Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO TituloParcelas (Controle, ControleTitulo, Parcela, Tipo, Valor) VALUES (90, 2, 2, 1, 35)", "CRP0001", Guid.NewGuid))
+            vpTela.Consultar()
+            vpTela.grd.Rows(2).Cells("PgtoComJuro").Value = True
+            CaldaRio.PDV.glValorMininoValeTroco = 1
+            vpDialogos.Responder(Of CaldaRio.frmValeTroco)(Sub(vpForm)
+                                                                vpForm.txtNumero.Text = "5001"
+                                                                vpForm.AdicionaVale()
+                                                                vpForm.ProcessaEvento(Keys.F3)
+                                                            End Sub)
+            Dim vpManutencao = CaldaRio.My.MyProject.Forms.frmLiquidacaoManutencao
+            vpManutencao.pbDataPgto = Format(Today, "dd/MM/yyyy")
+            vpManutencao.Show()
+            Using vpPagamento As New CaldaRio.frmLiquidacaoCadastro
+                vpPagamento.Show()
+                vpPagamento.cmbTipo.SelectedItem = "5 - VALE CREDITO"
+                vpPagamento.txtValor.Value = 20
+                vpPagamento.cmdGravar.PerformClick()
+            End Using
+            Assert.Equal("5,00", vpManutencao.txtTroco.Text)
+            vpManutencao.Liquidar()
+
+            Assert.Equal(15D, CDec(CaldaRio.Tests.Retaguarda.Ler("SELECT ValorUtilizado FROM ValeTroco WHERE NumVale = 5001", "GERAL")(0)))
+            Dim vpNovo = CaldaRio.Tests.Retaguarda.Ler("SELECT Valor, Forcli, Obs FROM ValeTroco WHERE NumVale <> 5001", "GERAL")
+            Assert.Equal("5 2 Ref.: 5001", CDec(vpNovo(0)) & " " & vpNovo(1) & " " & vpNovo(2))
+            Assert.NotEmpty(Directory.GetFiles(Path.Combine(vpCaixa.Pasta.Pasta, "spool"), "*.pdf"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub JuroDeAtrasoEsperaACarenciaEAMultaOsDiasDeMulta()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()

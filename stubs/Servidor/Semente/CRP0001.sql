@@ -29,7 +29,7 @@ INSERT INTO Filial (Codigo, Nome, RazaoSocial, Endereco, Bairro, Cidade, CodigoC
 -- do cliente 2 (um vencido há 20 dias, dois a vencer e um pago), e as tabelas de trabalho do extrato e da liquidação.
 CREATE TABLE TipoContas (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE, Grupo TINYINT DEFAULT 0, TipoAcao INT DEFAULT 0,
   VendaCompra TINYINT DEFAULT 1, SolicitarDigitacaoCheque TINYINT DEFAULT 0);
-INSERT INTO TipoContas VALUES (1, 'DINHEIRO', 2, -1, 1, 0), (2, 'CARTAO', 2, -1, 1, 0), (3, 'PIX', 2, -1, 1, 0), (4, 'CHEQUE', 2, -1, 1, 1),
+INSERT INTO TipoContas VALUES (1, 'DINHEIRO', 2, -1, 1, 0), (2, 'CARTAO', 2, -1, 1, 0), (3, 'PIX', 2, -1, 1, 0), (4, 'CHEQUE', 2, -1, 1, 1), (5, 'VALE CREDITO', 2, -1, 1, 0),
   (10, 'VENDA A PRAZO', 1, 1, 1, 0), (60, 'DESCONTO', 2, -1, 1, 0), (65, 'JUROS', 3, 1, 1, 0),
   (66, 'TROCO', 3, 0, 1, 0);
 ALTER TABLE TipoContas ADD ImprimeBoleto TINYINT DEFAULT 0;

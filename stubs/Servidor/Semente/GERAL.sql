@@ -313,6 +313,9 @@ INSERT INTO CondicoesPgto (Codigo, Nome, IndiceFormaPgto, TipoContas, IndiceNFe,
   (6, 'VALE TROCO', 6, 0, 5, 0, 'V', 6);
 INSERT INTO ValeTroco (NumVale, Data, Filial, Caixa, Terminal, Forcli, Valor, Obs, GeradoPor, OperadorEmissao, GuidNotaEmissao)
   VALUES (5001, '2025/01/02', 1, 1, 1, 2, 20, '', '2', 1, 'b6a7f1d2-0c3e-4d5f-8a9b-1c2d3e4f5a6b');
+-- O vale crédito na liquidação (tipo 5) e o valor mínimo do troco que emite um vale.
+INSERT INTO TipoContasGeral (Codigo, Nome, TipoAcao, Grupo) VALUES (5, 'VALE CREDITO', 0, 5);
+INSERT INTO ConfigRelatorio VALUES ('TIPOBAIXAVALECREDITO', '5'), ('TerminalPDVValorMinimoVALETROCO', '1');
 CREATE TABLE CRPEmpresa (Codigo INT PRIMARY KEY, EmpresaCTB INT DEFAULT 0, ContaJuroR INT DEFAULT 0, ContaJuroP INT DEFAULT 0);
 INSERT INTO CRPEmpresa (Codigo) VALUES (1);
 CREATE TABLE Situacao (Codigo INT PRIMARY KEY, Nome VARCHAR(50) COLLATE NOCASE);
