@@ -60,6 +60,14 @@ Public Class Caixa
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The background workers a test started (Threads.IniciarThreads, which the next sale's start
+        ' lets run) stop with it, once a round under way ends, so they don't upload into later tests.
+        For Each vpNome In {"fTimerGeral", "fTimerVerificarVersao"}
+            Dim vpCampo = GetType(CaldaRio.Threads).GetField(vpNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+            Dim vpTimer = CType(vpCampo.GetValue(Nothing), Threading.Timer), vpFim As New Threading.ManualResetEvent(False)
+            If vpTimer IsNot Nothing AndAlso vpTimer.Dispose(vpFim) Then vpFim.WaitOne(30000)
+            vpCampo.SetValue(Nothing, Nothing)
+        Next
         Pasta.Dispose()
     End Sub
 End Class
