@@ -68,6 +68,8 @@ Public Class Caixa
             If vpTimer IsNot Nothing AndAlso vpTimer.Dispose(vpFim) Then vpFim.WaitOne(30000)
             vpCampo.SetValue(Nothing, Nothing)
         Next
+        ' Not paused, as the login leaves them.
+        CaldaRio.Threads.ContinuarThreads()
         Pasta.Dispose()
     End Sub
 End Class
