@@ -349,13 +349,7 @@ Module PDV
     ''' the coupon waits for frmNFCeManutencao's Gerar Cupom TEF.
     ''' </summary>
     Public Sub GerarCupomTEFTransacao(ByVal byControle As String)
-        Dim vpTEF As New DataTable
-        Using vpCmd As New SQLiteCommand("SELECT Valor, NomeModalidade FROM TEFTransacao WHERE Controle = @Controle AND ControleOrigem IN ('999999999', '999999998')", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
-            vpCmd.Parameters.AddWithValue("@Controle", byControle)
-            Using vpLeitor = vpCmd.ExecuteReader()
-                vpTEF.Load(vpLeitor)
-            End Using
-        End Using
+        Dim vpTEF = NFCeGera.Ler(dbCupomLite, "SELECT Valor, NomeModalidade FROM TEFTransacao WHERE Controle = @p0 AND ControleOrigem IN ('999999999', '999999998')", byControle)
         If vpTEF.Rows.Count = 0 Or glEmVenda Then Exit Sub
 
         If Not GravarMovimento(True) Then Exit Sub
