@@ -384,6 +384,56 @@ Partial Public Class frmCliente
         If fTipo = "" And txtCodigo.Value <> fCodigo Then MostraDados()
     End Sub
 
+    ''' <summary>Enter in Código shows that customer, as leaving the field does.</summary>
+    Private Sub txtCodigo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCodigo.KeyDown
+        If e.KeyCode = Keys.Enter Then txtCodigo_LostFocus(sender, e)
+    End Sub
+
+    Private Sub txtCodigo_GotFocus(sender As Object, e As EventArgs) Handles txtCodigo.GotFocus
+        txtCodigo.SelecionaTexto()
+    End Sub
+
+    ''' <summary>The fields without SimularEnter move on with Enter here.</summary>
+    Private Sub txtNome_KeyDown(sender As Object, e As KeyEventArgs) Handles txtNome.KeyDown, txtRazaoSocial.KeyDown, txtPais.KeyDown, txtCEP.KeyDown
+        If e.KeyCode <> Keys.Enter Then Exit Sub
+        e.SuppressKeyPress = True
+        SelectNextControl(sender, True, True, True, True)
+    End Sub
+
+    ''' <summary>The company name starts as the name, as Gravar saves it when left empty.</summary>
+    Private Sub txtRazaoSocial_GotFocus(sender As Object, e As EventArgs) Handles txtRazaoSocial.GotFocus
+        If Trim(txtRazaoSocial.Text) = "" Then txtRazaoSocial.Text = Trim(txtNome.Text)
+    End Sub
+
+    ''' <summary>A CNPJ (1) or CPF (2) typed in a new or changed record is checked on leaving (the check tells the operator).</summary>
+    Private Sub txtDocumento_LostFocus(sender As Object, e As EventArgs) Handles txtDocumento.LostFocus
+        If fTipo <> "" And cmbTipoDocumento.SelectedIndex < 2 Then VerificaCGC_CPF(cmbTipoDocumento.SelectedIndex, (txtDocumento.Text))
+    End Sub
+
+    Private Sub txtCodigo_Click(sender As Object, e As EventArgs) Handles txtCodigo.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o código do cliente", txtCodigo)
+    End Sub
+
+    Private Sub txtDocumento_Click(sender As Object, e As EventArgs) Handles txtDocumento.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o CPF/CNPJ", txtDocumento)
+    End Sub
+
+    Private Sub txtCEP_Click(sender As Object, e As EventArgs) Handles txtCEP.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o CEP", txtCEP)
+    End Sub
+
+    Private Sub txtCidade_Click(sender As Object, e As EventArgs) Handles txtCidade.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o código da cidade", txtCidade)
+    End Sub
+
+    Private Sub txtPais_Click(sender As Object, e As EventArgs) Handles txtPais.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o código do país", txtPais)
+    End Sub
+
+    Private Sub txtNome_Click(sender As Object, e As EventArgs) Handles txtNome.Click, txtRG.Click, txtEndereco.Click, txtNumeroEndereco.Click, txtBairro.Click, txtUF.Click, txtFone.Click, txtOBS.Click
+        PDV.AbrirTecladoVirtual()
+    End Sub
+
     Private Sub txtCidade_LostFocus(sender As Object, e As EventArgs) Handles txtCidade.LostFocus
         txtCidade.ProcuraCadastro()
         If txtCidade.Existe Then txtUF.Text = txtCidade.Tabela("UF")

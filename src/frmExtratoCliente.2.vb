@@ -23,6 +23,18 @@ Partial Public Class frmExtratoCliente
     End Sub
 #End Region
 
+    Private Sub txtFilial_Click(sender As Object, e As EventArgs) Handles txtFilial.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o código da filial", txtFilial)
+    End Sub
+
+    Private Sub txtForcli_Click(sender As Object, e As EventArgs) Handles txtForcli.Click
+        PDV.AbrirTecladoNumerico(False, "Digite o código do cliente", txtForcli)
+    End Sub
+
+    Private Sub txtDataI_Click(sender As Object, e As EventArgs) Handles txtDataI.Click, txtDataF.Click
+        PDV.AbrirTecladoVirtual()
+    End Sub
+
     Private Sub frmExtratoCliente_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         fAtivo = False

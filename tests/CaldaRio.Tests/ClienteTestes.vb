@@ -46,6 +46,17 @@ Public Class ClienteTestes
     End Sub
 
     <Fact>
+    Public Sub EnterNoCodigoMostraOCliente()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpTela As New CaldaRio.frmCliente
+            glON = True
+            vpTela.Show()
+            vpTela.txtCodigo.Text = "2"
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vpTela.txtCodigo, {New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("MARIA DA SILVA", vpTela.txtNome.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ContatoAdicionadoApareceNaListaDeContatosDoCliente()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(),
               vpDialogo As New Responder(Of CaldaRio.frmClienteAdicionarContato)(Sub(vpForm)
