@@ -195,6 +195,8 @@ Public Class LayPagamento
                 frmFrenteDeCaixaNova.txtCodigo.Focus()
 
             Case Else
+                ' A chord (Ctrl or Alt with a key) is no key of this screen.
+                If KeyCode > Keys.KeyCode Then Return False
                 For i = 0 To pnPagamento.Controls.Count - 1
                     If CType(pnPagamento.Controls(i), layPagamentoItens).pbTeclaAtalho = ChrW(KeyCode) Then
                         FocaLinha(i)

@@ -48,10 +48,10 @@ Public Class layPagamentoItens
 
     ''' <summary>
     ''' A typed amount that is not a number counts as zero; once the sale is finished (the lines are
-    ''' cleared with it) nothing is redrawn.
+    ''' cleared with it) or the line removed (DEL, while it had the focus) nothing is redrawn.
     ''' </summary>
     Private Sub txtValor_Validated(sender As Object, e As EventArgs) Handles txtValor.Validated
-        If Not PDV.glEmVenda Then Exit Sub
+        If Not PDV.glEmVenda Or Me.Parent Is Nothing Then Exit Sub
         SetValor(If(IsNumeric(txtValor.Text), CDec(txtValor.Text), 0), True, "")
         Pagamento.MostraDados(False)
     End Sub

@@ -91,6 +91,26 @@ Public Class PagamentoTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A Ctrl chord is no key of the screen, not even with a condition's letter (B); DEL on the
+    ''' line that has the focus removes it and redraws the totals.
+    ''' </summary>
+    <Fact>
+    Public Sub CtrlNaoFazNadaEDelRemoveALinhaComOFoco()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103", "7891000200209")
+            Dim vpPagamento = Pagamento(vpTela)
+            Pagar(vpPagamento, 20, 20)
+            Assert.False(vpPagamento.ProcessaEvento(Keys.Control Or Keys.B))
+            Assert.Equal(0, vpPagamento.pbPagamentoFocoPosicao)
+
+            vpPagamento.ProcessaEvento(Keys.Down)
+            vpPagamento.ProcessaEvento(Keys.Delete)
+
+            Assert.Equal(5, vpPagamento.pnPagamento.Controls.Count)
+            Assert.Equal(-13.39D, vpPagamento.pbTrocoFalta)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub F12DescontoNaVendaRateiaNosItensEAjustaOValorQueCobriaOTotal()
         Using vpCaixa As New Caixa(), vpDialogo As New Responder(Of CaldaRio.frmAcrescimoDesconto)(Sub(vpForm)
