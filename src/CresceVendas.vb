@@ -586,7 +586,7 @@ Public Class CresceVendas
 
         ' coupon is the sale's Controle, the same value EnviaCancelamento sends, so both calls
         ' refer to the same sale.
-        ' The total is the sale's computed total (TotalNotaCalc): a till's sale has no ValorNota.
+        ' The total is the sale's computed total (TotalNotaCalc).
         lCompra.payment = New Pagamento() With {.coupon = PDV.glTblMovimento("Controle"), .total = Format(PDV.glTblMovimento("TotalNotaCalc"), "###,##0.00"), .method = lMethod, .installments = lInstallments, .splits = lSplits, .[date] = DateTime.Now.ToString("yyyy-MM-ddTHH:mm:ss")}
 
         ' qtdDesconto adds up the quantities written into RefProduto by EnviaCompraInicial. The

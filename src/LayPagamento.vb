@@ -259,26 +259,29 @@ Public Class LayPagamento
         Dim vpControle As String = glTblMovimento("Controle").ToString
         Dim vpAcrescimo As Decimal
 
-        ' The conditions' surcharges become the sale's, spread over its items like any other.
+        ' The conditions' surcharges become the sale's, spread over its items like any other; the
+        ' sale's total (ValorNota) is what is paid for, after its discount and surcharges.
         vpAcrescimo = CondicaoPgtoGetAcrescimo(pnPagamento)
-        If vpAcrescimo > 0 Then
-            Using vpCmd As New SQLiteCommand("UPDATE Movimento SET ValorAcrescimo = IFNULL(ValorAcrescimo, 0) + @Acrescimo WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
-                vpCmd.Parameters.AddWithValue("@Acrescimo", CDbl(vpAcrescimo))
-                vpCmd.Parameters.AddWithValue("@Controle", vpControle)
-                vpCmd.ExecuteNonQuery()
-            End Using
-            RatearAcrescimo(vpControle)
-        End If
+        Using vpCmd As New SQLiteCommand("UPDATE Movimento SET ValorAcrescimo = IFNULL(ValorAcrescimo, 0) + @Acrescimo, ValorNota = @ValorNota WHERE Controle = @Controle", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+            vpCmd.Parameters.AddWithValue("@Acrescimo", CDbl(vpAcrescimo))
+            vpCmd.Parameters.AddWithValue("@ValorNota", CDbl(glTblMovimento("TotalNotaCalc") + vpAcrescimo))
+            vpCmd.Parameters.AddWithValue("@Controle", vpControle)
+            vpCmd.ExecuteNonQuery()
+        End Using
+        If vpAcrescimo > 0 Then RatearAcrescimo(vpControle)
 
         dbCupomLite.Execute("DELETE FROM MovimentoCondicaoPgto WHERE ItemControle = '" & Replace(vpControle, "'", "''") & "'")
         For Each vpLinha As layPagamentoItens In pnPagamento.Controls
             If vpLinha.GetValor() > 0 Then
-                Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, ObsLivre, DataAlt, OperadorAlt) VALUES (@Controle, @ItemControle, @CondicaoPgto, @Valor, 0, @ValorAcrescimo, 0, @ObsLivre, @DataAlt, @OperadorAlt)", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
+                ' The line falls due on the customer's due day, else the condition's first term (GravarParcelas counts the instalments from it).
+                Dim vpDataVcto As String = BuscarDataVcto(glTblMovimento("Forcli"), vpLinha.pbCondicaoPgto)
+                Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, DataVcto, ObsLivre, DataAlt, OperadorAlt) VALUES (@Controle, @ItemControle, @CondicaoPgto, @Valor, 0, @ValorAcrescimo, 0, @DataVcto, @ObsLivre, @DataAlt, @OperadorAlt)", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
                     vpCmd.Parameters.AddWithValue("@Controle", Guid.NewGuid.ToString)
                     vpCmd.Parameters.AddWithValue("@ItemControle", vpControle)
                     vpCmd.Parameters.AddWithValue("@CondicaoPgto", vpLinha.pbCondicaoPgto)
                     vpCmd.Parameters.AddWithValue("@Valor", CDbl(vpLinha.GetValor()))
                     vpCmd.Parameters.AddWithValue("@ValorAcrescimo", CDbl(vpLinha.GetAcrescimoCondicaoPgto()))
+                    vpCmd.Parameters.AddWithValue("@DataVcto", If(IsDate(vpDataVcto), CObj(Format(CDate(vpDataVcto), "yyyy/MM/dd")), DBNull.Value))
                     vpCmd.Parameters.AddWithValue("@ObsLivre", vpLinha.pbObsLivre)
                     vpCmd.Parameters.AddWithValue("@DataAlt", Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
                     vpCmd.Parameters.AddWithValue("@OperadorAlt", glCodigoOperador)

@@ -222,7 +222,7 @@ Partial Module PDV
                         ' A server total that differs from the charged total returns False, so the
                         ' payment is taken again. This happens when the dialog answers OK. Any
                         ' other answer falls through to True. The charged total is the sale's
-                        ' TotalNotaCalc (its ValorNota column is not written at the till).
+                        ' TotalNotaCalc.
                         glTblMovimento.Requery()
                         If Math.Round(CDbl(glTblMovimento("TotalNotaCalc")), 2) <> CDbl(tblMovimentoCupom("ValorNota")) Then
                             If MsgBoxNovo("NFe com divergência de valores devido ajuste da Classificação Tributária, necessário refazer cobrança.", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 2) = DialogResult.OK Then

@@ -364,6 +364,7 @@ Module PDV
 
         Using vpCmd As New SQLiteCommand("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, ObsLivre, DataAlt, OperadorAlt)" &
                                          " SELECT @Linha, @Movimento, Codigo, @Valor, 0, 0, 0, '', @DataAlt, @OperadorAlt FROM PDV.CondicoesPgto WHERE IndiceFormaPgto = @IndiceFormaPgto ORDER BY PDVOrdem, Codigo LIMIT 1;" &
+                                         " UPDATE Movimento SET ValorNota = @Valor WHERE Controle = @Movimento;" &
                                          " UPDATE TEFTransacao SET ControleOrigem = @Linha, StatusSincronizacao = 0, DataAlt = @DataAlt, OperadorAlt = @OperadorAlt WHERE Controle = @Controle;" &
                                          " UPDATE Movimento SET Forcli = @Forcli, DocumentoECF = (SELECT Documento FROM PDV.Forcli WHERE Codigo = @Forcli) WHERE Controle = @Movimento AND @Forcli <> 0", dbCupomLite.NetConnection, dbCupomLite.NetTransaction)
             vpCmd.Parameters.AddWithValue("@Linha", Guid.NewGuid.ToString)

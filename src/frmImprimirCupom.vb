@@ -12,7 +12,7 @@ Public Class frmImprimirCupom
     Private Sub frmImprimirCupom_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim vpSql = "SELECT MovimentoNFE.Controle, MovimentoNFE.NotaNFE AS Nota, MovimentoNFE.SerieNFE AS Serie, " &
                     " substr(MovimentoNFE.DataAlt, 9, 2) || '/' || substr(MovimentoNFE.DataAlt, 6, 2) || '/' || substr(MovimentoNFE.DataAlt, 1, 4) || substr(MovimentoNFE.DataAlt, 11, 6) AS Data," &
-                    " (SELECT ROUND(SUM(TotalItem), 2) FROM MovimentoItem WHERE MovimentoItem.ItemControle = MovimentoNFE.Controle) AS Valor, IFNULL(Movimento.DocumentoECF, '') AS Documento," &
+                    " Movimento.ValorNota AS Valor, IFNULL(Movimento.DocumentoECF, '') AS Documento," &
                     " CASE WHEN MovimentoNFE.StatusCancelar IN (3, 4, 6, 7) THEN 'Cancelada' WHEN MovimentoNFE.Status = 3 THEN 'Autorizada' WHEN MovimentoNFE.Status = 4 THEN 'Denegada'" &
                     " WHEN MovimentoNFE.Status = 2 THEN 'Rejeitada' WHEN MovimentoNFE.tpEmis = 9 OR MovimentoNFE.Status = 0 THEN 'Contingência' ELSE 'Não transmitida' END AS Situacao" &
                     " FROM MovimentoNFE INNER JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle WHERE MovimentoNFE.ModeloNFE = 65 AND MovimentoNFE.Terminal = @p0" &

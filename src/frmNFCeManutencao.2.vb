@@ -463,7 +463,7 @@ Partial Public Class frmNFCeManutencao
 
         Dim vpSql = "SELECT MovimentoNFE.Controle, MovimentoNFE.Controle AS ControleNFE, MovimentoNFE.NotaNFE AS Nota, MovimentoNFE.SerieNFE AS Serie," &
                     " substr(MovimentoNFE.DataNFE, 9, 2) || '/' || substr(MovimentoNFE.DataNFE, 6, 2) || '/' || substr(MovimentoNFE.DataNFE, 1, 4) AS Data, IFNULL(Movimento.Forcli, 0) AS Cliente," &
-                    " (SELECT ROUND(SUM(TotalItem), 2) FROM MovimentoItem WHERE MovimentoItem.ItemControle = MovimentoNFE.Controle) AS Valor," &
+                    " Movimento.ValorNota AS Valor," &
                     " MovimentoNFE.Status, IFNULL(MovimentoNFE.StatusCancelar, 0) AS StatusCancelar, MovimentoNFE.tpEmis, MovimentoNFE.Chave, MovimentoNFE.Protocolo, IFNULL(MovimentoNFE.MensagemErro, '') AS MensagemErro" &
                     " FROM MovimentoNFE LEFT JOIN Movimento ON Movimento.Controle = MovimentoNFE.Controle" &
                     " WHERE MovimentoNFE.Terminal = @p0 AND MovimentoNFE.DataNFE BETWEEN @p1 AND @p2 AND (@p3 = 0 OR Movimento.Forcli = @p3) AND (@p4 = 0 OR MovimentoNFE.NotaNFE = @p4)" &

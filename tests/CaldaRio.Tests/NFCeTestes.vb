@@ -9,7 +9,7 @@ Imports CaldaRio.SQLiteFunctions
 ''' </summary>
 Public Class NFCeTestes
 
-    ''' <summary>The items by barcode and one payment row (condition, value, change); returns the sale's Controle.</summary>
+    ''' <summary>The items by barcode, one payment row (condition, value, change) and the sale's total; returns the sale's Controle.</summary>
     Private Function Vender(ByVal byCaixa As Caixa, ByVal byPagamento As Integer, ByVal byValor As Decimal, ByVal byTroco As Decimal, ParamArray byBarras() As String) As String
         Dim vpTela = byCaixa.Tela()
         For Each vpBarra In byBarras
@@ -18,7 +18,8 @@ Public Class NFCeTestes
         Next
         Dim vpControle = CaldaRio.PDV.glTblMovimento("Controle").ToString
         Executar("INSERT INTO MovimentoCondicaoPgto (Controle, ItemControle, CondicaoPgto, Valor, ValorDesconto, ValorAcrescimo, Troco, DataAlt, OperadorAlt)" &
-                 " VALUES (@p0, @p1, @p2, @p3, 0, 0, @p4, '2026/01/01 00:00:00.000', 1)", Guid.NewGuid.ToString, vpControle, byPagamento, byValor, byTroco)
+                 " VALUES (@p0, @p1, @p2, @p3, 0, 0, @p4, '2026/01/01 00:00:00.000', 1);" &
+                 " UPDATE Movimento SET ValorNota = (SELECT SUM(TotalItem) FROM MovimentoItem WHERE ItemControle = @p1) WHERE Controle = @p1", Guid.NewGuid.ToString, vpControle, byPagamento, byValor, byTroco)
         Return vpControle
     End Function
 

@@ -113,6 +113,19 @@ Public Class OutrosPagamentosTestes
         End Using
     End Sub
 
+    ''' <summary>The boleto's instalments fall due at the condition's 30 and 60 days for a customer with no due day.</summary>
+    <Fact>
+    Public Sub BoletoVenceNosDiasDaCondicao()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("7891000100103")
+            dbCupomLite.Execute("UPDATE Movimento SET Forcli = 3")
+            Dim vpPagamento = Pagamento(vpTela)
+            PagamentoTestes.Pagar(vpPagamento, 0, 0, 0, 0, 24.9D)
+            PagamentoTestes.Finalizar(vpPagamento)
+
+            Assert.Equal({Today.AddDays(30), Today.AddDays(60)}, Caixa.Ler("SELECT DataVcto FROM MovimentoParcelas ORDER BY Parcela").DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) CDate(vpLinha(0))).ToArray())
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The guaraná's 10% holds on the Visa credit card of BIN 411111 only: chosen at F4, it discounts
     ''' the item; the BIN of the first card is checked when the sale closes and kept on its payments,

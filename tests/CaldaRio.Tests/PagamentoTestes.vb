@@ -123,6 +123,10 @@ Public Class PagamentoTestes
             Assert.Equal(30D, vpPagamento.pbTotalAPagar)
             Assert.Equal(30D, CType(vpPagamento.pnPagamento.Controls(0), CaldaRio.layPagamentoItens).GetValor())
             Assert.Equal(3.39D, CDec(Caixa.Ler("SELECT SUM(ValorDescontoRateio) AS Total FROM MovimentoItem")("Total")))
+
+            ' The sale's total, after its discount, is kept with it.
+            Finalizar(vpPagamento)
+            Assert.Equal(30D, CDec(Caixa.Ler("SELECT ValorNota FROM Movimento")(0)))
         End Using
     End Sub
 
