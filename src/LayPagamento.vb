@@ -55,6 +55,11 @@ Public Class LayPagamento
         lblPago.ForeColor = glCaldaRioCorItens
 
         Pagamento_Load()
+        ' The item rows show the discounts it wrote (the club's), as the Scanntech promotion's do.
+        For I As Integer = 0 To frmFrenteDeCaixaNova.pnItens.Controls.Count - 1
+            CType(frmFrenteDeCaixaNova.pnItens.Controls(I), layItens).AtualizaDados()
+            If glTemMonitorCliente Then CType(frmMonitorCliente.pnItens.Controls(I), layItens).AtualizaDados()
+        Next
 
         CarregaCondicoes(pnPagamento)
         PosicionaLinhas()
