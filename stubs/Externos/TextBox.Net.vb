@@ -122,7 +122,17 @@ Namespace TextBox.Net
             If Obrigatorio AndAlso (texto = "" OrElse (ehNumeroValido AndAlso numero = 0)) Then Return Falha("O campo " & nome & " é obrigatório.")
             If texto <> "" AndAlso texto.Length < MinLength Then Return Falha("O campo " & nome & " deve ter no mínimo " & MinLength & " caracteres.")
             If ehNumeroValido AndAlso numero < 0 AndAlso Not PermiteNegativo Then Return Falha("O campo " & nome & " não pode ser negativo.")
+            ' A code of a local look-up (empty or 0 is none) must be found.
+            If TemPesquisa() AndAlso texto <> "" AndAlso Not (ehNumeroValido AndAlso numero = 0) Then
+                ProcuraCadastro()
+                If Not Existe Then Return Falha(nome & " " & texto & " não cadastrado.")
+            End If
             Return True
+        End Function
+
+        ' A look-up on the local base (SQLite, Sql); the central service's is asked by the forms themselves.
+        Private Function TemPesquisa() As Boolean
+            Return SQLite AndAlso Sql <> "" AndAlso Base IsNot Nothing
         End Function
 
         Private Function Falha(mensagem As String) As Boolean
@@ -176,7 +186,9 @@ Namespace TextBox.Net
             MyBase.OnEnter(e)
         End Sub
 
+        ' Leaving the field looks its code up (Existe, Tabela, txtNome).
         Protected Overrides Sub OnLeave(e As EventArgs)
+            If TemPesquisa() Then ProcuraCadastro()
             If Obrigatorio AndAlso Not BackColorObrigatorio.IsEmpty Then
                 BackColor = BackColorObrigatorio
             ElseIf Not BackColorNormal.IsEmpty Then
