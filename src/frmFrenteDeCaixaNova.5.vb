@@ -241,9 +241,10 @@ Partial Public Class frmFrenteDeCaixaNova
 
         ' A self-checkout of a shop with tabs reads a tab number (6 digits or fewer) to print and
         ' lock the tab; a plain self-checkout offers the fruit and vegetables picker to customers
-        ' who have no code to type.
+        ' who have no code to type, its button in front of the row of buttons it is placed over.
         PDV.glTerminalSelfCheckoutComComanda = PDV.glTerminalSelfCheckout = 1 And PDV.glComandaHabilitada
         cmdFrutasVerduras.Visible = PDV.glTerminalSelfCheckout = 1 And Not PDV.glTerminalSelfCheckoutComComanda
+        cmdFrutasVerduras.BringToFront()
 
         PDV.glBloquearFechamentoCXComandaAberto = False
         If PDV.glCommander.ValNull(MyExtensions.BuscaEntradaPadraoSQLite(PDV.glCommander, "TerminalPDVBloquearFechamentoCXComandaAberto", dbGeralLite), "**") = 1 Then PDV.glBloquearFechamentoCXComandaAberto = True

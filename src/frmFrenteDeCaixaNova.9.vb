@@ -242,6 +242,7 @@ MsgNFCe65:
             Dim oFormDetalhamento As New frmDetalhamentoProdutoSelf(glItemProduto, glItemDescricao, glItemQuantidadeCaixa & " " & glItemUnidade, glItemUnitario, Me.Height, Me.Width)
 
             oFormDetalhamento.ShowDialog()
+            oFormDetalhamento.Dispose()
         End If
 
         If glCodigoOperador = 0 Then

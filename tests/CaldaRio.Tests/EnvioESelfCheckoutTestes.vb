@@ -26,6 +26,15 @@ Public Class EnvioESelfCheckoutTestes
         Return vpControle
     End Function
 
+    ' The sale screen of a self-checkout terminal, as the carga leaves it.
+    Private Function SelfCheckout() As CaldaRio.frmFrenteDeCaixaNova
+        Dim vpTela = PagamentoTestes.Vender()
+        dbGeralLite.Execute("UPDATE PDVTerminal SET SelfCheckout = 1")
+        Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
+        vpTela.CarregaConfiguracoes()
+        Return vpTela
+    End Function
+
     ' A number read from the stand-in back office (CUPOMSMART unless said).
     Private Function Retaguarda(bySql As String, Optional byBase As String = "CUPOMSMART") As Integer
         Return CInt(CaldaRio.Tests.Retaguarda.Ler(bySql, byBase)(0))
@@ -114,10 +123,7 @@ Public Class EnvioESelfCheckoutTestes
     ''' </summary>
     <Fact>
     Public Sub SelfCheckoutComCPFDoisItensEPagamentoNoPainelDoCliente()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = PagamentoTestes.Vender()
-            dbGeralLite.Execute("UPDATE PDVTerminal SET SelfCheckout = 1")
-            Assert.True(CaldaRio.PDV.CarregaConfiguracaoTerminal())
-            vpTela.CarregaConfiguracoes()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = SelfCheckout()
             Using vpDocumento As New CaldaRio.frmDocumentoSelfCheckout(True, True)
                 vpDocumento.Show()
                 vpDocumento.cmdSim.PerformClick()
@@ -130,6 +136,7 @@ Public Class EnvioESelfCheckoutTestes
             vpTela.txtCodigo.Text = "7891000100103"
             vpTela.AdicionarItem()
             Assert.True(vpTela.cmdFrutasVerduras.Visible)
+            Assert.True(vpTela.Controls.GetChildIndex(vpTela.cmdFrutasVerduras) < vpTela.Controls.GetChildIndex(vpTela.cmdAjuda))
             Dim vpPesados = CaldaRio.My.MyProject.Forms.frmProdutosPesados
             vpPesados.Show()
             Disparar(vpPesados.Controls(0).Controls(0), "OnClick", EventArgs.Empty)
@@ -141,6 +148,22 @@ Public Class EnvioESelfCheckoutTestes
 
             Assert.Equal("2 123.456.789-09 2", Caixa.Ler("SELECT Movimento.Forcli || ' ' || DocumentoDesconto || ' ' || COUNT(*) FROM Movimento JOIN MovimentoItem ON ItemControle = Movimento.Controle")(0))
             Assert.Equal(CDbl(Caixa.Ler("SELECT SUM(TotalItem) FROM MovimentoItem")(0)), CDbl(Caixa.Ler("SELECT Valor FROM MovimentoCondicaoPgto WHERE CondicaoPgto = 1")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Self-checkout: two items scanned in a row each come in, each shown in the product popup
+    ''' until it closes by itself.
+    ''' </summary>
+    <Fact>
+    Public Sub SelfCheckoutDuasLeiturasSeguidasEntramAsDuas()
+        Using vpCaixa As New Caixa(), vpTela = SelfCheckout()
+            For Each vpBarras In {"7891000100103", "7891000200209"}
+                vpTela.txtCodigo.Text = vpBarras
+                vpTela.AdicionarItem()
+            Next
+
+            Assert.Equal(2, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
         End Using
     End Sub
 
