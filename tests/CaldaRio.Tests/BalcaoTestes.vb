@@ -134,6 +134,28 @@ Public Class BalcaoTestes
     End Sub
 
     ''' <summary>
+    ''' A (Sim) on a marked pump row writes its calibration into the fuel book after the book's
+    ''' last row (Tipo 50) and takes the row off the pumps.
+    ''' </summary>
+    <Fact>
+    Public Sub ANoPostoGravaAAfericaoNoLivroEBaixaABomba()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
+            Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
+                vpBombas.Show()
+                For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                    vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = 1
+                Next
+                vpBombas.ProcessaEvento(Keys.A, Nothing)
+
+                Dim vpAfericao = Retaguarda("SELECT Controle, Tipo, Obs, Afericoes FROM LMCMovimento ORDER BY Controle DESC", "LMC0001")
+                Assert.Equal({"2", "50", "AfericaoCaldaRio", "15.898"}, {vpAfericao("Controle").ToString, vpAfericao("Tipo").ToString, vpAfericao("Obs").ToString, CDec(vpAfericao("Afericoes")).ToString(Globalization.CultureInfo.InvariantCulture)})
+                Assert.Equal("AF", Retaguarda("SELECT Status FROM MovimentoCombustivel WHERE Controle = 1")("Status"))
+                Assert.Equal(2, vpBombas.grd.RowCount)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The tab's total is what is to pay less gifts and discount; a split row (Rateio) pays its
     ''' share; the waiter's 10% (G) is truncated to cents and shown on top of the total.
     ''' </summary>

@@ -8,3 +8,5 @@ CREATE TABLE LMCBico (Bico VARCHAR(10) COLLATE NOCASE PRIMARY KEY, Tanque INT);
 INSERT INTO LMCBico VALUES ('01', 1), ('02', 2);
 CREATE TABLE LMCMovimento (Controle INT PRIMARY KEY, Combustivel INT, Tanque INT, Bico VARCHAR(10) COLLATE NOCASE, Data DATETIME,
   Afericoes MONEY DEFAULT 0, Tipo INT, Obs VARCHAR(100) COLLATE NOCASE, DataAlt DATETIME, OperadorAlt INT);
+-- O livro de um dia anterior, como a retaguarda que o mantém já o tem.
+INSERT INTO LMCMovimento (Controle, Combustivel, Tanque, Bico, Data, Afericoes) VALUES (1, 1, 1, '01', '2025/01/01 00:00:00.000', 0);
