@@ -8,7 +8,7 @@ CREATE TABLE Empresa (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, T
 INSERT INTO Empresa VALUES (1, 'CALDARIO TESTE LTDA', 3, 2, 11);
 
 CREATE TABLE ConfigRelatorio (Chave VARCHAR(200) COLLATE NOCASE PRIMARY KEY, Dado TEXT COLLATE NOCASE);
-INSERT INTO ConfigRelatorio VALUES ('SENHA BD', 'CALDARIO'), ('FilialProtocolo', '0'),
+INSERT INTO ConfigRelatorio VALUES ('SENHA BD', '1234'), ('FilialProtocolo', '0'),
   ('RodouPisCofinsAplicaNoProduto', '0'), ('TerminalPDVCaldaRioCargaRetaguarda', '0'),
   ('TerminalPDVCaldaRioNaoEnviarProdutosCategoria', ''), ('TerminalPDVCaminhoPastaCompumateServidor', 'C:\Compumate'),
   ('TerminalPDVOperadorSolicitarSenhaBiparBarra', '0'), ('TerminalPDVUtilizarUnidadeCodigoBarras', '0'),
