@@ -70,6 +70,9 @@ Public Class layItensPesados
             Exit Sub
         End If
 
+        ' Closed before it is disposed, so that the dialog's loop ends as a closed dialog's does and
+        ' the sale screen it disabled takes keys and touches again.
+        frmProdutosPesados.Close()
         frmProdutosPesados.Dispose()
 
 

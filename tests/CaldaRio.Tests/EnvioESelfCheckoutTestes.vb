@@ -152,18 +152,21 @@ Public Class EnvioESelfCheckoutTestes
     End Sub
 
     ''' <summary>
-    ''' Self-checkout: two items scanned in a row each come in, each shown in the product popup
-    ''' until it closes by itself.
+    ''' Self-checkout: two items scanned in a row each come in with its product popup, then one
+    ''' from the fruit and vegetables picker, after which the sale screen is enabled again.
     ''' </summary>
     <Fact>
-    Public Sub SelfCheckoutDuasLeiturasSeguidasEntramAsDuas()
-        Using vpCaixa As New Caixa(), vpTela = SelfCheckout()
+    Public Sub SelfCheckoutDuasLeiturasSeguidasEAsFrutasEntramTodas()
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos(), vpTela = SelfCheckout()
             For Each vpBarras In {"7891000100103", "7891000200209"}
                 vpTela.txtCodigo.Text = vpBarras
                 vpTela.AdicionarItem()
             Next
+            vpDialogos.Responder(Of CaldaRio.frmProdutosPesados)(Sub(vpPesados) Disparar(vpPesados.Controls(0).Controls(0), "OnClick", EventArgs.Empty))
+            vpTela.cmdFrutasVerduras.PerformClick()
 
-            Assert.Equal(2, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
+            Assert.Equal(3, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
+            Assert.True(vpTela.Enabled)
         End Using
     End Sub
 
