@@ -33,8 +33,9 @@ Public Class NFCeGera
 
     ''' <summary>
     ''' Builds and signs the note (keeping the XML already stored unless it was rejected) and,
-    ''' outside contingency, sends it with indSinc 1 and stores SEFAZ's answer. A contingency note
-    ''' (byContingencia, tpEmis 9) is only built and signed: it stays Status 0 until sent again.
+    ''' outside contingency, sends it with indSinc 1 and stores SEFAZ's answer. While the terminal is
+    ''' in contingency (byContingencia) it is only built and signed: a tpEmis 9 note stays Status 0
+    ''' until it is sent, as signed, once the terminal is out of contingency.
     ''' </summary>
     Public Sub ProcessarNFEModoSincrono(ByVal byControle As String, ByVal byDbCupom As ConnectionSQLite, ByVal byDbGeral As ConnectionSQLite, ByVal byContingencia As Boolean)
         Dim vpNota = Ler(byDbCupom, "SELECT MovimentoNFE.*, NFE.Xml FROM MovimentoNFE LEFT JOIN NFE ON NFE.Controle = MovimentoNFE.Controle WHERE MovimentoNFE.Controle = @p0", byControle).Rows(0)

@@ -203,7 +203,7 @@ Public Class ThreadsSerializadas
         Dim vpNotas = Ler(byDb, "SELECT Controle, tpEmis FROM MovimentoNFe WHERE Status IN (@Gerada, @Contingencia) AND Terminal = @Terminal ORDER BY NotaNFE", 8, 0, glCodigoTerminal)
         Do While Not vpNotas.EOF
             Dim vpNFCeGera As New NFCeGera
-            vpNFCeGera.ProcessarNFEModoSincrono(vpNotas("Controle").ToString, byDb, dbGeralLite, vpNotas("tpEmis") = 9)
+            vpNFCeGera.ProcessarNFEModoSincrono(vpNotas("Controle").ToString, byDb, dbGeralLite, glEmContingencia)
             vpNotas.MoveNext()
         Loop
     End Sub

@@ -551,7 +551,7 @@ Partial Public Class frmNFCeManutencao
             Dim vpControle = Replace(vpNota, "'", "")
             Dim vpLinha = NFCeGera.Ler(dbCupomLite, "SELECT Status, tpEmis FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)
             If {0, 1, 2, 5, 8}.Contains(CInt(vpLinha("Status"))) Then
-                Call New NFCeGera().ProcessarNFEModoSincrono(vpControle, dbCupomLite, dbGeralLite, vpLinha("tpEmis") = 9)
+                Call New NFCeGera().ProcessarNFEModoSincrono(vpControle, dbCupomLite, dbGeralLite, glEmContingencia)
             End If
             ProgressBar1.Value += 1
         Next
