@@ -117,7 +117,7 @@ Public Class NFCeGera
             Gravar(byDbCupom, "UPDATE MovimentoNFE SET ProtocoloCancelar = @p1, DataReciboCancelar = @p2 WHERE Controle = @p0", byControle,
                    CDbl(Campo(vpInfEvento, "nProt").InnerText), DataSQL(Campo(vpInfEvento, "dhRegEvento").InnerText))
         End If
-        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2, StatusSincronizacao = 0 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
         ' The sale's loyalty points and its purchase at the club (CresceVendas) are undone with it.
         PDV.PontosFidelizacao(byControle, "E")
         If PDV.glCresceVendasHabilitado Then Call New CresceVendas().Processa(CresceVendas.Tipo.Cancelamento, byControle)
@@ -232,7 +232,7 @@ Public Class NFCeGera
         End Select
         Gravar(byDbCupom, "UPDATE NFE SET " & byColuna & " = @p1, XMLDistribuicao = '<nfeProc xmlns=""" & NS & """ versao=""4.00"">' || Xml || @p2 || '</nfeProc>' WHERE Controle = @p0",
                byControle, byRetorno.OuterXml, byProtocolo.OuterXml)
-        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, Protocolo = @p2, DataProtocolo = @p3, MensagemErro = @p4 WHERE Controle = @p0", byControle, vpStatus,
+        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, Protocolo = @p2, DataProtocolo = @p3, MensagemErro = @p4, StatusSincronizacao = 0 WHERE Controle = @p0", byControle, vpStatus,
                CDbl(Campo(vpInfProt, "nProt").InnerText), DataSQL(Campo(vpInfProt, "dhRecbto").InnerText), Campo(vpInfProt, "cStat").InnerText & " - " & Campo(vpInfProt, "xMotivo").InnerText)
     End Sub
 
