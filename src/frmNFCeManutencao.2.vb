@@ -451,6 +451,8 @@ Partial Public Class frmNFCeManutencao
     ''' </summary>
     Private Sub AtualizaGrid()
         Dim vpStatus As New List(Of String), vpCancelar As New List(Of String)
+        ' The selected row and the ticked ones stay through the refresh (Timer1, every 5 s).
+        Dim vpAtual = If(grd.SelectedRows.Count = 0, "", grd.SelectedRows(0).Cells("Controle").Value.ToString), vpMarcados = getSelecao(True)
         If chkSincrono.Checked Then vpStatus.Add("0,1,5,6,7,8")
         If chkErro.Checked Then vpStatus.Add("2")
         If chkOk.Checked Then vpStatus.Add("3")
@@ -474,9 +476,12 @@ Partial Public Class frmNFCeManutencao
                                     CLng(Val(txtCliente.Text)), CLng(Val(txtNota.Text)))
         vpTabela.Columns.Add("Selecao", GetType(Boolean)).SetOrdinal(0)
         For Each vpLinha As DataRow In vpTabela.Rows
-            vpLinha("Selecao") = False
+            vpLinha("Selecao") = vpMarcados.Contains("'" & vpLinha("Controle").ToString & "'")
         Next
         grd.DataSource = vpTabela
+        For Each vpLinha As DataGridViewRow In grd.Rows
+            If vpLinha.Cells("Controle").Value.ToString = vpAtual Then grd.CurrentCell = vpLinha.Cells("Nota")
+        Next
         For Each vpColuna As DataGridViewColumn In grd.Columns
             vpColuna.ReadOnly = vpColuna.Name <> "Selecao"
         Next

@@ -245,6 +245,7 @@ Partial Class frmNFCeManutencao
         DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grd.RowHeadersDefaultCellStyle = DataGridViewCellStyle6
+        Me.grd.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grd.Size = New System.Drawing.Size(968, 264)
         Me.grd.TabIndex = 106
         Me.grd.TabStop = False
