@@ -45,11 +45,44 @@ Public Class EnvioESelfCheckoutTestes
 
             Assert.Equal(3, CInt(Caixa.Ler("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")(0)))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Controle = '" & vpControle & "'"))
+            ' Authorised after it was sent: the next round takes the protocol to the back office.
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Controle = '" & vpControle & "' AND Status = 3 AND Protocolo > 0"))
 
             Assert.Equal(13, CInt(Caixa.Ler("SELECT ECFStatus FROM Movimento WHERE Controle = '" & vpControle & "'")(0)))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM Movimento WHERE Controle = '" & vpControle & "' AND ECFStatus = 3"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoItem WHERE ItemControle = '" & vpControle & "'"))
             Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoCondicaoPgto WHERE ItemControle = '" & vpControle & "' AND Valor = 40 AND Troco = 15.1"))
+        End Using
+    End Sub
+
+    ''' <summary>A note issued in contingency waits while the terminal is in it and goes with the upload once it is out.</summary>
+    <Fact>
+    Public Sub NotaDeContingenciaVaiComOEnvioQuandoAContingenciaAcaba()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens(), vpTela = PagamentoTestes.Vender(),
+              vpContingencia As New CaldaRio.frmNFCeContingencia
+            vpContingencia.Show()
+            vpContingencia.txtJustificativa.Text = "SEFAZ fora do ar"
+            vpContingencia.cmdAtivar.PerformClick()
+            Dim vpControle = VendaPronta(vpTela)
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Assert.Equal("0 9", Caixa.Ler("SELECT Status || ' ' || tpEmis FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")(0))
+
+            vpContingencia.cmdDesativar.PerformClick()
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Assert.Equal(3, CInt(Caixa.Ler("SELECT Status FROM MovimentoNFe WHERE Controle = '" & vpControle & "'")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>A note cancelled after it was sent goes to the back office again with its cancellation.</summary>
+    <Fact>
+    Public Sub NotaCanceladaDepoisDoEnvioVaiDeNovoComOCancelamento()
+        Using vpCaixa As New Caixa(), vpServico As New Retaguarda(), vpSefaz As New Sefaz(), vpMensagens As New FecharMensagens(), vpTela = PagamentoTestes.Vender()
+            Dim vpControle = VendaPronta(vpTela)
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Call New CaldaRio.NFCeGera().CancelarNFCe(vpControle, 3, dbCupomLite, dbGeralLite)
+            CaldaRio.Threads.ProcessarThreadGeral()
+            Assert.Equal(1, Retaguarda("SELECT COUNT(*) FROM MovimentoNFe WHERE Controle = '" & vpControle & "' AND StatusCancelar = 3 AND ProtocoloCancelar > 0"))
         End Using
     End Sub
 

@@ -75,6 +75,8 @@ Public Class ManutencaoNFCeTestes
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpResponder As New Responder(Of CaldaRio.frmNFCeItens)(Sub(vpForm) vpItens = vpForm.grd.Rows.Count)
             Dim vpControle = Fechar(vpCaixa)
             Using vpTela = Abrir(vpControle)
+                ' The list is refreshed (Timer1) before the entry is chosen.
+                vpTela.cmdPesquisar.PerformClick()
                 vpTela.mniItens.PerformClick()
             End Using
         End Using
