@@ -33,8 +33,9 @@ Public Class NFCeGera
 
     ''' <summary>
     ''' Builds and signs the note (keeping the XML already stored unless it was rejected) and,
-    ''' outside contingency, sends it with indSinc 1 and stores SEFAZ's answer. A contingency note
-    ''' (byContingencia, tpEmis 9) is only built and signed: it stays Status 0 until sent again.
+    ''' outside contingency, sends it with indSinc 1 and stores SEFAZ's answer. While the terminal is
+    ''' in contingency (byContingencia) it is only built and signed: a tpEmis 9 note stays Status 0
+    ''' until it is sent, as signed, once the terminal is out of contingency.
     ''' </summary>
     Public Sub ProcessarNFEModoSincrono(ByVal byControle As String, ByVal byDbCupom As ConnectionSQLite, ByVal byDbGeral As ConnectionSQLite, ByVal byContingencia As Boolean)
         Dim vpNota = Ler(byDbCupom, "SELECT MovimentoNFE.*, NFE.Xml FROM MovimentoNFE LEFT JOIN NFE ON NFE.Controle = MovimentoNFE.Controle WHERE MovimentoNFE.Controle = @p0", byControle).Rows(0)
@@ -116,7 +117,7 @@ Public Class NFCeGera
             Gravar(byDbCupom, "UPDATE MovimentoNFE SET ProtocoloCancelar = @p1, DataReciboCancelar = @p2 WHERE Controle = @p0", byControle,
                    CDbl(Campo(vpInfEvento, "nProt").InnerText), DataSQL(Campo(vpInfEvento, "dhRegEvento").InnerText))
         End If
-        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
+        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, StatusCancelar = 3, DataHoraCancelar = @p2, StatusSincronizacao = 0 WHERE Controle = @p0", byControle, byStatus, Format(Now, "yyyy/MM/dd HH:mm:ss.fff"))
         ' The sale's loyalty points and its purchase at the club (CresceVendas) are undone with it.
         PDV.PontosFidelizacao(byControle, "E")
         If PDV.glCresceVendasHabilitado Then Call New CresceVendas().Processa(CresceVendas.Tipo.Cancelamento, byControle)
@@ -231,7 +232,7 @@ Public Class NFCeGera
         End Select
         Gravar(byDbCupom, "UPDATE NFE SET " & byColuna & " = @p1, XMLDistribuicao = '<nfeProc xmlns=""" & NS & """ versao=""4.00"">' || Xml || @p2 || '</nfeProc>' WHERE Controle = @p0",
                byControle, byRetorno.OuterXml, byProtocolo.OuterXml)
-        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, Protocolo = @p2, DataProtocolo = @p3, MensagemErro = @p4 WHERE Controle = @p0", byControle, vpStatus,
+        Gravar(byDbCupom, "UPDATE MovimentoNFE SET Status = @p1, Protocolo = @p2, DataProtocolo = @p3, MensagemErro = @p4, StatusSincronizacao = 0 WHERE Controle = @p0", byControle, vpStatus,
                CDbl(Campo(vpInfProt, "nProt").InnerText), DataSQL(Campo(vpInfProt, "dhRecbto").InnerText), Campo(vpInfProt, "cStat").InnerText & " - " & Campo(vpInfProt, "xMotivo").InnerText)
     End Sub
 
