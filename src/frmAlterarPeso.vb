@@ -121,6 +121,8 @@ Public Class frmAlterarPeso
 
     Private Sub frmAlterarPeso_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = Chr(27) Then
+            ' Closed before it is disposed, so the dialog ends and the sale screen takes keys again.
+            Me.Close()
             Me.Dispose()
         End If
     End Sub

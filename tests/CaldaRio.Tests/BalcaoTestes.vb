@@ -245,6 +245,17 @@ Public Class BalcaoTestes
         End Using
     End Sub
 
+    ''' <summary>Y as operator 0, then Esc: the weight screen ends and the sale screen takes keys again.</summary>
+    <Fact>
+    Public Sub EscNoYDevolveATelaDeVenda()
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos(), vpTela = Tela()
+            CaldaRio.PDV.glCodigoOperador = 0
+            vpDialogos.Responder(Of CaldaRio.frmAlterarPeso)(Sub(vpPeso) vpPeso.GetType.GetMethod("frmAlterarPeso_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso, New KeyPressEventArgs(Chr(27))}))
+            vpTela.ProcessaEvento(Keys.Y)
+            Assert.True(vpTela.Enabled)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
