@@ -200,7 +200,7 @@ Public Class ThreadsSerializadas
     ''' and not yet sent (Status 0) go to NFCeGera again, as FecharCupom sends them.
     ''' </summary>
     Private Sub RetransmitirNFCe(ByVal byDb As ConnectionSQLite)
-        Dim vpNotas = Ler(byDb, "SELECT Controle, tpEmis FROM MovimentoNFe WHERE Status IN (@Gerada, @Contingencia) AND Terminal = @Terminal ORDER BY NotaNFE", 8, 0, glCodigoTerminal)
+        Dim vpNotas = Ler(byDb, "SELECT Controle FROM MovimentoNFe WHERE Status IN (@Gerada, @Contingencia) AND Terminal = @Terminal ORDER BY NotaNFE", 8, 0, glCodigoTerminal)
         Do While Not vpNotas.EOF
             Dim vpNFCeGera As New NFCeGera
             vpNFCeGera.ProcessarNFEModoSincrono(vpNotas("Controle").ToString, byDb, dbGeralLite, glEmContingencia)

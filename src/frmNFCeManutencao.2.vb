@@ -554,7 +554,7 @@ Partial Public Class frmNFCeManutencao
         ProgressBar1.Maximum = vpLista.Length : ProgressBar1.Value = 0
         For Each vpNota In vpLista
             Dim vpControle = Replace(vpNota, "'", "")
-            Dim vpLinha = NFCeGera.Ler(dbCupomLite, "SELECT Status, tpEmis FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)
+            Dim vpLinha = NFCeGera.Ler(dbCupomLite, "SELECT Status FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)
             If {0, 1, 2, 5, 8}.Contains(CInt(vpLinha("Status"))) Then
                 Call New NFCeGera().ProcessarNFEModoSincrono(vpControle, dbCupomLite, dbGeralLite, glEmContingencia)
             End If

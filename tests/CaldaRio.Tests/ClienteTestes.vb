@@ -51,7 +51,7 @@ Public Class ClienteTestes
             glON = True
             vpTela.Show()
             vpTela.txtCodigo.Text = "2"
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vpTela.txtCodigo, {New KeyEventArgs(Keys.Enter)})
+            EnvioESelfCheckoutTestes.Disparar(vpTela.txtCodigo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
             Assert.Equal("MARIA DA SILVA", vpTela.txtNome.Text)
         End Using
     End Sub

@@ -8,7 +8,8 @@ Imports CaldaRio.SQLiteFunctions
 ''' </summary>
 Public Class EnvioESelfCheckoutTestes
 
-    Private Sub Disparar(byControle As Control, byEvento As String, byArgs As EventArgs)
+    ' An event raised through the control's own On<Event>, as a real key or click raises it.
+    Friend Shared Sub Disparar(byControle As Control, byEvento As String, byArgs As EventArgs)
         GetType(Control).GetMethod(byEvento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(byControle, {byArgs})
     End Sub
 
