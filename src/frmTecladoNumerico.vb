@@ -114,11 +114,14 @@ Public Class frmTecladoNumerico
             pbTela = Me.txtTela.Text
 
         End If
+        ' Each way out closes before it disposes, so the dialog ends and its owner takes keys again.
+        Me.Close()
         Me.Dispose()
 
     End Sub
     Public pbTela As String
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -131,6 +134,7 @@ Public Class frmTecladoNumerico
             txtTela.Text = BufferLeitura
             Me.TimerLeitorSerial.Enabled = False
             pbTela = txtTela.Text
+            Me.Close()
             Me.Dispose()
 
 

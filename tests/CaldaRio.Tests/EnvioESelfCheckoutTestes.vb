@@ -187,10 +187,11 @@ Public Class EnvioESelfCheckoutTestes
 
     ''' <summary>
     ''' Self-checkout: two items scanned in a row each come in with its product popup, then one
-    ''' from the fruit and vegetables picker, after which the sale screen is enabled again.
+    ''' from the fruit and vegetables picker and one typed on the code field's keypad, after each
+    ''' of which the sale screen is enabled again.
     ''' </summary>
     <Fact>
-    Public Sub SelfCheckoutDuasLeiturasSeguidasEAsFrutasEntramTodas()
+    Public Sub SelfCheckoutDuasLeiturasSeguidasAsFrutasEOTecladoEntramTodas()
         Using vpCaixa As New Caixa(), vpDialogos As New Dialogos(), vpTela = SelfCheckout()
             For Each vpBarras In {"7891000100103", "7891000200209"}
                 vpTela.txtCodigo.Text = vpBarras
@@ -198,8 +199,14 @@ Public Class EnvioESelfCheckoutTestes
             Next
             vpDialogos.Responder(Of CaldaRio.frmProdutosPesados)(Sub(vpPesados) Disparar(vpPesados.Controls(0).Controls(0), "OnClick", EventArgs.Empty))
             vpTela.cmdFrutasVerduras.PerformClick()
+            Assert.True(vpTela.Enabled)
+            vpDialogos.Responder(Of CaldaRio.frmTecladoNumerico)(Sub(vpTeclado)
+                                                                    vpTeclado.cmd5.PerformClick()
+                                                                    vpTeclado.cmdConfirmar.PerformClick()
+                                                                End Sub)
+            Disparar(vpTela.txtCodigo, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 
-            Assert.Equal(3, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
+            Assert.Equal(4, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
             Assert.True(vpTela.Enabled)
         End Using
     End Sub
