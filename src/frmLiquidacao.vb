@@ -46,6 +46,7 @@ Public Class frmLiquidacao
         ' once under Mono.
         Me.Hide()
         frmLiquidacaoManutencao.pbDataPgto = txtDataPgto.Text
+        frmLiquidacaoManutencao.pbValorLiquidar = txtValor.Value
         frmLiquidacaoManutencao.ShowDialog()
         Me.Close()
     End Sub

@@ -31,8 +31,11 @@ Public Class frmLiquidacaoCadastro
             txtComentario.Text = glCommander.ValNull(lData.Fields("Comentario"), "")
         Else
             SelecionaTipo(glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "TIPOPGTODINHEIRO", dbGeralLite), "**"))
-            ' AtualizaTotais returns what is still due (negative once paid in full).
-            txtValor.Value = Math.Max(frmLiquidacaoManutencao.AtualizaTotais(), 0)
+            ' AtualizaTotais returns what is still due (negative once paid in full); a settlement up to
+            ' a value proposes no more than what is left of it.
+            Dim cFalta As Decimal = frmLiquidacaoManutencao.AtualizaTotais()
+            If frmLiquidacaoManutencao.pbValorLiquidar > 0 Then cFalta = Math.Min(cFalta, frmLiquidacaoManutencao.pbValorLiquidar - CDec(frmLiquidacaoManutencao.txtPago.Text))
+            txtValor.Value = Math.Max(cFalta, 0)
             If frmLiquidacaoManutencao.pbDataPgto <> "" Then txtDataPgto.Text = frmLiquidacaoManutencao.pbDataPgto Else txtDataPgto.Text = Format(Today, "dd/MM/yyyy")
         End If
 

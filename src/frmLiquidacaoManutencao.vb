@@ -35,6 +35,8 @@ Partial Public Class frmLiquidacaoManutencao
     Public pbPortador As Long
     Public pbSituacao As Long
     Public pbDataPgto As String
+    ''' <summary>The amount frmLiquidacao settles (Até o Valor); 0 settles the marked total.</summary>
+    Public pbValorLiquidar As Decimal
     Public fTblAtualiza As New Recordset
     Public pbFiliais As String
     Private fGuid As Guid

@@ -102,6 +102,37 @@ Public Class ExtratoTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Até o Valor 150 marks 1001/1 (104,00) and 1001/2 (100,00); Liquidar goes through
+    ''' frmLiquidacao to the settlement, whose payment proposes 150,00: 1001/1 is paid in full and
+    ''' 54,00 of 1001/2 stay open.
+    ''' </summary>
+    <Fact>
+    Public Sub AteOValorLiquidaSoOValorInformado()
+        Dim vpProposto As Decimal
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}, vpTela = Extrato()
+            vpDialogos.Responder(Of Form)(Sub(vpValor)
+                                              vpValor.Controls.OfType(Of System.Windows.Forms.TextBox).Single.Text = "150"
+                                              vpValor.AcceptButton.PerformClick()
+                                          End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmLiquidacao)(Sub(vpForm) vpForm.cmdConfirmar.PerformClick())
+            vpDialogos.Responder(Of CaldaRio.frmLiquidacaoManutencao)(Sub(vpForm)
+                                                                          vpForm.cmdNovo.PerformClick()
+                                                                          vpForm.Liquidar()
+                                                                      End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmLiquidacaoCadastro)(Sub(vpForm)
+                                                                        vpProposto = CDec(vpForm.txtValor.Value)
+                                                                        vpForm.cmdGravar.PerformClick()
+                                                                    End Sub)
+            vpTela.cmdAteValor.PerformClick()
+            Assert.Equal(150D, CDec(vpTela.txtTotalLiquidar.Value))
+            vpTela.cmdLiquidar.PerformClick()
+
+            Assert.Equal(150D, vpProposto)
+            Assert.Equal({0D, 54D}, {vpTela.ValorTituloEmAberto(1, 1), vpTela.ValorTituloEmAberto(1, 2)})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub JuroDeAtrasoEsperaACarenciaEAMultaOsDiasDeMulta()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
