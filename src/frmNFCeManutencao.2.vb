@@ -564,10 +564,17 @@ Partial Public Class frmNFCeManutencao
         AtualizaGrid()
     End Sub
 
-    ''' <summary>Cancels the current note (NFCeGera.CancelarNFCe) after the CANCELAR CUPOM password.</summary>
+    ''' <summary>
+    ''' Cancels the current note (NFCeGera.CancelarNFCe) after the CANCELAR CUPOM password; a note
+    ''' already cancelled is left as it is.
+    ''' </summary>
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         If grd.CurrentRow Is Nothing Then Exit Sub
         Dim vpControle = grd.CurrentRow.Cells("Controle").Value.ToString
+        If glCommander.ValNull(NFCeGera.Ler(dbCupomLite, "SELECT StatusCancelar FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)("StatusCancelar"), "**") = 3 Then
+            MsgBox("NFC-e " & grd.CurrentRow.Cells("Nota").Value & " já cancelada.", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
         If MsgBox("Cancelar a NFC-e " & grd.CurrentRow.Cells("Nota").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem") <> MsgBoxResult.Yes Then Exit Sub
         If Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") = False Then Exit Sub
         Call New NFCeGera().CancelarNFCe(vpControle, grd.CurrentRow.Cells("Status").Value, dbCupomLite, dbGeralLite)

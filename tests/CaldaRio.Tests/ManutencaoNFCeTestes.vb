@@ -120,11 +120,13 @@ Public Class ManutencaoNFCeTestes
         End Using
     End Sub
 
+    ''' <summary>Cancelar cancels the note at SEFAZ; a second Cancelar on it leaves it cancelled.</summary>
     <Fact>
-    Public Sub CancelarPedeSenhaECancelaNaSefaz()
+    Public Sub CancelarPedeSenhaECancelaNaSefazUmaVez()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpSenha As New ConfirmarSenha("2", "2")
             Dim vpControle = Fechar(vpCaixa)
             Using vpTela = Abrir(vpControle)
+                vpTela.cmdCancelar.PerformClick()
                 vpTela.cmdCancelar.PerformClick()
             End Using
             Dim vpNota = Nota(vpControle)
