@@ -118,6 +118,8 @@ Public Class frmInicarVendaSelf
 
         ' KeyPreview is True, so Escape and Enter reach here even when a child control has focus.
         If e.KeyCode = Keys.Escape Then
+            ' Closed before it is disposed, so the dialog ends and the sale screen takes keys again.
+            Me.Close()
             Me.Dispose()
             Exit Sub
         End If

@@ -188,11 +188,14 @@ Public Class EnvioESelfCheckoutTestes
     ''' <summary>
     ''' Self-checkout: two items scanned in a row each come in with its product popup, then one
     ''' from the fruit and vegetables picker and one typed on the code field's keypad, after each
-    ''' of which the sale screen is enabled again.
+    ''' of which, and after Esc on the start screen, the sale screen is enabled again.
     ''' </summary>
     <Fact>
     Public Sub SelfCheckoutDuasLeiturasSeguidasAsFrutasEOTecladoEntramTodas()
         Using vpCaixa As New Caixa(), vpDialogos As New Dialogos(), vpTela = SelfCheckout()
+            vpDialogos.Responder(Of CaldaRio.frmInicarVendaSelf)(Sub(vpInicio) Disparar(vpInicio, "OnKeyDown", New KeyEventArgs(Keys.Escape)))
+            CaldaRio.PDV.SelfCheckoutIniciarVendas()
+            Assert.True(vpTela.Enabled)
             For Each vpBarras In {"7891000100103", "7891000200209"}
                 vpTela.txtCodigo.Text = vpBarras
                 vpTela.AdicionarItem()
