@@ -96,6 +96,8 @@ Public Class frmClienteContatos
 
         Gravacao()
 
+        ' Closed before it is disposed, so the dialog ends and the customer register takes keys again.
+        Me.Close()
         Me.Dispose()
 
     End Sub
@@ -840,6 +842,7 @@ Public Class frmClienteContatos
             Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             If Fechar() = True Then
+                Close()
                 Dispose()
             End If
         End If

@@ -56,25 +56,37 @@ Public Class ClienteTestes
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Contatos of customer 2 (Enter in Código, F5): a contact added there appears in the list and
+    ''' is written to the back office, and Salvar leaves the customer register taking keys again.
+    ''' </summary>
     <Fact>
-    Public Sub ContatoAdicionadoApareceNaListaDeContatosDoCliente()
-        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(),
-              vpDialogo As New Responder(Of CaldaRio.frmClienteAdicionarContato)(Sub(vpForm)
-                                                                                   vpForm.txtContato.Text = "ANA"
-                                                                                   vpForm.txtDDD.Text = "11"
-                                                                                   vpForm.txtFone.Text = "98888-7777"
-                                                                                   vpForm.chkWhatsApp.Checked = True
-                                                                                   vpForm.Gravacao()
-                                                                               End Sub),
-              vpContatos As New CaldaRio.frmClienteContatos With {.pbCodCliente = 2}
+    Public Sub ContatoAdicionadoApareceNaListaESalvarDevolveOCadastro()
+        Dim vpLinha As String = ""
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos(), vpTela As New CaldaRio.frmCliente
+            vpDialogos.Responder(Of CaldaRio.frmClienteAdicionarContato)(Sub(vpForm)
+                                                                             vpForm.txtContato.Text = "ANA"
+                                                                             vpForm.txtDDD.Text = "11"
+                                                                             vpForm.txtFone.Text = "98888-7777"
+                                                                             vpForm.chkWhatsApp.Checked = True
+                                                                             vpForm.Gravacao()
+                                                                         End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmClienteContatos)(Sub(vpContatos)
+                                                                     vpContatos.cmdAdicionar.PerformClick()
+                                                                     Dim vpCelulas = vpContatos.grdGridContatos.Rows(0).Cells
+                                                                     vpLinha = vpContatos.grdGridContatos.RowCount & " " & vpCelulas("Contato").Value & " " & vpCelulas("WhatsApp").Value
+                                                                     vpContatos.cmdSalvar.PerformClick()
+                                                                 End Sub)
             glON = True
-            vpContatos.Show()
-            vpContatos.cmdAdicionar.PerformClick()
+            vpTela.Show()
+            vpTela.txtCodigo.Text = "2"
+            EnvioESelfCheckoutTestes.Disparar(vpTela.txtCodigo, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            vpTela.ProcessaEvento(Keys.F5)
+            vpTela.cmdContatos.PerformClick()
 
-            Assert.Equal(1, vpContatos.grdGridContatos.RowCount)
-            Assert.Equal("ANA", vpContatos.grdGridContatos.Rows(0).Cells("Contato").Value)
-            Assert.Equal(True, vpContatos.grdGridContatos.Rows(0).Cells("WhatsApp").Value)
+            Assert.Equal("1 ANA True", vpLinha)
             Assert.Equal("5511988887777", String.Concat(Retaguarda("SELECT DDI, DDD, Fone FROM Contato WHERE OrigemCodigo = 2", "GERAL").DataTable.Rows(0).ItemArray))
+            Assert.True(vpTela.Enabled)
         End Using
     End Sub
 
