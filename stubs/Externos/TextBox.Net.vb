@@ -22,6 +22,7 @@ Namespace TextBox.Net
         End Enum
 
         Private _mascara As String = ""
+        Private _destinoFoco As Control
 
         Public Property TipoCampo As TipoCampoConstants
         Public Property CasasDecimais As Byte
@@ -122,12 +123,16 @@ Namespace TextBox.Net
             If Obrigatorio AndAlso (texto = "" OrElse (ehNumeroValido AndAlso numero = 0)) Then Return Falha("O campo " & nome & " é obrigatório.")
             If texto <> "" AndAlso texto.Length < MinLength Then Return Falha("O campo " & nome & " deve ter no mínimo " & MinLength & " caracteres.")
             If ehNumeroValido AndAlso numero < 0 AndAlso Not PermiteNegativo Then Return Falha("O campo " & nome & " não pode ser negativo.")
-            ' A code of a local look-up (empty or 0 is none) must be found.
-            If TemPesquisa() AndAlso texto <> "" AndAlso Not (ehNumeroValido AndAlso numero = 0) Then
-                ProcuraCadastro()
-                If Not Existe Then Return Falha(nome & " " & texto & " não cadastrado.")
-            End If
+            If NaoEncontrado() Then Return Falha(nome & " " & texto & " não cadastrado.")
             Return True
+        End Function
+
+        ' A code of a local look-up (empty or 0 is none) that is not found.
+        Private Function NaoEncontrado() As Boolean
+            Dim numero As Decimal
+            If Not TemPesquisa() OrElse Conteudo() = "" OrElse (EhNumero AndAlso _mascara = "" AndAlso Decimal.TryParse(Text, NumberStyles.Number, CultureInfo.CurrentCulture, numero) AndAlso numero = 0) Then Return False
+            ProcuraCadastro()
+            Return Not Existe
         End Function
 
         ' A look-up on the local base (SQLite, Sql); the central service's is asked by the forms themselves.
@@ -195,6 +200,23 @@ Namespace TextBox.Net
                 BackColor = BackColorNormal
             End If
             MyBase.OnLeave(e)
+        End Sub
+
+        ' WM_KILLFOCUS: wParam is the window that takes the focus.
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If m.Msg = &H8 Then _destinoFoco = Control.FromHandle(m.WParam)
+            MyBase.WndProc(m)
+        End Sub
+
+        ' A local look-up's code is looked up before the form's LostFocus handlers read its row (Tabela), and LostFocus
+        ' is not raised for a code not found: going to another control of the form, Verifica refuses it (its message,
+        ' the focus back); going out of the form (closing it, a message box) nothing is said.
+        Protected Overrides Sub OnLostFocus(e As EventArgs)
+            If NaoEncontrado() Then
+                If _destinoFoco IsNot Nothing AndAlso _destinoFoco.FindForm() Is FindForm() Then Verifica()
+                Return
+            End If
+            MyBase.OnLostFocus(e)
         End Sub
 
         ' After the form's own handlers: Enter moves to the next control when SimularEnter.

@@ -298,6 +298,9 @@ Public Class Dialogos
             End Try
         Else
             Mensagens.Add(byForm.Text)
+            ' Mono's MessageBox draws its text: it is read from the form.
+            Dim vpCampo = byForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If vpCampo IsNot Nothing Then Mensagens.Add(CStr(vpCampo.GetValue(byForm)))
             Mensagens.AddRange(Todos(byForm).Select(Function(vpControle) vpControle.Text.Trim).Where(Function(vpTexto) vpTexto <> ""))
             Dim vpBotao = Todos(byForm).OfType(Of Button).FirstOrDefault(Function(vpB) vpB.DialogResult = DialogResult.Yes OrElse vpB.DialogResult = DialogResult.OK OrElse {"Yes", "Sim", "OK"}.Contains(vpB.Text.Replace("&", "")))
             If Sim AndAlso vpBotao IsNot Nothing Then vpBotao.PerformClick()

@@ -145,6 +145,26 @@ Public Class PagamentoTestes
         End Using
     End Sub
 
+    ''' <summary>F2, a carrier that is not in the base: leaving its field refuses it as a seller is, and the form stays open on it.</summary>
+    <Fact>
+    Public Sub F2TransportadoraNaoCadastradaERecusadaAoSairDoCampo()
+        Dim vpCampo As String = ""
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos(), vpTela = Vender("7891000100103")
+            vpDialogos.Responder(Of CaldaRio.frmOutrosDados)(Sub(vpForm)
+                                                                 vpForm.txtTransportadora.Focus()
+                                                                 vpForm.txtTransportadora.Text = "55"
+                                                                 vpForm.SelectNextControl(vpForm.txtTransportadora, True, True, True, True)
+                                                                 Application.DoEvents()
+                                                                 vpCampo = If(vpForm.Visible, vpForm.ActiveControl.Name, "")
+                                                             End Sub)
+            Pagamento(vpTela).ProcessaEvento(Keys.F2)
+
+            Assert.Contains("TRANSPORTADORA 55 não cadastrado.", vpDialogos.Mensagens)
+            Assert.DoesNotContain(vpDialogos.Mensagens, Function(vpTexto) vpTexto.Contains("Exception"))
+            Assert.Equal("txtTransportadora", vpCampo)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Discount and surcharge over the items: proportional, rounded to cents, the rest on the
     ''' largest; a discount skips the items that allow none.
