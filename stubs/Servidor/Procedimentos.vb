@@ -18,6 +18,8 @@ Public Module Procedimentos
 
     ' EXEC GERAL.DBO.AcumulaCaldaRioMovimento 'controle'
     Private ReadOnly LoteAcumula As New Regex("^\s*EXEC\s+(?:\w+\.\w*\.)?AcumulaCaldaRioMovimento\s+('(?:[^']|'')*')\s*;?\s*$", Opcoes)
+    ' exec GERAL..LMCCriaMovimento 'yyyy/MM/dd'
+    Private ReadOnly LoteLMC As New Regex("^\s*EXEC\s+(?:\w+\.\w*\.)?LMCCriaMovimento\s+'(\d{4}/\d{2}/\d{2})'\s*;?\s*$", Opcoes)
     ' EXEC CobrancaGerar titulo, 0, 0, '', TipoImpressaoBoleto
     Private ReadOnly LoteCobranca As New Regex("^\s*EXEC\s+(?:\w+\.\w*\.)?CobrancaGerar\s+(\d+)\s*,[^,]*,[^,]*,[^,]*,\s*(\d+)\s*;?\s*$", Opcoes)
 
@@ -41,6 +43,19 @@ Public Module Procedimentos
                " WHERE m.Controle = " & c & " AND NOT EXISTS (SELECT 1 FROM CRP0001..TituloParcelas WHERE ControleTitulo = t.Controle);" &
                " UPDATE CUPOMSMART..Movimento SET ControleEstoque = (SELECT MAX(IFNULL(ControleEstoque, 0)) + 1 FROM CUPOMSMART..Movimento)" &
                " WHERE Controle = " & c & " AND IFNULL(ControleEstoque, 0) = 0"
+    End Function
+
+    ''' <summary>
+    ''' LMCCriaMovimento: o livro de combustíveis do dia (LMC0001 LMCMovimento), uma linha por bico que ainda não tem a
+    ''' sua na data, com o combustível do tanque do bico, à meia-noite e sem aferições. Nothing se o SQL não é esse lote.
+    ''' </summary>
+    Public Function LMCCriaMovimento(ByVal bySql As String) As String
+        Dim m = LoteLMC.Match(If(bySql, ""))
+        If Not m.Success Then Return Nothing
+        Return "INSERT INTO LMC0001..LMCMovimento (Controle, Combustivel, Tanque, Bico, Data, Afericoes)" &
+               " SELECT IFNULL((SELECT MAX(Controle) FROM LMC0001..LMCMovimento), 0) + ROW_NUMBER() OVER (ORDER BY b.Bico), c.Codigo, b.Tanque, b.Bico, '" & m.Groups(1).Value & " 00:00:00.000', 0" &
+               " FROM LMC0001..LMCBico AS b INNER JOIN LMC0001..LMCCombustivel AS c ON c.Codigo = b.Tanque" &
+               " WHERE NOT EXISTS (SELECT 1 FROM LMC0001..LMCMovimento AS l WHERE l.Bico = b.Bico AND l.Data = '" & m.Groups(1).Value & "')"
     End Function
 
     ''' <summary>

@@ -293,7 +293,7 @@ Public Class Servico
         Dim vChave = byGuid.ToString & ControlChars.Lf & vBase & ControlChars.Lf & bySql
         Dim vResposta As Long
         If byGuid <> Guid.Empty AndAlso fLotes.TryGetValue(vChave, vResposta) Then Return vResposta
-        Dim vSql = TSQL.Traduzir(If(If(Procedimentos.Exclusao(bySql), Procedimentos.AcumulaCaldaRioMovimento(bySql)), bySql), vBase, Usuario)
+        Dim vSql = TSQL.Traduzir(If(If(If(Procedimentos.Exclusao(bySql), Procedimentos.AcumulaCaldaRioMovimento(bySql)), Procedimentos.LMCCriaMovimento(bySql)), bySql), vBase, Usuario)
         Dim vConexao = Conexao(vBase)
         Using vTransacao = vConexao.BeginTransaction(), vComando As New SQLiteCommand(vSql, vConexao, vTransacao)
             If Regex.IsMatch(vSql, "@Controle\b", RegexOptions.IgnoreCase) Then

@@ -41,6 +41,13 @@ Public Module TSQL
             If String.Equals(vLiterais(i), "'@Controle'", StringComparison.OrdinalIgnoreCase) Then s = s.Replace(Marca(i), "@Controle")
         Next
 
+        ' Comparações como o SQL Server as converte: col = 'yyyy/MM/dd' acha também a meia-noite gravada num datetime, e um
+        ' inteiro com zeros à esquerda (bico = 01) vai como texto, que o SQLite compara como texto numa coluna de texto.
+        Dim vComparacao = "(\b(?:WHERE|AND|OR|ON)\s+[\w.\[\]]+\s*"
+        s = Regex.Replace(s, vComparacao & ")=\s*(" & Marca(-1).Replace("-1", "(\d+)") & ")", Function(m) If(Regex.IsMatch(vLiterais(CInt(m.Groups(3).Value)), "^'\d{4}/\d{2}/\d{2}'$"),
+            m.Groups(1).Value & " IN (" & m.Groups(2).Value & ", " & Lit(vLiterais(CInt(m.Groups(3).Value)).Insert(11, " 00:00:00.000")) & ")", m.Value), Opcoes)
+        s = Regex.Replace(s, vComparacao & "(?:=|<>)\s*)(0\d+)(?![\w.])", Function(m) m.Groups(1).Value & Lit("'" & m.Groups(2).Value & "'"), Opcoes)
+
         ' Catálogo: [db.]sys.tables / [db.]sys.columns / [db..]SYSOBJECTS -> sqlite_master e pragma_table_info da base.
         s = Regex.Replace(s, "(?:\[?(\w+)\]?\.)?\bsys\.(tables|columns)\b", Function(m)
                                                                                Dim e = Esquema(m.Groups(1).Value, byBase)

@@ -156,6 +156,28 @@ Public Class BalcaoTestes
     End Sub
 
     ''' <summary>
+    ''' A second calibration of the day on the same nozzle raises the day's row of the fuel book; the book's
+    ''' LMCCriaMovimento then gives the day a row for each other nozzle.
+    ''' </summary>
+    <Fact>
+    Public Sub ASegundaAfericaoDoDiaSomaNaLinhaDoBico()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
+            Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
+                vpBombas.Show()
+                For Each vpControle In {1, 3}
+                    For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                        vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = vpControle
+                    Next
+                    vpBombas.ProcessaEvento(Keys.A, Nothing)
+                Next
+
+                Dim vpLivro = Retaguarda("SELECT Bico || ' ' || Afericoes AS L FROM LMCMovimento WHERE Controle > 1 ORDER BY Controle", "LMC0001")
+                Assert.Equal({"01 23.848", "02 0"}, vpLivro.DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) vpLinha("L").ToString).ToArray())
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The tab's total is what is to pay less gifts and discount; a split row (Rateio) pays its
     ''' share; the waiter's 10% (G) is truncated to cents and shown on top of the total.
     ''' </summary>
