@@ -48,7 +48,10 @@ Namespace CentralNFe.Net
             Dim total = inf.SelectSingleNode("n:total/n:ICMSTot", Espacos(nfe))
             Dim t As New Text.StringBuilder(Cabecalho())
             t.Append(Centro("DANFE NFC-e - Documento Auxiliar da") & Centro("Nota Fiscal de Consumidor Eletrônica"))
-            If tpEmis = 9 Then t.Append(Centro("EMITIDA EM CONTINGÊNCIA") & Centro("Pendente de autorização"))
+            Dim chave = Mid(inf.Attributes("Id").Value, 4)
+            Dim infProt = Protocolo(retConsReciNFe, chave)
+            If infProt Is Nothing Then infProt = Protocolo(retConsSitNFe, chave)
+            If tpEmis = 9 Then t.Append(Centro("EMITIDA EM CONTINGÊNCIA") & If(infProt Is Nothing, Centro("Pendente de autorização"), ""))
             t.Append(Traco() & Linha("# Código Descrição") & Linha(Lados("   Qtde UN x Vl Unit", "Vl Total")))
             Dim itens = inf.SelectNodes("n:det", Espacos(nfe))
             For Each det As Xml.XmlNode In itens
@@ -71,7 +74,6 @@ Namespace CentralNFe.Net
             End If
             Dim troco = inf.SelectSingleNode("n:pag/n:vTroco", Espacos(nfe))
             If troco IsNot Nothing Then t.Append(Linha(Lados("Troco R$", Valor(troco.InnerText, "0.00"))))
-            Dim chave = Mid(inf.Attributes("Id").Value, 4)
             t.Append(Traco() & Centro("Consulte pela Chave de Acesso em") & Centro(v(nfe.DocumentElement.SelectSingleNode("n:infNFeSupl", Espacos(nfe)), "urlChave")))
             Dim grupos = Enumerable.Range(0, 11).Select(Function(i) Mid(chave, i * 4 + 1, 4))
             t.Append(Centro(String.Join(" ", grupos.Take(6))) & Centro(String.Join(" ", grupos.Skip(6))) & Traco())
@@ -85,8 +87,6 @@ Namespace CentralNFe.Net
             End If
             Dim emissao = DateTimeOffset.Parse(v(ide, "dhEmi"), Globalization.CultureInfo.InvariantCulture).DateTime
             t.Append(Centro("NFC-e nº " & CLng(v(ide, "nNF")).ToString("000000000") & " Série " & CInt(v(ide, "serie")).ToString("000") & " " & emissao.ToString("dd/MM/yyyy HH:mm:ss")))
-            Dim infProt = Protocolo(retConsReciNFe, chave)
-            If infProt Is Nothing Then infProt = Protocolo(retConsSitNFe, chave)
             If infProt IsNot Nothing Then
                 t.Append(Centro("Protocolo de autorização: " & v(infProt, "nProt")))
                 t.Append(Centro("Data de autorização: " & DateTimeOffset.Parse(v(infProt, "dhRecbto"), Globalization.CultureInfo.InvariantCulture).DateTime.ToString("dd/MM/yyyy HH:mm:ss")))

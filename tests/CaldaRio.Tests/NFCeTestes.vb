@@ -140,6 +140,7 @@ Public Class NFCeTestes
             Assert.Equal(New String() {"2", "2", Now.ToString("dd"), "33.39", BitConverter.ToString(Text.Encoding.ASCII.GetBytes(vpDigVal)).Replace("-", ""), "1"}, vpQR.Skip(1).Take(6).ToArray())
             Assert.Equal({"CUPOM", "CUPOM ESTABELECIMENTO"}, Impressos(vpControle).Select(Function(i) i.Split(":"c)(0)).ToArray())
             Assert.Contains("VIA ESTABELECIMENTO", Impressos(vpControle)(1))
+            Assert.Contains("Pendente de autorização", Impressos(vpControle)(1))
 
             vpTela.txtJustificativa.Text = ""
             vpTela.cmdDesativar.PerformClick()
@@ -148,6 +149,10 @@ Public Class NFCeTestes
             vpTela.Close()
             Transmitir(vpControle)
             Assert.Equal(3, CInt(Nota(vpControle)("Status")))
+            ' Printed again once authorised (N, Imprimir): the protocol, no longer pending.
+            Assert.True(New CaldaRio.NFCe().MontaImpressaoCupom(vpControle))
+            Assert.Contains("Protocolo de autorização", Impressos(vpControle)(0))
+            Assert.DoesNotContain("Pendente de autorização", Impressos(vpControle)(0))
         End Using
     End Sub
 
