@@ -142,8 +142,12 @@ Namespace TextBox.Net
 
         Private Function Falha(mensagem As String) As Boolean
             MsgBox(mensagem, MsgBoxStyle.Exclamation, "Atenção")
-            If CanFocus Then Focus()
-            SelecionaTexto()
+            ' From the message loop, once a focus change under way (LostFocus) is over: taken at once, Mono's change
+            ' goes on after it, the field loses the focus again and is refused again.
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(Sub()
+                                                                      If CanFocus Then Focus()
+                                                                      SelecionaTexto()
+                                                                  End Sub))
             Return False
         End Function
 
