@@ -1,8 +1,9 @@
 ' Parte do substituto do serviço central da retaguarda: os procedimentos armazenados que o extrato do cliente,
-' a liquidação, os contatos, a fidelização e o boleto chamam (RetornaIDTerminal, Exclusao, FidelizacaoCriarPontos,
-' AcumulaCaldaRioMovimento, CobrancaGerar), e os lotes T-SQL da NF-e da retaguarda (F9 no pagamento: o pedido com
-' CriaPedido, CriaPedidoItens, CriaPedidoFim; a NF-e com ImprimirCupomVerificar, ImprimirCupomGerar,
-' BuscaCodigoStatusTipo, GravaHistoricoPedido), rodados aqui sobre as bases SQLite.
+' a liquidação, os contatos, a fidelização, o boleto e a aferição das bombas chamam (RetornaIDTerminal, Exclusao,
+' FidelizacaoCriarPontos, AcumulaCaldaRioMovimento, CobrancaGerar, LMCCriaMovimento), e os lotes T-SQL da NF-e da
+' retaguarda (F9 no pagamento: o pedido com CriaPedido, CriaPedidoItens, CriaPedidoFim; a NF-e com
+' ImprimirCupomVerificar, ImprimirCupomGerar, BuscaCodigoStatusTipo, GravaHistoricoPedido), rodados aqui sobre as
+' bases SQLite.
 Imports System.Data.SQLite
 Imports System.Globalization
 Imports System.Text.RegularExpressions
