@@ -156,6 +156,28 @@ Public Class BalcaoTestes
     End Sub
 
     ''' <summary>
+    ''' A second calibration of the day on the same nozzle raises the day's row of the fuel book; the book's
+    ''' LMCCriaMovimento then gives the day a row for each other nozzle.
+    ''' </summary>
+    <Fact>
+    Public Sub ASegundaAfericaoDoDiaSomaNaLinhaDoBico()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
+            Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
+                vpBombas.Show()
+                For Each vpControle In {1, 3}
+                    For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                        vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = vpControle
+                    Next
+                    vpBombas.ProcessaEvento(Keys.A, Nothing)
+                Next
+
+                Dim vpLivro = Retaguarda("SELECT Bico || ' ' || Afericoes AS L FROM LMCMovimento WHERE Controle > 1 ORDER BY Controle", "LMC0001")
+                Assert.Equal({"01 23.848", "02 0"}, vpLivro.DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) vpLinha("L").ToString).ToArray())
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The tab's total is what is to pay less gifts and discount; a split row (Rateio) pays its
     ''' share; the waiter's 10% (G) is truncated to cents and shown on top of the total.
     ''' </summary>
@@ -298,6 +320,9 @@ Public Class Dialogos
             End Try
         Else
             Mensagens.Add(byForm.Text)
+            ' Mono's MessageBox draws its text: it is read from the form.
+            Dim vpCampo = byForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If vpCampo IsNot Nothing Then Mensagens.Add(CStr(vpCampo.GetValue(byForm)))
             Mensagens.AddRange(Todos(byForm).Select(Function(vpControle) vpControle.Text.Trim).Where(Function(vpTexto) vpTexto <> ""))
             Dim vpBotao = Todos(byForm).OfType(Of Button).FirstOrDefault(Function(vpB) vpB.DialogResult = DialogResult.Yes OrElse vpB.DialogResult = DialogResult.OK OrElse {"Yes", "Sim", "OK"}.Contains(vpB.Text.Replace("&", "")))
             If Sim AndAlso vpBotao IsNot Nothing Then vpBotao.PerformClick()
