@@ -135,42 +135,29 @@ Public Class BalcaoTestes
 
     ''' <summary>
     ''' A (Sim) on a marked pump row writes its calibration into the fuel book after the book's
-    ''' last row (Tipo 50) and takes the row off the pumps.
+    ''' last row (Tipo 50) and takes the row off the pumps; a second calibration of the day on the
+    ''' same nozzle raises that row, and the book's LMCCriaMovimento gives the day a row for each
+    ''' other nozzle.
     ''' </summary>
     <Fact>
     Public Sub ANoPostoGravaAAfericaoNoLivroEBaixaABomba()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
             Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
                 vpBombas.Show()
-                For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
-                    vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = 1
-                Next
-                vpBombas.ProcessaEvento(Keys.A, Nothing)
+                Dim vpAferir = Sub(vpControle As Integer)
+                                   For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
+                                       vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = vpControle
+                                   Next
+                                   vpBombas.ProcessaEvento(Keys.A, Nothing)
+                               End Sub
+                vpAferir(1)
 
                 Dim vpAfericao = Retaguarda("SELECT Controle, Tipo, Obs, Afericoes FROM LMCMovimento ORDER BY Controle DESC", "LMC0001")
                 Assert.Equal({"2", "50", "AfericaoCaldaRio", "15.898"}, {vpAfericao("Controle").ToString, vpAfericao("Tipo").ToString, vpAfericao("Obs").ToString, CDec(vpAfericao("Afericoes")).ToString(Globalization.CultureInfo.InvariantCulture)})
                 Assert.Equal("AF", Retaguarda("SELECT Status FROM MovimentoCombustivel WHERE Controle = 1")("Status"))
                 Assert.Equal(2, vpBombas.grd.RowCount)
-            End Using
-        End Using
-    End Sub
 
-    ''' <summary>
-    ''' A second calibration of the day on the same nozzle raises the day's row of the fuel book; the book's
-    ''' LMCCriaMovimento then gives the day a row for each other nozzle.
-    ''' </summary>
-    <Fact>
-    Public Sub ASegundaAfericaoDoDiaSomaNaLinhaDoBico()
-        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}
-            Using vpTela = Tela(), vpBombas As New CaldaRio.frmAbastecimento
-                vpBombas.Show()
-                For Each vpControle In {1, 3}
-                    For Each vpLinha As DataGridViewRow In vpBombas.grd.Rows
-                        vpLinha.Cells("Selecao").Value = CInt(vpLinha.Cells("Controle").Value) = vpControle
-                    Next
-                    vpBombas.ProcessaEvento(Keys.A, Nothing)
-                Next
-
+                vpAferir(3)
                 Dim vpLivro = Retaguarda("SELECT Bico || ' ' || Afericoes AS L FROM LMCMovimento WHERE Controle > 1 ORDER BY Controle", "LMC0001")
                 Assert.Equal({"01 23.848", "02 0"}, vpLivro.DataTable.Rows.Cast(Of DataRow).Select(Function(vpLinha) vpLinha("L").ToString).ToArray())
             End Using
