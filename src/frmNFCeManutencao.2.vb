@@ -566,15 +566,17 @@ Partial Public Class frmNFCeManutencao
 
     ''' <summary>
     ''' Cancels the current note (NFCeGera.CancelarNFCe) after the CANCELAR CUPOM password; a note
-    ''' already cancelled is left as it is.
+    ''' already in a final state (cancelled, 3, 4 or 6, or voided, 7) is left as it is.
     ''' </summary>
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         If grd.CurrentRow Is Nothing Then Exit Sub
         Dim vpControle = grd.CurrentRow.Cells("Controle").Value.ToString
-        If glCommander.ValNull(NFCeGera.Ler(dbCupomLite, "SELECT StatusCancelar FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)("StatusCancelar"), "**") = 3 Then
-            MsgBox("NFC-e " & grd.CurrentRow.Cells("Nota").Value & " já cancelada.", MsgBoxStyle.Information, "Mensagem")
-            Exit Sub
-        End If
+        Dim vpStatusCancelar = glCommander.ValNull(NFCeGera.Ler(dbCupomLite, "SELECT StatusCancelar FROM MovimentoNFE WHERE Controle = @p0", vpControle).Rows(0)("StatusCancelar"), "**")
+        Select Case vpStatusCancelar
+            Case 3, 4, 6, 7
+                MsgBox("NFC-e " & grd.CurrentRow.Cells("Nota").Value & If(vpStatusCancelar = 7, " inutilizada.", " já cancelada."), MsgBoxStyle.Information, "Mensagem")
+                Exit Sub
+        End Select
         If MsgBox("Cancelar a NFC-e " & grd.CurrentRow.Cells("Nota").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Mensagem") <> MsgBoxResult.Yes Then Exit Sub
         If Log.LogPedirSenha("CANCELAR CUPOM", "Senha para CANCELAR CUPOM", glTerminal_UltimaSequencia, glCodigoTerminal, "", "", "", 0, 0, False, "", "") = False Then Exit Sub
         Call New NFCeGera().CancelarNFCe(vpControle, grd.CurrentRow.Cells("Status").Value, dbCupomLite, dbGeralLite)

@@ -72,6 +72,7 @@ Public Class layPagamentoSelfCheckout
         frmFrenteDeCaixaNova.pnPagamento.Visible = False
         frmFrenteDeCaixaNova.pnPagamento.Controls.Clear()
         frmFrenteDeCaixaNova.MostraDados()
+        frmFrenteDeCaixaNova.txtCodigo.Focus()
     End Sub
 
 End Class

@@ -188,7 +188,8 @@ Public Class EnvioESelfCheckoutTestes
     ''' <summary>
     ''' Self-checkout: two items scanned in a row each come in with its product popup, then one
     ''' from the fruit and vegetables picker and one typed on the code field's keypad, after each
-    ''' of which, and after Esc on the start screen, the sale screen is enabled again.
+    ''' of which, and after Esc on the start screen, the sale screen is enabled again; Voltar on
+    ''' the payment panel gives the code field the keys back.
     ''' </summary>
     <Fact>
     Public Sub SelfCheckoutDuasLeiturasSeguidasAsFrutasEOTecladoEntramTodas()
@@ -211,6 +212,11 @@ Public Class EnvioESelfCheckoutTestes
 
             Assert.Equal(4, CInt(Caixa.Ler("SELECT COUNT(*) FROM MovimentoItem")(0)))
             Assert.True(vpTela.Enabled)
+            vpTela.ProcessaEvento(Keys.F4)
+            Dim vpVoltar = CType(vpTela.pnPagamento.Controls(0), CaldaRio.layPagamentoSelfCheckout).Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).Last
+            vpVoltar.Focus()
+            vpVoltar.PerformClick()
+            Assert.True(vpTela.txtCodigo.Focused)
         End Using
     End Sub
 

@@ -120,18 +120,29 @@ Public Class ManutencaoNFCeTestes
         End Using
     End Sub
 
-    ''' <summary>Cancelar cancels the note at SEFAZ; a second Cancelar on it leaves it cancelled.</summary>
+    ''' <summary>Cancelar cancels the note at SEFAZ; a second Cancelar on it, or one on a voided number, changes nothing.</summary>
     <Fact>
     Public Sub CancelarPedeSenhaECancelaNaSefazUmaVez()
         Using vpCaixa As New Caixa(), vpSefaz As New Sefaz(), vpSim As New ResponderSim(), vpSenha As New ConfirmarSenha("2", "2")
             Dim vpControle = Fechar(vpCaixa)
+            Using vpInutilizacao As New CaldaRio.frmNFCeInutilizacao
+                vpInutilizacao.Show()
+                vpInutilizacao.txtJustificativa.Text = "NUMERO PULADO POR FALHA"
+                vpInutilizacao.txtInicial.Text = (CLng(Nota(vpControle)("NotaNFE")) + 1).ToString : vpInutilizacao.txtFinal.Text = vpInutilizacao.txtInicial.Text
+                vpInutilizacao.cmdInutilizar.PerformClick()
+            End Using
+            Dim vpInutilizada = Caixa.Ler("SELECT Controle FROM MovimentoNFE WHERE StatusCancelar = 7")("Controle").ToString
             Using vpTela = Abrir(vpControle)
                 vpTela.cmdCancelar.PerformClick()
+                vpTela.cmdCancelar.PerformClick()
+            End Using
+            Using vpTela = Abrir(vpInutilizada)
                 vpTela.cmdCancelar.PerformClick()
             End Using
             Dim vpNota = Nota(vpControle)
             Assert.Equal(3, CInt(vpNota("StatusCancelar")))
             Assert.True(CDbl(vpNota("ProtocoloCancelar")) > 0)
+            Assert.Equal(7, CInt(Nota(vpInutilizada)("StatusCancelar")))
         End Using
     End Sub
 
