@@ -101,12 +101,12 @@ CREATE TABLE Forcli (Codigo INT PRIMARY KEY, Nome VARCHAR(60) COLLATE NOCASE, Ra
   Observacoes TEXT COLLATE NOCASE DEFAULT '', DataRevisaoCadastro DATETIME, DiaDoVcto TINYINT DEFAULT 0,
   BloquearVenda TINYINT DEFAULT 0, Senha VARCHAR(10) COLLATE NOCASE DEFAULT '', PermiteDescontoPrecoPromocional SMALLINT DEFAULT 0,
   NFeNFCeValorUnitarioLiquido TINYINT DEFAULT 0, Grupo INT DEFAULT 0, DataNasc DATETIME, Natureza VARCHAR(10) COLLATE NOCASE DEFAULT '',
-  Fax VARCHAR(20) COLLATE NOCASE DEFAULT '', EmailNFe VARCHAR(200) COLLATE NOCASE DEFAULT '', EmailCTe VARCHAR(200) COLLATE NOCASE DEFAULT '');
+  Fax VARCHAR(20) COLLATE NOCASE DEFAULT '', EmailNFe VARCHAR(200) COLLATE NOCASE DEFAULT '', EmailCTe VARCHAR(200) COLLATE NOCASE DEFAULT '', DataAlt DATETIME, OperadorAlt INT);
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF) VALUES (1, 'CONSUMIDOR FINAL', 'CONSUMIDOR FINAL', 'SAO PAULO', 3550308, 'SP');
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Endereco, NumeroEndereco, Bairro, Cidade, CodigoCidade, CEP, UF, DDDFone, Fone,
   Documento, TipoDocumento, LimiteCredito, DiaDoVcto, DataNasc)
   VALUES (2, 'MARIA DA SILVA', 'MARIA DA SILVA', 'RUA DAS FLORES', '10', 'CENTRO', 'SAO PAULO', 3550308, '01001000', 'SP', 11,
-  '999990000', '123.456.789-09', 1, 1000, 10, '1980/05/20 00:00:00.000');
+  '(11) 99999-0000', '123.456.789-09', 1, 1000, 10, '1980/05/20 00:00:00.000');
 -- Cliente 3 do convênio 1; cliente 4 sócio do sindicato (TipoDescontoSocial 1 em ForcliAux).
 INSERT INTO Forcli (Codigo, Nome, RazaoSocial, Cidade, CodigoCidade, UF, Documento, TipoDocumento, Convenio)
   VALUES (3, 'JOSE CONVENIADO', 'JOSE CONVENIADO', 'SAO PAULO', 3550308, 'SP', '111.444.777-35', 1, 1),
@@ -335,6 +335,8 @@ CREATE TABLE ContatoTipo (Controle INT PRIMARY KEY, ContatoControle INT, Tipo IN
 CREATE TABLE Telefone (Controle INT PRIMARY KEY, Codigo INT, TabelaOrigem VARCHAR(30) COLLATE NOCASE, Tipo INT DEFAULT 0,
   DDD VARCHAR(5) COLLATE NOCASE DEFAULT '', Fone VARCHAR(20) COLLATE NOCASE DEFAULT '', Contato VARCHAR(60) COLLATE NOCASE DEFAULT '',
   DataAlt DATETIME, OperadorAlt INT);
+-- O fone do cliente 2, de que o Forcli.Fone se refaz (frmClienteContatos.GravaFone: '(DDD) Fone' de cada linha).
+INSERT INTO Telefone VALUES (1, 2, 'Forcli', '', '11', '99999-0000', '', '2025/01/01 08:00:00.000', 1);
 CREATE TABLE Email (Controle INT PRIMARY KEY, Forcli INT, Tipo VARCHAR(30) COLLATE NOCASE DEFAULT '', Email VARCHAR(200) COLLATE NOCASE,
   DataAlt DATETIME, OperadorAlt INT);
 CREATE TABLE CEP (CEP VARCHAR(9) COLLATE NOCASE PRIMARY KEY, Endereco VARCHAR(60) COLLATE NOCASE, Bairro VARCHAR(40) COLLATE NOCASE,
