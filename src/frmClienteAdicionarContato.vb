@@ -4,13 +4,16 @@ Imports CentralCompumate.Net
 
 ''' <summary>
 ''' Adds a contact (name, phone, WhatsApp, mobile, e-mail) to a customer (frmClienteContatos): one
-''' GERAL Contato row and a ContatoTipo row per type ticked, as frmClienteContatos writes them.
+''' GERAL Contato row, a ContatoTipo and a Telefone row per type ticked, or without a type the Telefone
+''' and Email rows, as frmClienteContatos.Gravacao writes them (its Salvar builds Forcli's Fone and Email from them).
 ''' </summary>
 Public Class frmClienteAdicionarContato
 
     ''' <summary>The country code as frmCliente.txtPais shows it.</summary>
     Public Property pbCodigoPais As String = ""
     Public Property pbCodCliente As Long
+    ''' <summary>The contacts form that opened this one, whose own code formats the phone and writes the e-mail.</summary>
+    Public Property pbContatos As frmClienteContatos
 
     Private Sub frmClienteAdicionarContato_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Brazil (1058) dials 55.
@@ -73,10 +76,35 @@ Public Class frmClienteAdicionarContato
             If Service.ExecuteServiceID("INSERT INTO ContatoTipo " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True) = 0 Then
                 MsgBox("Erro salvando ContatoTipo", MsgBoxStyle.Information, "Mensagem")
             End If
+            GravarTelefone(If(vpTipo = 6, "WHATSAPP", "CELULAR"))
         Next
+        If Not chkWhatsApp.Checked And Not chkCelular.Checked Then
+            If glCommander.SoNumeros(txtDDD.Text, "") <> "" And glCommander.SoNumeros(txtFone.Text, "") <> "" Then GravarTelefone("")
+            If Trim(txtEmail.Text) <> "" Then pbContatos.ConverterEmail(Trim(txtEmail.Text), "")
+        End If
 
         Me.Close()
 
+    End Sub
+
+    ''' <summary>The contact's phone in a GERAL Telefone row of the type byTipo, formatted as frmClienteContatos.Gravacao does.</summary>
+    Private Sub GravarTelefone(byTipo As String)
+        Dim lRs As New Recordset
+        Dim vpFone As String = pbContatos.FormataTelefone(txtFone.Text, "", "")
+
+        If Len(vpFone) >= 8 Then vpFone = Strings.Right(vpFone, Len(vpFone) - 5)
+        lRs.Add("", Nothing, Recordset.TP.tpIdentity)
+        lRs.Add("Controle", "@Controle", Recordset.TP.tpNumerico)
+        lRs.Add("Tipo", byTipo, Recordset.TP.tpTexto)
+        lRs.Add("DDD", glCommander.SoNumeros(txtDDD.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("Fone", vpFone, Recordset.TP.tpTexto)
+        lRs.Add("Contato", Trim(txtContato.Text), Recordset.TP.tpTexto)
+        lRs.Add("Codigo", pbCodCliente, Recordset.TP.tpNumerico)
+        lRs.Add("TabelaOrigem", "Forcli", Recordset.TP.tpTexto)
+        glCommander.AtribuirDataOperador(lRs)
+        If Service.ExecuteServiceID("INSERT INTO Telefone " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True) = 0 Then
+            MsgBox("Erro salvando Telefone", MsgBoxStyle.Information, "Mensagem")
+        End If
     End Sub
 
 End Class

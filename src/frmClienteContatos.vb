@@ -84,6 +84,7 @@ Public Class frmClienteContatos
         Dim TBL As New frmClienteAdicionarContato
         TBL.pbCodigoPais = frmCliente.txtPais.Text
         TBL.pbCodCliente = Me.pbCodCliente
+        TBL.pbContatos = Me
         TBL.ShowDialog()
 
         MostraDados()
