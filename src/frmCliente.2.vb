@@ -467,6 +467,11 @@ Partial Public Class frmCliente
         frmContatos.pbCodCliente = fCodigo
         frmContatos.pbCodigoPais = txtPais.Value
         frmContatos.ShowDialog()
+        ' Contatos' Salvar rebuilds the customer's Fone: the register shows it, so F3 keeps it; the name typed stays.
+        Dim vpNome As String = txtNome.Text
+        txtCodigo.ProcuraCadastro()
+        txtNome.Text = vpNome
+        txtFone.Text = glCommander.ValNull(CType(txtCodigo.Tabela, DataRow)("Fone"), "")
     End Sub
 
     ''' <summary>The customer's open balance (PDV.BuscarSaldo) against the credit limit.</summary>

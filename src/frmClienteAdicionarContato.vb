@@ -37,6 +37,7 @@ Public Class frmClienteAdicionarContato
 
         Dim lRs As New Recordset
         Dim lControle As Double
+        Dim vpFone As String
 
         If Trim(txtContato.Text) = "" Then
             MsgBox("Informe o nome do contato!", MsgBoxStyle.Exclamation, "Mensagem")
@@ -49,6 +50,10 @@ Public Class frmClienteAdicionarContato
             Exit Sub
         End If
 
+        ' The phone formatted as frmClienteContatos.Gravacao writes it, in the Contato row as in its Telefone rows.
+        vpFone = pbContatos.FormataTelefone(txtFone.Text, "", "")
+        If Len(vpFone) >= 8 Then vpFone = Strings.Right(vpFone, Len(vpFone) - 5)
+
         lRs.Add("", Nothing, Recordset.TP.tpIdentity)
         lRs.Add("Controle", "@Controle", Recordset.TP.tpNumerico)
         lRs.Add("OrigemTabela", "Forcli", Recordset.TP.tpTexto)
@@ -56,7 +61,7 @@ Public Class frmClienteAdicionarContato
         lRs.Add("Contato", Trim(txtContato.Text), Recordset.TP.tpTexto)
         lRs.Add("DDI", glCommander.SoNumeros(txtDDI.Text, ""), Recordset.TP.tpTexto)
         lRs.Add("DDD", glCommander.SoNumeros(txtDDD.Text, ""), Recordset.TP.tpTexto)
-        lRs.Add("Fone", glCommander.SoNumeros(txtFone.Text, ""), Recordset.TP.tpTexto)
+        lRs.Add("Fone", vpFone, Recordset.TP.tpTexto)
         lRs.Add("Email", Trim(txtEmail.Text), Recordset.TP.tpTexto)
         glCommander.AtribuirDataOperador(lRs)
         lControle = Service.ExecuteServiceID("INSERT INTO Contato " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True)
@@ -76,10 +81,10 @@ Public Class frmClienteAdicionarContato
             If Service.ExecuteServiceID("INSERT INTO ContatoTipo " & lRs.Insert(False), "GERAL", Guid.NewGuid(), False, True) = 0 Then
                 MsgBox("Erro salvando ContatoTipo", MsgBoxStyle.Information, "Mensagem")
             End If
-            GravarTelefone(If(vpTipo = 6, "WHATSAPP", "CELULAR"))
+            GravarTelefone(If(vpTipo = 6, "WHATSAPP", "CELULAR"), vpFone)
         Next
         If Not chkWhatsApp.Checked And Not chkCelular.Checked Then
-            If glCommander.SoNumeros(txtDDD.Text, "") <> "" And glCommander.SoNumeros(txtFone.Text, "") <> "" Then GravarTelefone("")
+            If glCommander.SoNumeros(txtDDD.Text, "") <> "" And glCommander.SoNumeros(txtFone.Text, "") <> "" Then GravarTelefone("", vpFone)
             If Trim(txtEmail.Text) <> "" Then pbContatos.ConverterEmail(Trim(txtEmail.Text), "")
         End If
 
@@ -87,17 +92,15 @@ Public Class frmClienteAdicionarContato
 
     End Sub
 
-    ''' <summary>The contact's phone in a GERAL Telefone row of the type byTipo, formatted as frmClienteContatos.Gravacao does.</summary>
-    Private Sub GravarTelefone(byTipo As String)
+    ''' <summary>The contact's phone byFone in a GERAL Telefone row of the type byTipo.</summary>
+    Private Sub GravarTelefone(byTipo As String, byFone As String)
         Dim lRs As New Recordset
-        Dim vpFone As String = pbContatos.FormataTelefone(txtFone.Text, "", "")
 
-        If Len(vpFone) >= 8 Then vpFone = Strings.Right(vpFone, Len(vpFone) - 5)
         lRs.Add("", Nothing, Recordset.TP.tpIdentity)
         lRs.Add("Controle", "@Controle", Recordset.TP.tpNumerico)
         lRs.Add("Tipo", byTipo, Recordset.TP.tpTexto)
         lRs.Add("DDD", glCommander.SoNumeros(txtDDD.Text, ""), Recordset.TP.tpTexto)
-        lRs.Add("Fone", vpFone, Recordset.TP.tpTexto)
+        lRs.Add("Fone", byFone, Recordset.TP.tpTexto)
         lRs.Add("Contato", Trim(txtContato.Text), Recordset.TP.tpTexto)
         lRs.Add("Codigo", pbCodCliente, Recordset.TP.tpNumerico)
         lRs.Add("TabelaOrigem", "Forcli", Recordset.TP.tpTexto)

@@ -299,7 +299,15 @@ Public Class Servico
             If Regex.IsMatch(vSql, "@Controle\b", RegexOptions.IgnoreCase) Then
                 Dim mTabela = Regex.Match(vSql, "\bINSERT\s+INTO\s+([\w.\[\]]+)", RegexOptions.IgnoreCase)
                 If Not mTabela.Success Then Throw New FaultException("@Controle só é suportado num INSERT INTO.")
-                Using vProximo As New SQLiteCommand("SELECT IFNULL(MAX(Controle), 0) + 1 FROM " & mTabela.Groups(1).Value, vConexao, vTransacao)
+                ' Como a identidade do SQL Server, um número não volta: GERAL ControleDado guarda o maior dado por tabela.
+                Dim vDados = If(vBase = "GERAL", "", "GERAL.") & "ControleDado"
+                Using vProximo As New SQLiteCommand("CREATE TABLE IF NOT EXISTS " & vDados & " (Tabela TEXT PRIMARY KEY, Controle INTEGER);" &
+                                                    " INSERT OR IGNORE INTO " & vDados & " VALUES (@Tabela, 0);" &
+                                                    " UPDATE " & vDados & " SET Controle = MAX(Controle, IFNULL((SELECT MAX(Controle) FROM " & mTabela.Groups(1).Value & "), 0)) + 1 WHERE Tabela = @Tabela", vConexao, vTransacao)
+                    Dim vTabela = Regex.Replace(mTabela.Groups(1).Value, "^main\.", "", RegexOptions.IgnoreCase)
+                    vProximo.Parameters.AddWithValue("@Tabela", (If(vTabela.Contains("."), "", vBase & ".") & vTabela).ToUpperInvariant)
+                    vProximo.ExecuteNonQuery()
+                    vProximo.CommandText = "SELECT Controle FROM " & vDados & " WHERE Tabela = @Tabela"
                     vResposta = Convert.ToInt64(vProximo.ExecuteScalar())
                 End Using
                 vComando.Parameters.AddWithValue("@Controle", vResposta)

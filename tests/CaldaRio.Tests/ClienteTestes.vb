@@ -58,8 +58,8 @@ Public Class ClienteTestes
 
     ''' <summary>
     ''' Contatos of customer 2 (Enter in Código, F5): a contact added there appears in the list and
-    ''' is written to the back office, and Salvar puts its phone in Forcli's Fone and leaves the
-    ''' customer register taking keys again.
+    ''' is written to the back office (its phone formatted, as the grid's own save writes it), and Salvar
+    ''' puts its phone in Forcli's Fone, shown in the register, whose F3 keeps it.
     ''' </summary>
     <Fact>
     Public Sub ContatoAdicionadoApareceNaListaESalvarDevolveOCadastro()
@@ -86,9 +86,10 @@ Public Class ClienteTestes
             vpTela.cmdContatos.PerformClick()
 
             Assert.Equal("1 ANA True", vpLinha)
-            Assert.Equal("5511988887777", String.Concat(Retaguarda("SELECT DDI, DDD, Fone FROM Contato WHERE OrigemCodigo = 2", "GERAL").DataTable.Rows(0).ItemArray))
-            Assert.Contains("(11) 98888-7777", CStr(Retaguarda("SELECT Fone FROM Forcli WHERE Codigo = 2", "GERAL")(0)))
+            Assert.Equal("551198888-7777", String.Concat(Retaguarda("SELECT DDI, DDD, Fone FROM Contato WHERE OrigemCodigo = 2", "GERAL").DataTable.Rows(0).ItemArray))
             Assert.True(vpTela.Enabled)
+            vpTela.ProcessaEvento(Keys.F3)
+            Assert.Contains("(11) 98888-7777", CStr(Retaguarda("SELECT Fone FROM Forcli WHERE Codigo = 2", "GERAL")(0)))
         End Using
     End Sub
 
