@@ -5,7 +5,7 @@ Public Class PesquisaTestes
 
     <Fact>
     Public Sub FiltroPorNomeAchaOProdutoNoSQLite()
-        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTimer As New System.Windows.Forms.Timer With {.Interval = 100}
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(GetType(CaldaRio.frmPesquisa)), vpTimer As New System.Windows.Forms.Timer With {.Interval = 100}
             Dim vpLinhas As Integer = -1
             ' What the cashier does in the open list: types "fei" and presses Enter (Retornar).
             AddHandler vpTimer.Tick,

@@ -29,21 +29,24 @@ Public Class Retaguarda
 End Class
 
 ''' <summary>
-''' Closes the message boxes the program shows while it is open, keeping their captions.
+''' Closes the message boxes the program shows while it is open, keeping their captions; a dialog of the type
+''' byDeixar (one the test answers itself) is left open.
 ''' </summary>
 Public Class FecharMensagens
     Implements IDisposable
 
     Public ReadOnly Titulos As New List(Of String)
     Private WithEvents fTimer As New System.Windows.Forms.Timer With {.Interval = 200}
+    Private ReadOnly fDeixar As Type
 
-    Public Sub New()
+    Public Sub New(Optional byDeixar As Type = Nothing)
+        fDeixar = byDeixar
         fTimer.Start()
     End Sub
 
     Private Sub fTimer_Tick(sender As Object, e As EventArgs) Handles fTimer.Tick
         For Each vpForm In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
-            If vpForm.Modal Then
+            If vpForm.Modal AndAlso Not vpForm.GetType() Is fDeixar Then
                 Titulos.Add(vpForm.Text)
                 vpForm.Close()
             End If
