@@ -9,7 +9,7 @@ Module Balanca
     Private fZerouBalanca As Boolean = False
     ''' <summary>
     ''' The regular checkout reads through MSComm and the self-checkout through MSCommSelfCheckout.
-    ''' The Urano readers always use MSComm.
+    ''' The Urano readers use MSComm, which points at MSCommSelfCheckout during a self-checkout read.
     ''' </summary>
     Dim MSComm As New IO.Ports.SerialPort
     Dim MSCommSelfCheckout As New IO.Ports.SerialPort
@@ -30,17 +30,17 @@ Module Balanca
     End Sub
 
     ''' <summary>
-    ''' This checks BALANCAMODELO, while reading and closing for the self-checkout check
-    ''' BALANCAMODELOSelfCheckout.
+    ''' This checks BALANCAMODELOSelfCheckout, as reading and closing for the self-checkout do.
     ''' </summary>
     Public Sub IniciaBalancaSelfCheckoutX()
+        Dim Modelo As String = PDV.glCommander.ValNull(PDV.glTblPDVTerminal("BALANCAMODELOSelfCheckout"), "")
 
-        If PDV.glTblPDVTerminal("BALANCAMODELO") = "TOLEDO 8217" Or
-            PDV.glTblPDVTerminal("BALANCAMODELO") = "URANO" Or
-            PDV.glTblPDVTerminal("BALANCAMODELO") = "URANO USE-P2" Or
-            PDV.glTblPDVTerminal("BALANCAMODELO") = "URANO USE-P2" Or
-            PDV.glTblPDVTerminal("BALANCAMODELO") = "FILIZOLA" Or
-            PDV.glTblPDVTerminal("BALANCAMODELO") = "BALMAK" Then
+        If Modelo = "TOLEDO 8217" Or
+            Modelo = "URANO" Or
+            Modelo = "URANO USE-P2" Or
+            Modelo = "URANO USE-P2" Or
+            Modelo = "FILIZOLA" Or
+            Modelo = "BALMAK" Then
 
             IniciaToledo8217SelfCheckoutX()
 
@@ -70,16 +70,46 @@ Module Balanca
 
         If Modelo = "URANO" Then
 
-            BuscaDadosUrano(byLBL, byDivisor)
+            If bySelfCheckout = True Then
+                BuscaDadosUranoSelfCheckoutX(byLBL, byDivisor, False)
+            Else
+                BuscaDadosUrano(byLBL, byDivisor)
+            End If
 
         End If
 
         If Modelo = "URANO USE-P2" Then
 
-            BuscaDadosUranoUseP2(byLBL, byDivisor)
+            If bySelfCheckout = True Then
+                BuscaDadosUranoSelfCheckoutX(byLBL, byDivisor, True)
+            Else
+                BuscaDadosUranoUseP2(byLBL, byDivisor)
+            End If
 
         End If
 
+    End Sub
+
+    Private Sub BuscaDadosUranoSelfCheckoutX(byLBL As Object, byDivisor As Integer, byUseP2 As Boolean)
+        Dim mPorta As IO.Ports.SerialPort = MSComm
+        Dim mPesoAnterior As String = glPesoBalanca
+        Dim mEstavelAnterior As Boolean = glBalancaEstavel
+
+        MSComm = MSCommSelfCheckout
+        glPesoBalanca = glPesoBalancaSelfCheckoutX
+        Try
+            If byUseP2 Then
+                BuscaDadosUranoUseP2(byLBL, byDivisor)
+            Else
+                BuscaDadosUrano(byLBL, byDivisor)
+            End If
+            glPesoBalancaSelfCheckoutX = glPesoBalanca
+            glBalancaEstavelSelfCheckoutX = glBalancaEstavel
+        Finally
+            MSComm = mPorta
+            glPesoBalanca = mPesoAnterior
+            glBalancaEstavel = mEstavelAnterior
+        End Try
     End Sub
 
     Public Sub FinalizaBalanca(byTimer, byForm, Optional bySelfCheckout = False)
@@ -199,9 +229,9 @@ Module Balanca
         End If
         On Error GoTo 0
 
-        ' These frame checks run after the error checks. An empty reply after a failed write or
-        ' read therefore ends as status 1, not -1 or 0.
-        If Mid(mRetorno, 25, 1) <> "*" Then
+        ' These frame checks run after the error checks. The oscillation check is skipped after a
+        ' failed write or read, so an empty reply keeps status -1 or 0.
+        If iRetorno > 0 And Mid(mRetorno, 25, 1) <> "*" Then
             iRetorno = 1
         End If
 
@@ -490,8 +520,8 @@ Module Balanca
 
         If iRetorno = 2 Then
             If bySelfCheckout = True Then
-                ' The self-checkout path takes every digit in the whole reply.
-                glPesoBalancaSelfCheckoutX = PDV.glCommander.SoNumeros(mRetorno)
+                ' The self-checkout path takes the digits before the first CR, as the regular path does.
+                glPesoBalancaSelfCheckoutX = PDV.glCommander.SoNumeros(Split(mRetorno, vbCr)(0))
                 On Error Resume Next
                 glPesoBalancaSelfCheckoutX = Format(CDbl(glPesoBalancaSelfCheckoutX) / byDivisor, "###0.00##")
 
