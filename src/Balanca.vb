@@ -590,6 +590,13 @@ Module Balanca
                         fZerouBalanca = True
                         byLBL.Visible = False
                     End If
+                Else
+                    byLBL.text = "Erro Leitura"
+                    byLBL.BackColor = System.Drawing.Color.Red
+                    byLBL.ForeColor = System.Drawing.Color.White
+                    byLBL.BorderColor = System.Drawing.Color.FromArgb(&HC0, 0, 0)
+                    byLBL.ForeColorDisabled = byLBL.ForeColor
+                    byLBL.BackColordisabled = byLBL.BackColor
                 End If
             End If
         End If

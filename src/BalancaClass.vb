@@ -89,7 +89,7 @@ Public Class BalancaClass
         End If
         On Error GoTo 0
 
-        If Mid(vaString, 25, 1) <> "*" Then
+        If vaErro = 2 AndAlso Mid(vaString, 25, 1) <> "*" Then
             vaErro = 1
         End If
 
@@ -217,12 +217,21 @@ Public Class BalancaClass
 
         glBalancaEstavel = False
         If vaErro = 2 Then
-            glPesoBalanca = glCommander.SoNumeros(vaString, "")
+            glPesoBalanca = glCommander.SoNumeros(Split(vaString, vbCr)(0), "")
             On Error Resume Next
             glPesoBalanca = Format(glPesoBalanca / fDivisor, "###0.00##")
             If Err.Number <> 0 Then
                 If System.Diagnostics.Debugger.IsLogging() Then
                 End If
+                On Error GoTo 0
+                glPesoBalanca = ""
+                byLBL.text = "Erro Leitura"
+                byLBL.BackColor = Color.Red
+                byLBL.ForeColor = Color.White
+                byLBL.BorderColor = Color.FromArgb(192, 0, 0)
+                byLBL.ForeColorDisabled = byLBL.ForeColor
+                byLBL.BackColordisabled = byLBL.BackColor
+                Exit Sub
             End If
             On Error GoTo 0
             byLBL.text = "Peso: " & glPesoBalanca
