@@ -45,6 +45,7 @@ Module Basico
             'Verifica se o operador esta inativo
             If rsOperador("Inativo") = 1 Then
                 MsgBox("Operador inativo!", MsgBoxStyle.Critical, "Atenção")
+                rsOperador.Close()
                 Exit Function
             End If
             'Compara a senha digitada com a senha 
@@ -56,10 +57,12 @@ Module Basico
                         'Mesma senha, faz a leitura do operador
                     Else
                     MsgBox("Senha do operador inválida!", MsgBoxStyle.Critical, "Atenção")
+                    rsOperador.Close()
                     Exit Function
                     End If
                 Else
                     MsgBox("Senha do operador inválida!", MsgBoxStyle.Critical, "Atenção")
+                    rsOperador.Close()
                     Exit Function
                 End If
             End If
