@@ -509,9 +509,8 @@ Erro:
       If digfinal = 10 Or digfinal = 11 Then
         digfinal = 0
       End If
-      ' A remainder of 10 would give 1. This turns it into 0, so remainders 0, 1 and 10 all give
-      ' check digit 0.
-      If resto < 10 Then
+      ' Remainders 0 and 1 give check digit 0, and a remainder of 10 keeps check digit 1.
+      If resto > 1 Then
       Else
         digfinal = 0
       End If
@@ -547,7 +546,7 @@ Erro:
       If digfinal = 10 Or digfinal = 11 Then
         digfinal = 0
       End If
-      If resto < 10 Then
+      If resto > 1 Then
       Else
         digfinal = 0
       End If
@@ -583,7 +582,7 @@ Erro:
       If digfinal = 10 Or digfinal = 11 Then
         digfinal = 0
       End If
-      If resto < 10 Then
+      If resto > 1 Then
       Else
         digfinal = 0
       End If
@@ -611,7 +610,7 @@ Erro:
         If digfinal = 10 Or digfinal = 11 Then
           digfinal = 0
         End If
-        If resto < 10 Then
+        If resto > 1 Then
         Else
           digfinal = 0
         End If
