@@ -681,9 +681,8 @@ Public Class ConsultaCNPJCompumateReceita
                         r_Socios(i).Nome = byJsonObj.Socios(i).NomeDoSocio
                         sVal = byJsonObj.Socios(i).Pais.Codigo
                         r_Pais = sVal
-                        r_PaisDesc = byJsonObj.Socios(i).Pais.Descricao
-                        If r_Pais = 0 Then r_PaisDesc = "BRASIL"
-                        r_Socios(i).Pais = r_PaisDesc
+                        r_Socios(i).Pais = byJsonObj.Socios(i).Pais.Descricao
+                        If r_Pais = 0 Then r_Socios(i).Pais = "BRASIL"
                         r_Socios(i).Qualificacao = byJsonObj.Socios(i).QualificacaoDoSocio.Descricao
                         r_Socios(i).RepresentanteLegalDocumento = byJsonObj.Socios(i).RepresentanteLegal
                         r_Socios(i).RepresentanteLegalNome = byJsonObj.Socios(i).NomeDoRepresentante
