@@ -795,7 +795,7 @@ Public Class CresceVendas
 
             ' Sales at status 2 or 3 go on to the cancel call, so a failed cancellation (3) can be
             ' retried.
-            If lRSQuery("CresceVendas") <> 2 And lRSQuery("CresceVendas") <> 3 And PDV.glCommander.ValNull(lRSQuery("DocumentoDesconto"), "") <> "" Then
+            If lRSQuery("CresceVendas") <> 2 And lRSQuery("CresceVendas") <> 3 Then
                 Exit Sub
             End If
 
@@ -810,7 +810,7 @@ Public Class CresceVendas
                 lStatus = 3
                 lMsgErro = ""
 
-                If lRetorno.values.errors.Count > 0 Then
+                If Not lRetorno.values Is Nothing AndAlso lRetorno.values.errors.Count > 0 Then
                     For Each lErro In lRetorno.values.errors
                         lMsgErro &= lErro.message & " (" & lErro.code & ") | "
 
@@ -962,13 +962,13 @@ Public Class CresceVendas
     End Function
 
     ''' <summary>
-    ''' Posts obj as UTF-8 JSON with the credentials in headers. Failures come back in message
-    ''' rather than as exceptions, except for web errors that carry no response.
+    ''' Posts obj as UTF-8 JSON with the credentials in headers. Web failures come back in message
+    ''' rather than as exceptions.
     ''' </summary>
     Private Function SendRequest(Of T)(ByVal method As String, ByVal byEndPoint As String, ByVal obj As Object) As Retorno(Of T)
         Dim lByte As Byte()
         Dim lRequest As WebRequest
-        Dim lResponse As HttpWebResponse
+        Dim lResponse As HttpWebResponse = Nothing
         Dim lReader As StreamReader = Nothing
 
         lByte = Text.UTF8Encoding.UTF8.GetBytes(JsonConvert.SerializeObject(obj))
@@ -1008,10 +1008,16 @@ Public Class CresceVendas
                 If ex.Status = WebExceptionStatus.NameResolutionFailure Then
                     Return New Retorno(Of T) With {.message = "Sem Conexão:  " & CStr(ex.Status) & " - " & ex.Message}
                 Else
+                    If ex.Response Is Nothing Then
+                        Return New Retorno(Of T) With {.message = "Erro: " & CStr(ex.Status) & " - " & ex.Message}
+                    End If
                     lReader = New StreamReader(ex.Response.GetResponseStream)
                     Return New Retorno(Of T) With {.message = "Erro: " & ex.Message, .values = JsonConvert.DeserializeObject(Of T)(JObject.Parse(lReader.ReadToEnd()).Item("response").ToString())}
                 End If
             End If
+        Finally
+            If lReader IsNot Nothing Then lReader.Dispose()
+            If lResponse IsNot Nothing Then lResponse.Close()
         End Try
     End Function
 
