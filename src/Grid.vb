@@ -40,7 +40,7 @@ Public Class Grid
                 'DRAW RECTANGLE AS PART OF THE POST-PAINT
                 e.Graphics.DrawRectangle(p, x, y, w, h)
             End Using
-        ElseIf bySomenteCell Then
+        ElseIf bySomenteCell AndAlso Grid.CurrentCell IsNot Nothing Then
             If e.RowIndex = Grid.CurrentCell.RowIndex Then
                 Dim rowRect As Rectangle = _
                     Grid.GetRowDisplayRectangle(e.RowIndex, False)
