@@ -189,7 +189,7 @@ Module Log
         End If
 
         If byOperacao = "PRODUTO INATIVO" Then
-            If Mid(rsLocal("PERMITIR"), 12, 1) <> "1" Then
+            If Mid(rsLocal("PERMITIR"), 13, 1) <> "1" Then
                 If Not bySilencioso Then MsgBox("Operador não pode vender quando o produto esta inativo!", vbCritical, "Mensagem")
                 Exit Function
             End If
@@ -372,7 +372,7 @@ Module Log
                     Alerta("Cliente inexistente")
                     Exit Function
                 End If
-                If rsWEB.Fields("Senha") <> bySenha Or IsDBNull(rsWEB.Fields("Senha")) Then
+                If IsDBNull(rsWEB.Fields("Senha")) OrElse rsWEB.Fields("Senha") <> bySenha Then
                     Alerta("Senha Inválida para cliente " & rsWEB.Fields("Nome"), MsgBoxStyle.Information)
                     Exit Function
                 End If
@@ -382,7 +382,7 @@ Module Log
                     Alerta("Cliente inexistente")
                     Exit Function
                 End If
-                If rsLocal("Senha") <> bySenha Or IsDBNull(rsLocal("Senha")) Then
+                If IsDBNull(rsLocal("Senha")) OrElse rsLocal("Senha") <> bySenha Then
                     Alerta("Senha Inválida para cliente " & rsLocal("Nome"), MsgBoxStyle.Information)
                     Exit Function
                 End If
@@ -409,7 +409,7 @@ Module Log
                     Exit Function
                 End If
 
-                If rsLocal("Senha") <> bySenha Or IsDBNull(rsLocal("Senha")) Then
+                If IsDBNull(rsLocal("Senha")) OrElse rsLocal("Senha") <> bySenha Then
 
                     If IsNumeric(rsLocal("senha")) And IsNumeric(bySenha) Then
 
