@@ -37,7 +37,7 @@ Public Class Mercafacil
                 lrTabela.MoveNext()
             Loop
         Catch ex As Exception
-
+            PDV.glCommander.GravarLog("Mercafacil - Erro envio produtos(" & lsFunction & ") " & ex.Message, True, "", "")
         End Try
     End Sub
 
