@@ -782,6 +782,7 @@ Public Class NFCe
         Dim strSQL As String
         Dim byStatus As Integer = 0
         Dim byStatusCancelar As Integer = 0
+        Dim lTentativas As Integer = 0
 
 
         tblNfeLite.Open("SELECT Status, StatusCancelar FROM MovimentoNFE WHERE Controle = '" & TextoSQL(byControle) & "'", dbCupomLite, True, 0, 10, 0)
@@ -848,7 +849,7 @@ retonfe:
 
 retorno:
         ' Only statuses 2, 3, 4 and 6 are copied locally. Any other status is re-read once a
-        ' second and checked again until one of these appears.
+        ' second; every 30 tries the operator chooses to go on or to stop and return False.
         If tblPDF.Fields("Status") = 2 Or tblPDF.Fields("Status") = 3 Or tblPDF.Fields("Status") = 4 Or
             tblPDF.Fields("Status") = 6 Then
 
@@ -960,6 +961,12 @@ retorno:
             End If
 
         Else
+            lTentativas += 1
+            If lTentativas Mod 30 = 0 AndAlso MsgBox("NF-e ainda não autorizada na retaguarda." & vbNewLine &
+                      PDV.glCommander.ValNull(tblPDF.Fields("MensagemErro"), ""), MsgBoxStyle.Exclamation + MsgBoxStyle.RetryCancel,
+                      "Atenção") = vbCancel Then
+                Return False
+            End If
             Threading.Thread.Sleep(1000)
             RequeryService(tblPDF)
             GoTo retorno
