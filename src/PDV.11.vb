@@ -424,8 +424,8 @@ Partial Module PDV
         wSQL &= " AND Movimento.DocumentoDesconto = '" & Replace(glMovimentoForcliDocumentoDesconto, "'", "''") & "'"
         wSQL &= " AND MovimentoItem.Produto = " & byProduto
 
-        ' Today's window runs from midnight to 23:59:00.
-        wSQL &= " AND Movimento.DataHoraEmissao BETWEEN '" & Format(Now, "yyyy-MM-dd 00:00:00") & "' AND '" & Format(Now, "yyyy-MM-dd") & " 23:59:00'"
+        ' Today's window runs from midnight up to the next midnight.
+        wSQL &= " AND Movimento.DataHoraEmissao >= '" & Format(Now, "yyyy-MM-dd 00:00:00") & "' AND Movimento.DataHoraEmissao < '" & Format(Now.AddDays(1), "yyyy-MM-dd 00:00:00") & "'"
         wSQL &= " AND ISNULL(MovimentoNFe.StatusCancelar, 0) NOT IN (3, 4, 6, 7)" 'nao conta cancelado 
 
         wTblMovimento.OpenService(wSQL, "Movimento", "CUPOMSMART")
