@@ -95,7 +95,7 @@ Partial Module PDV
 
 							SELECT @MovimentoControle = Controle FROM GERAL..Movimento WHERE Comprovantes = 'Pedido gerado pelo CaldaRio Controle = " & Replace(byControle, "'", "''") & "'
 							IF @@ROWCOUNT > 0 BEGIN
-								SET @Where = ' WHERE ControleOrigem IN (SELECT Controle FROM GERAL..MovimentoCondicaoPgto WHERE Controle = ' + CONVERT(VARCHAR(50), CONVERT(NUMERIC,@MovimentoControle)) + ')'
+								SET @Where = ' WHERE ControleOrigem IN (SELECT Controle FROM GERAL..MovimentoCondicaoPgto WHERE ItemControle = ' + CONVERT(VARCHAR(50), CONVERT(NUMERIC,@MovimentoControle)) + ')'
 								EXEC GERAL..Exclusao 'GERAL', 'TEFTransacao', @Where, " & tblMovimentoCupom("OperadorAlt") & "
 										
 								SET @Where = ' WHERE ItemControle = ' + CONVERT(VARCHAR(50), CONVERT(NUMERIC,@MovimentoControle))
@@ -236,9 +236,11 @@ Partial Module PDV
                     Return False
                 End If
             Else
+                wncMensagem.Dispose()
                 Return False
             End If
         Else
+            wncMensagem.Dispose()
         End If
     End Function
 
