@@ -198,6 +198,8 @@ Module PDV
                 Call MsgBoxNovo("Erro ao gerar NF-e", "Mensagem", frmMensagem.TipoMensagem.MensagemOkCancelar, 2)
                 Return False
             End If
+        Else
+            frmMSG.Dispose()
         End If
     End Function
 
