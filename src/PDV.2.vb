@@ -171,7 +171,7 @@ Partial Module PDV
         Dim tblProduto = New SQLiteData.RecordsetSQLite
         Dim blnOperacaoIndustrializacao As Boolean = False
 
-        If byProdutoCategoria = 3 Or byProdutoCategoria = 4 Or byProdutoCategoria = 5 And glCalcularIPI Then blnOperacaoIndustrializacao = True
+        If (byProdutoCategoria = 3 Or byProdutoCategoria = 4 Or byProdutoCategoria = 5) And glCalcularIPI Then blnOperacaoIndustrializacao = True
 
         RetornaNaturezaItem = "5102" ' Padrão para todos os itens
         If blnOperacaoIndustrializacao = True Then
