@@ -297,6 +297,7 @@ Partial Module PDV
                     Dim lPercentualDesconto As Decimal
 
                     lfrmMensagem.Show()
+                    Try
                     ' DoEvents lets the waiting message paint before the blocking service call.
                     DoEvents()
 
@@ -345,8 +346,10 @@ Partial Module PDV
                         End If
                     End If
 
+                    Finally
                     ' The message form is disposed whether or not a discount was applied.
                     lfrmMensagem.Dispose()
+                    End Try
                 End If
             End If
           End If
