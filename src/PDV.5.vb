@@ -26,6 +26,12 @@ Partial Module PDV
         Dim lTblMovimentoItem As New RecordsetSQLite
         Dim lSQL As String
         Dim lMovimentoControle As String = Replace(byMovimentoControle, "'", "''")
+        Dim lConvenioAnterior As Double = 0
+
+        lTblComando.Open("SELECT Convenio FROM Movimento WHERE Controle = '" & lMovimentoControle & "'", dbCupomLite, True, 0, 10, 0)
+        If Not lTblComando.EOF Then
+            lConvenioAnterior = glCommander.ValNull(lTblComando.Item("Convenio"), "**")
+        End If
 
         ' The first Add with an empty name appears to start a new field list before each UPDATE;
         ' the same pattern repeats before every UPDATE below.
@@ -68,7 +74,7 @@ Partial Module PDV
         lTblComando.Open(lSQL, dbCupomLite, True, 0, 10, 0)
         ' The client has no agreement, so the sale keeps Convenio = 0 and its restored prices.
         If lTblComando.EOF Then
-            If glTblMovimento.Item("Convenio") > 0 Then
+            If lConvenioAnterior > 0 Then
                 LerMovimento("")
                 frmFrenteDeCaixaNova.AtualizaGrid(True)
             End If
@@ -86,7 +92,7 @@ Partial Module PDV
                     lSQL = lSQL & " WHERE Movimento.Controle = '" & lMovimentoControle & "' AND IFNULL(Movimento.PostoPlaca,'') <> ''"
                     lTblItem.Open(lSQL, dbCupomLite, True, 0, 10, 0)
                     If lTblItem.EOF Then
-                        If glTblMovimento.Item("Convenio") > 0 Then
+                        If lConvenioAnterior > 0 Then
                             LerMovimento("")
                             frmFrenteDeCaixaNova.AtualizaGrid(True)
                         End If
@@ -246,6 +252,7 @@ Partial Module PDV
     End Sub
     Public Sub setPosDown()
         keybd_event(9, 0, 0, 0)
+        keybd_event(9, 0, 2, 0)
     End Sub
 
     Public Sub ProcuraCadastroGeral(ByVal byControl As TextBoxEx, Optional byLista As String = "", Optional byWhere As String = "")
@@ -339,7 +346,9 @@ Partial Module PDV
         End If
         lSQL = "SELECT Codigo, Nome"
         lSQL = lSQL & " FROM Filial"
-        lSQL = lSQL & " WHERE Codigo = " & glTblPDVTerminal.Item("Filial")
+        If bySomenteFiliaisDoTerminal Then
+            lSQL = lSQL & " WHERE Codigo = " & glTblPDVTerminal.Item("Filial")
+        End If
         lSQL = lSQL & " ORDER BY Codigo"
         lTblEmpresa.Open(lSQL, dbGeralLite, True, 0, 10, 0)
         byCombo.Items.Clear()
