@@ -116,6 +116,7 @@ Partial Module PDV
                         rsItem.Add("DataAlt", Today & " " & TimeOfDay, CentralDranolix.Net.Recordset.TP.tpDAT)
                         rsItem.Add("OperadorAlt", glCodigoOperador, CentralDranolix.Net.Recordset.TP.tpVAL)
                         dbCupomLite.Execute("UPDATE MovimentoItem " & rsItem.Update(False) & " WHERE Controle = '" & Replace(byMovimentoItem_Controle, "'", "''") & "'")
+                        Exit Do
 
                         rsPromocaoBarraCodigo.MoveNext()
                     Loop
