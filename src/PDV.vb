@@ -2,7 +2,7 @@ Partial Module PDV
 
     Public glPesquisaLikeAtivo As Boolean
     Public glTemVale As Boolean
-    Private Declare Function GetSystemDirectory Lib "Kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Private Declare Function GetSystemDirectory Lib "Kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     ''' <summary>
     ''' Each synthesized key press needs a second call with KEYEVENTF_KEYUP, or Windows treats the
     ''' key as still held down.
@@ -14,7 +14,7 @@ Partial Module PDV
     ''' While input is blocked, keyboard and mouse stay locked until the same call is made with a
     ''' false argument, so every block needs a matching unblock on every path, including errors.
     ''' </summary>
-    Public Declare Function BlockInput Lib "USER32.DLL" (ByVal fBlockIt As Long) As Long
+    Public Declare Function BlockInput Lib "USER32.DLL" (ByVal fBlockIt As Integer) As Integer
 
     ''' <summary>
     ''' The flags combine with Or. Releasing an extended key passes KEYEVENTF_EXTENDEDKEY Or
