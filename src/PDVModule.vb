@@ -85,8 +85,8 @@ Partial Module PDV
                         glSQLControle &= " INNER JOIN Produto ON Produto.Codigo = MovimentoItem.Produto"
                         glSQLControle &= " WHERE MovimentoItem.ItemControle = '" & Replace(byControle, "'", "''") & "'"
                         ' The Boolean becomes the text 'True' or 'False' inside the SQL, so the
-                        ' group branch matches only when the flag is set.
-                        glSQLControle &= " AND (MovimentoItem.Produto = " & byProduto & " OR ('" & glOutrosProdutosDoGrupo & "' = 'True' AND Produto.GrupoPreco = " & gnGrupoProduto & ")) "
+                        ' group branch matches only when the flag is set and the group is above zero.
+                        glSQLControle &= " AND (MovimentoItem.Produto = " & byProduto & " OR ('" & (glOutrosProdutosDoGrupo And gnGrupoProduto > 0) & "' = 'True' AND Produto.GrupoPreco = " & gnGrupoProduto & ")) "
                         glSQLControle &= " AND IFNULL(MovimentoItem.Loteamento,0) = 0"
                         gltblProdutoDif.Open(glSQLControle, dbCupomLite)
                         glSQL &= " AND ProdutoPrecoDiferenciado.Quantidade <= " & Str(gltblProdutoDif("Quantidade"))
@@ -157,6 +157,7 @@ Partial Module PDV
                         glSQL &= " AND MovimentoItem.Produto = " & byProduto
                     End If
                     glSQL &= " AND MovimentoItem.UN = '" & Replace(Convert.ToString(gltblControleItem("UN")), "'", "''") & "'"
+                    glSQL &= " AND MovimentoItem.PrecoVenda = " & Str(gltblControleItem("PrecoVenda"))
                     glSQL &= " AND IFNULL(Loteamento,0) = 0"
                     gltblProdutoDif.Open(glSQL, dbCupomLite)
 
