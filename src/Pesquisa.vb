@@ -64,7 +64,7 @@ Public Class Pesquisa
 
 		wsCaption = rs("TITULO")
 		I = 0
-		Do While Not rs.EOF
+		Do While Not rs.EOF AndAlso I <= UBound(wsColHead)
 			' For the column with numero 1, the Decimais value goes in front of its heading.
 			If rs("numero") = 1 Then
 				wsColHead(I) = rs("Decimais") & Trim(rs("Descricao"))
