@@ -12,11 +12,11 @@ Public Class ReceitaPorteDaEmpresa
 
         Dim descricao As String = ""
 
-        ' Code 4 has no case. Codes 4 and 0, the constructor default, both fall to the not-found
-        ' text.
+        ' Code 4 has no case. Code 4 falls to the not-found text; 0, the constructor default, is
+        ' not informed.
         Select Case Me.Codigo
-            Case 1 : descricao = "NÃO INFORMADO"
-            Case 2 : descricao = "MICRO EMPRESA"
+            Case 0 : descricao = "NÃO INFORMADO"
+            Case 1, 2 : descricao = "MICRO EMPRESA"
             Case 3 : descricao = "EMPRESA DE PEQUENO PORTE"
             Case 5 : descricao = "DEMAIS"
             Case Else : descricao = "ERRO - NÃO ENCONTRADA"
