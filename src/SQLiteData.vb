@@ -18,7 +18,7 @@ Public Class SQLiteData
         Private _Source As String = ""
         Private _ActiveConnection As ConnectionSQLite
         Private _Connection As Boolean = False
-        Private x As Integer
+        Private x As Integer = -1
 
         Public Property DataTable As DataTable
             Get
@@ -367,27 +367,9 @@ Public Class SQLiteData
             _Tabela.Reset()
             If Page > 0 Then
                 ' implementação de numeração de paginas.
-                strCount = ""
-                Dim p1 As Int64 = 1
-                Dim PDF As Int64
-                Do While True
-                    ' Keeps the last "FROM" found, matched without regard to case, and counts from
-                    ' there. The search starts at p1 + 1, so a FROM at position 1 is never
-                    ' matched.
-                    PDF = InStr(p1 + 1, Source, "FROM", CompareMethod.Text)
-                    If PDF > p1 Then
-                        p1 = PDF
-                    Else
-                        Exit Do
-                    End If
-                Loop
                 ' Example: "select a, b from itens where x = 1 order by a" becomes "select
-                ' count(0) as [RowCount] from itens where x = 1 " once the ORDER BY is cut below.
-                strCount = "select count(0) as [RowCount] " & Mid(Source, p1)
-                Dim p2 As Int64 = InStr(strCount, "ORDER BY", CompareMethod.Text)
-                If p2 > 1 Then
-                    strCount = Mid(strCount, 1, p2 - 1)
-                End If
+                ' count(0) as [RowCount] from (select a, b from itens where x = 1 order by a)".
+                strCount = "select count(0) as [RowCount] from (" & Source & ")"
                 If ActiveConnection.NetConnectionString = "" Then
                     MsgBox("Conection string vazio para comando: " & Source)
                 End If
@@ -499,6 +481,12 @@ Public Class SQLiteData
                         Me.Add("[" + _Row.Table.Columns(i).ColumnName + "]", _Row(i), TP.Texto_2)
                     Case "System.Guid"
                         Me.Add("[" + _Row.Table.Columns(i).ColumnName + "]", _Row(i).ToString, TP.Texto_2)
+                    Case "System.Byte[]"
+                        If IsDBNull(_Row(i)) Then
+                            Me.Add("[" + _Row.Table.Columns(i).ColumnName + "]", "null", TP.Outro_4)
+                        Else
+                            Me.Add("[" + _Row.Table.Columns(i).ColumnName + "]", "X'" + BitConverter.ToString(CType(_Row(i), Byte())).Replace("-", "") + "'", TP.Outro_4)
+                        End If
                     Case Else
                         Me.Add("[" + _Row.Table.Columns(i).ColumnName + "]", _Row(i), TP.Decimal_0)
                 End Select
@@ -542,6 +530,8 @@ Public Class SQLiteData
                 Case TP.Decimal_0
                     If IsDBNull(byValue) Then
                         r = "null"
+                    ElseIf TypeOf byValue Is Decimal OrElse TypeOf byValue Is Long OrElse TypeOf byValue Is ULong Then
+                        r = Str(byValue)
                     Else
                         ' Str always uses "." as the decimal separator and puts a leading space
                         ' before non-negative values: 12.5 becomes " 12.5" and -3 becomes "-3".
@@ -768,11 +758,14 @@ Public Class SQLiteData
             End Set
         End Property
         Private Sub MontarConexao()
-            ' Only data source, version, date format and pooling go into the string; the password
-            ' and timeout are not written. Open calls this, so a NetConnectionString assigned
-            ' directly is replaced on open. Only the Data Source parsed from it is kept. Pooling
-            ' reflects the byPooling of the last Open.
+            ' Only data source, version, date format, a non-empty password and pooling go into the
+            ' string; the timeout is not written. Open calls this, so a NetConnectionString assigned
+            ' directly is replaced on open. Only the Data Source and password parsed from it are
+            ' kept. Pooling reflects the byPooling of the last Open.
             _NetConnectionString = "Data Source=" + _DataSource + ";Version=" + _Version + ";datetimeformat=CurrentCulture;"
+            If _pwd <> "" Then
+                _NetConnectionString = _NetConnectionString + "Password=" + _pwd + ";"
+            End If
             If _Pooling Then
                 _NetConnectionString = "Pooling=True;" + _NetConnectionString
             End If
@@ -906,6 +899,7 @@ Public Class SQLiteData
         Private Class QuickOpen
             Dim sw As Stopwatch = New Stopwatch()
             Dim connectSuccess As Boolean = False
+            Dim openError As Exception
             Dim conn As SQLiteConnection
 
             Public Sub cd(byConn As SQLiteConnection, timeout As Integer)
@@ -923,9 +917,12 @@ Public Class SQLiteData
                     End If
                 End While
 
-                ' A failed Open inside the thread and a real timeout raise the same exception.
-                ' After a timeout the background thread keeps trying to open.
+                ' A failed Open inside the thread raises its own exception; a real timeout raises
+                ' the one below. After a timeout the background thread keeps trying to open.
                 If connectSuccess = False Then
+                    If openError IsNot Nothing Then
+                        Throw openError
+                    End If
                     Throw New System.Exception("Tempo para conexão exedido.")
                 End If
             End Sub
@@ -935,6 +932,7 @@ Public Class SQLiteData
                     conn.Open()
                     connectSuccess = True
                 Catch ex As Exception
+                    openError = ex
                 End Try
             End Sub
         End Class
