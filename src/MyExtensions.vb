@@ -30,6 +30,7 @@ Public Module MyExtensions
             If byMsg Then
                 MessageBox.Show("OpenService falhou: " & ex.Message.ToString, "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
+            RecuperarCanal()
             PDV.glCommander.GravarLog("OpenService falhou: " & ex.Message.ToString & " Source: " & bySql, True, "", "")
             Return Nothing
         End Try

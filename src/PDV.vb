@@ -2,7 +2,7 @@ Partial Module PDV
 
     Public glPesquisaLikeAtivo As Boolean
     Public glTemVale As Boolean
-    Private Declare Function GetSystemDirectory Lib "Kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
+    Private Declare Function GetSystemDirectory Lib "Kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
     ''' <summary>
     ''' Each synthesized key press needs a second call with KEYEVENTF_KEYUP, or Windows treats the
     ''' key as still held down.

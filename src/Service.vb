@@ -16,7 +16,16 @@ Module Service
         bind.MaxBufferSize = Integer.MaxValue
         bind.ReaderQuotas.MaxArrayLength = Integer.MaxValue
         ' Replaces the shared client, so every later call goes to this address.
+        If glServico IsNot Nothing Then glServico.Abort()
         glServico = New DranolixServico.ServicoClient(bind, New EndpointAddress(ByURL))
+    End Sub
+
+    Public Sub RecuperarCanal()
+        If glServico.State = CommunicationState.Faulted Then
+            Dim ep = glServico.Endpoint
+            glServico.Abort()
+            glServico = New DranolixServico.ServicoClient(ep.Binding, ep.Address)
+        End If
     End Sub
 
     ''' <summary>
@@ -42,6 +51,7 @@ Module Service
             If msg Then
                 MessageBox.Show("ExecuteService falhou: " & ex.Message.ToString, "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
+            RecuperarCanal()
             PDV.glCommander.GravarLog("ExecuteService falhou: " & ex.Message.ToString & " Source: " & source, True, "", "")
             Return False
         End Try
@@ -72,6 +82,7 @@ Module Service
             If msg Then
                 MessageBox.Show("ExecuteServiceID falhou: " & ex.Message.ToString, "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
+            RecuperarCanal()
             PDV.glCommander.GravarLog("ExecuteServiceID falhou: " & ex.Message.ToString, True, "", "")
             Return liReturn
         End Try
