@@ -41,6 +41,9 @@ Module Sindicato
                 ' Categoria 1 exempts the member, returning True before any dues are examined.
                 If oRecordsetZ.Fields("Categoria") = 1 Then 'Isento
                     EmDia = True
+                    If oRecordsetZ.State = 1 Then
+                        oRecordsetZ.Close()
+                    End If
                     Exit Function
                 End If
             End If
@@ -51,6 +54,9 @@ Module Sindicato
                 ' A member on direct debit is always treated as up to date.
                 If oRecordsetZ.Fields("DebitoEmConta") = 1 Then
                     EmDia = True
+                    If oRecordsetZ.State = 1 Then
+                        oRecordsetZ.Close()
+                    End If
                     Exit Function
                 End If
             End If
@@ -262,6 +268,7 @@ Module Sindicato
         Dim dblTitulosReceber As Double
         Dim intMonthAux As Integer, intYearAux As Integer
         Dim intYear As Int32
+        Dim strDataBase As String
         SINDEmDia = False
 
         dblTitulosReceber = 0
@@ -269,6 +276,7 @@ Module Sindicato
         If byData = "" Then
             byData = Today
         End If
+        strDataBase = byData
 
         ' LEFT JOIN, so Categoria is null for members without a ForcliAux row. The ValNull below
         ' covers that case.
@@ -276,6 +284,9 @@ Module Sindicato
         OpenService(oRecordsetZ, strSQL, "Forcli", "GERAL", False, True, 0)
         ' An unknown member is never up to date.
         If oRecordsetZ.EOF Then
+            If oRecordsetZ.State = 1 Then
+                oRecordsetZ.Close()
+            End If
             Exit Function
         End If
 
@@ -301,6 +312,9 @@ Module Sindicato
                 ' Each fee row resets the result, so the value returned is the last row's (ordered
                 ' by Codigo), unless one of the early exits below returns first.
                 SINDEmDia = False
+                byData = strDataBase
+                blnANDAnterior = False
+                dblTitulosReceber = 0
                 ' Direct debit counts only where the fee allows it, and exemption likewise.
                 If oRecordsetCodigoZ.Fields("DebitoEmContaEmDia") = 1 And oRecordsetZ.Fields("DebitoEmConta") = 1 Then
                     SINDEmDia = True
@@ -369,6 +383,12 @@ Module Sindicato
                             If oRecordset1Z.State = 1 Then
                                 oRecordset1Z.Close()
                             End If
+                            If oRecordsetZ.State = 1 Then
+                                oRecordsetZ.Close()
+                            End If
+                            If oRecordsetCodigoZ.State = 1 Then
+                                oRecordsetCodigoZ.Close()
+                            End If
                             Exit Function
                         End If
 
@@ -389,8 +409,8 @@ Module Sindicato
                             intMonthAux = intMonthAux + 12
                         End If
 
-                        ' byData is overwritten here and never restored, so a later fee row starts
-                        ' its grace shift from the already shifted date.
+                        ' byData is overwritten here and restored from strDataBase at the start of
+                        ' the next fee row.
                         byData = Format(CDate(byData).Day, "00") & "/" & Format(intMonthAux, "00") & "/" & intYearAux
 
                         If Not IsDate(byData) Then
