@@ -186,7 +186,7 @@ Public Class TEFDedicado
                 glTEFHorario = Trim(Mid(mBuffer1, 29, 6))
 
                 ' This only warns. Processing continues with whatever is in columns 35 onward.
-                If Not IsNumeric(Trim(Mid(mBuffer1, 35, 20))) Then
+                If Trim(Mid(mBuffer1, 35, 36)) = "" Then
                     MsgBoxNovo("Erro ao carregar TEF." & vbNewLine & "Limpe os arquivos temporarios da pasta " & glCommander.Path & "\TefDedicado\", "TEF", frmMensagem.TipoMensagem.MensagemOk)
                 End If
 
@@ -216,12 +216,18 @@ Public Class TEFDedicado
                 End If
 
                 If byPegarStatus Then
+                    Dim mCupomPendente As String = glTEFCupomFiscal
+                    Dim mDataPendente As String = glTEFDataFiscal
+                    Dim mHorarioPendente As String = glTEFHorario
                     ' Function 111 with the pending controle asks the service for the
                     ' transaction's state. On failure both files stay on disk.
                     If Not TEFDedicadoComando(111, 0, glNFCe_UltimaNota, System.DateTime.Today, TimeOfDay, glNomeOperador, "", glTEFControle, 1, "") Then
                         PDV.MsgBoxNovo("Existe uma transação TEF pendente. Verifique o Servidor TEF e em seguida reinicie a aplicação!", "TEF Dedicado", frmMensagem.TipoMensagem.MensagemOk, 1)
                         Exit Sub
                     End If
+                    glTEFCupomFiscal = mCupomPendente
+                    glTEFDataFiscal = mDataPendente
+                    glTEFHorario = mHorarioPendente
                 End If
 
                 If glTEFNSU > 0 Then
@@ -1121,10 +1127,10 @@ Public Class TEFDedicado
                 CType(byForm, frmTEFLeCampoCheque).TipoCampo = byTipoCampo
 
             Case 35
-                CType(byForm, frmTEFLeCampoCheque).txtCampo.MaxLength = byTamMax
-                CType(byForm, frmTEFLeCampoCheque).TamMin = byTamMin
-                CType(byForm, frmTEFLeCampoCheque).TamMax = byTamMax
-                CType(byForm, frmTEFLeCampoCheque).TipoCampo = byTipoCampo
+                CType(byForm, frmTEFLeCampoBoleto).txtCampo.MaxLength = byTamMax
+                CType(byForm, frmTEFLeCampoBoleto).TamMin = byTamMin
+                CType(byForm, frmTEFLeCampoBoleto).TamMax = byTamMax
+                CType(byForm, frmTEFLeCampoBoleto).TipoCampo = byTipoCampo
 
             Case Else
                 CType(byForm, frmTEFLeCampo).txtCampo.MaxLength = byTamMax
