@@ -220,6 +220,7 @@ Module TEFNovo
         For I = 0 To UBound(byDadosTransacao)
             byTEF = False
             glCommander.GravarLog("TEFNovoImprimir 3", True)
+            byTipoTEF = "C O M P R O V A N T E   T E F"
             ' Either cancellation field being filled switches the receipt title to the
             ' cancellation title.
             If byDadosTransacao(I).pbNSUAutorizadorCancelamento <> "" Or byDadosTransacao(I).pbNumeroControleCancelamento <> "" Then
@@ -305,9 +306,9 @@ Module TEFNovo
 
             glCommander.GravarLog("TEFNovoImprimir 10", True)
             Dim byRec As New SQLiteData.RecordsetSQLite
-            ' The NSU is placed unquoted, so it must be numeric. Only the most recent row for that
+            ' The NSU is placed as a quoted literal. Only the most recent row for that
             ' NSU is used.
-            byRec.Open("SELECT Controle FROM TEFTransacao WHERE NSU = " & byDadosTransacao(I).pbNSU & " ORDER BY DataHoraTransacao DESC LIMIT 1", dbCupomLite)
+            byRec.Open("SELECT Controle FROM TEFTransacao WHERE NSU = '" & Replace(byDadosTransacao(I).pbNSU, "'", "''") & "' ORDER BY DataHoraTransacao DESC LIMIT 1", dbCupomLite)
             If Not byRec.EOF Then
                 glCommander.GravarLog("TEFNovoImprimir 11", True)
                 Call GerarCupomTEFTransacao(byRec("Controle").ToString)
