@@ -165,7 +165,7 @@ Module VerificarNumeracao
                 llNumeroNota += 1 'próxima nota
                 llCont += 1
             Loop
-            llNumeroNota += 1 'próxima nota
+            llNumeroNota = CLng(rs("NotaNFe")) + 1 'próxima nota
             rs.MoveNext()
         Loop
         Return llCont
