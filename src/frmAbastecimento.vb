@@ -63,7 +63,7 @@ Public Class frmAbastecimento
             lblTotalSelecionado.Text = "Total: R$ 0,00"
         End If
 
-        If KeyCode = 119 Then  'F8
+        If KeyCode = 119 AndAlso grd.CurrentCell IsNot Nothing Then  'F8
             frmAbastecimentoSelecionaCor.pbCodProduto = CStr(grd.Rows(grd.CurrentCell.RowIndex).Cells("CodProduto").Value)
             frmAbastecimentoSelecionaCor.pbNomeProduto = CStr(grd.Rows(grd.CurrentCell.RowIndex).Cells("NomeProduto").Value)
             frmAbastecimentoSelecionaCor.ShowDialog()
