@@ -139,13 +139,11 @@ Public Class frmAbastecimentoManual
             fVlTotal = txtTotalPagar.Text
             fVlUnitario = fVlTotal / fVolume
             txtValorUnitario.Text = Math.Round(fVlUnitario, 2)
-        End If
-        If txtValorUnitario.Text > 0 Then
+        ElseIf txtValorUnitario.Text > 0 Then
             fVlUnitario = txtValorUnitario.Text
             fVlTotal = txtTotalPagar.Text
-            ' This runs after the block above, so it divides by the unit price just rounded to two
-            ' places. With volume 10 and total 55,55 the price becomes 5,56 and the volume is
-            ' rewritten as 9,9910.
+            ' This runs only when no volume was entered, so the volume is taken from the total
+            ' and the unit price.
             fVolume = fVlTotal / fVlUnitario
             txtVolume.Text = Math.Round(fVolume, 4)
         End If
