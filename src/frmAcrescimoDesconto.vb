@@ -149,7 +149,7 @@ Public Class frmAcrescimoDesconto
     End Sub
 
     Private Sub txtPercentual_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPercentual.LostFocus
-        Dim fValor As Double
+        Dim fValor As Decimal
 
         If Not VerificaPercentualDesconto() Then
             Exit Sub
@@ -159,7 +159,7 @@ Public Class frmAcrescimoDesconto
         ' The value is truncated to cents, not rounded. Example: base 123,45 at 7% gives 8,6415,
         ' which becomes 8,64.
         If txtPercentual.Text > 0 Then
-            fValor = txtBase.Text * txtPercentual.Text / 100
+            fValor = CDec(txtBase.Text) * CDec(txtPercentual.Text) / 100
             fValor = Int(fValor * 100) / 100
         End If
 
@@ -190,6 +190,7 @@ Public Class frmAcrescimoDesconto
 
             If Me.pbTotalComanda > 0 Then
                 PDV.glComandaDesconto = txtValor.Text
+                Me.Close()
             Else
                 rs.Add("", Nothing, Recordset.TP.Texto)
                 If Me.pbDesconto Then
@@ -297,11 +298,11 @@ Public Class frmAcrescimoDesconto
     End Sub
 
     Private Sub cmdCancelar_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.GotFocus
-        PDV.InverteCorBotao(Me.cmdSalvar)
+        PDV.InverteCorBotao(Me.cmdCancelar)
     End Sub
 
     Private Sub cmdCancelar_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.LostFocus
-        PDV.InverteCorBotao(Me.cmdSalvar)
+        PDV.InverteCorBotao(Me.cmdCancelar)
     End Sub
 
     Private Sub txtBase_Click(sender As Object, e As EventArgs) Handles txtBase.Click

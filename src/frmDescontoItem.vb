@@ -78,7 +78,7 @@ Public Class frmDescontoItem
     Private Sub txtPercentual_LostFocus(sender As Object, e As EventArgs) Handles txtPercentual.LostFocus
         ' The value is truncated to cents, as in frmAcrescimoDesconto: 7% of 123,45 gives 8,64.
         If txtPercentual.Text > 0 Then
-            txtValor.Value = Int(txtBase.Text * txtPercentual.Text / 100 * 100) / 100
+            txtValor.Value = Int(CDec(txtBase.Text) * CDec(txtPercentual.Text) / 100 * 100) / 100
         End If
     End Sub
 

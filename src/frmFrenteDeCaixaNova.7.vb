@@ -755,7 +755,7 @@ Partial Public Class frmFrenteDeCaixaNova
                 If bDescontoConvenio > 0 Then
                     ' Truncated to cents, not rounded. Example: 5% of 19.99 is 0.9995, which gives
                     ' 0.99.
-                    PDV.glDescontoItem = Int(PDV.glItemTotalItem * bDescontoConvenio / 100 * 100) / 100
+                    PDV.glDescontoItem = Int(CDec(PDV.glItemTotalItem) * bDescontoConvenio / 100 * 100) / 100
                     PDV.glItemRefProduto = "Convenio"
                 End If
 
