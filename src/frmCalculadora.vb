@@ -135,7 +135,7 @@ Public Class frmCalculadora
 
         ' Caps an operand at 10 characters, counting the comma. Example: once "123456789," is
         ' entered, further digits are ignored.
-        If Len(fUltimoValor & byValor) > 10 Then
+        If Not fExibindoResultado AndAlso Len(fUltimoValor & byValor) > 10 Then
             Exit Sub
         End If
 
@@ -144,6 +144,7 @@ Public Class frmCalculadora
             Exit Sub
         End If
 
+        If fExibindoResultado AndAlso byValor = "," Then byValor = "0,"
         fMemoria = fMemoria & byValor
 
         If fExibindoResultado Then
@@ -167,7 +168,7 @@ Public Class frmCalculadora
         ' without calculating anything.
         If InStr(" + - / * ", Microsoft.VisualBasic.Right(fMemoria, 2)) Then
             fOperacao = byOperacao
-            fMemoria = Microsoft.VisualBasic.Left(fMemoria, fMemoria.Length - 1) & byOperacao & " "
+            fMemoria = Microsoft.VisualBasic.Left(fMemoria, fMemoria.Length - 2) & byOperacao & " "
 
         Else
             If fOperacao = "" Then
@@ -190,6 +191,7 @@ Public Class frmCalculadora
 
     Private Sub Resultado()
 
+        If fOperacao = "" Then fResultado = fUltimoValor
         If fOperacao = "+" Then fResultado = fResultado + fUltimoValor
         If fOperacao = "-" Then fResultado = fResultado - fUltimoValor
         If fOperacao = "*" Then fResultado = fResultado * fUltimoValor
@@ -225,7 +227,7 @@ Public Class frmCalculadora
             txtMemoria.Text = fMemoria
             fUltimoValor = 0
             TextBox1.Text = 0
-            fExibindoResultado = False
+            fExibindoResultado = True
         End If
     End Sub
 
