@@ -34,7 +34,7 @@ Partial Public Class frmCliente
         ' The first character of the chosen document type picks the mask: 1 for company, 2 for
         ' individual, 3 for a free-form document. Any other first character leaves the current
         ' mask unchanged.
-        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = 1 Then
+        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = "1" Then
 
             ' The mask is assigned only when it differs, so re-entering the field with the same
             ' type does not reassign it.
@@ -46,7 +46,7 @@ Partial Public Class frmCliente
 
         End If
 
-        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = 2 Then
+        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = "2" Then
 
             If txtDocumento.Mascara <> "___.___.___-__" Then
 
@@ -58,7 +58,7 @@ Partial Public Class frmCliente
         ' Type 3 clears the text and caps the length only when switching away from a mask, so a
         ' free-form value already typed is kept. The cap of 18 equals the length of the company
         ' mask, "__.___.___/____-__".
-        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = 3 Then
+        If Microsoft.VisualBasic.Left(cmbTipoDocumento.Text, 1) = "3" Then
 
             If txtDocumento.Mascara <> "" Then
 
