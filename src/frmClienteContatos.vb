@@ -714,7 +714,7 @@ Public Class frmClienteContatos
 
         retFones = ""
 
-        vlrsql = "SELECT Distinct Contato, DDD,Fone,Convert(varchar(10), DataAlt, 103) as data"
+        vlrsql = "SELECT Distinct Contato, DDD,Fone,Convert(varchar(10), DataAlt, 112) as data"
         vlrsql = vlrsql & " FROM Telefone"
         vlrsql = vlrsql & " WHERE TabelaOrigem = 'Forcli' AND Codigo = " & vlrCodigoIns
         If byTipo <> "" Then
@@ -761,13 +761,13 @@ Public Class frmClienteContatos
                 End If
             End If
             If Tbl.Fields("Tipo") = "NF-e" Then
-                If vlrEmailsNFe <> "" And Len(vlrEmails & Tbl.Fields("Email")) <= 150 Then
+                If vlrEmailsNFe <> "" And Len(vlrEmailsNFe & Tbl.Fields("Email")) <= 150 Then
                     vlrEmailsNFe = vlrEmailsNFe & ", "
                 End If
                 vlrEmailsNFe = vlrEmailsNFe & Tbl.Fields("Email")
             End If
             If Tbl.Fields("Tipo") = "CT-e" Then
-                If vlrEmailsCTe <> "" And Len(vlrEmails & Tbl.Fields("Email")) <= 150 Then
+                If vlrEmailsCTe <> "" And Len(vlrEmailsCTe & Tbl.Fields("Email")) <= 150 Then
                     vlrEmailsCTe = vlrEmailsCTe & ", "
                 End If
                 vlrEmailsCTe = vlrEmailsCTe & Tbl.Fields("Email")
@@ -856,7 +856,8 @@ Public Class frmClienteContatos
                 Service.ExecuteService("EXEC Exclusao 'GERAL', 'Contato', ' WHERE Controle = " & grdGridContatos.Rows(e.RowIndex).Cells("Controle").Value & "',0", "GERAL", Guid.NewGuid(), False, True)
                 If grdGridContatos.Rows(e.RowIndex).Cells("Fone").Value <> "" Then
                     Service.ExecuteService("EXEC Exclusao 'GERAL', 'Telefone', ' WHERE Codigo = " & pbCodCliente & " AND TabelaOrigem = ''Forcli'' And TRIM(Fone) = ''" & Replace("" & grdGridContatos.Rows(e.RowIndex).Cells("FoneAnt").Value, "'", "''''") & "'' And Contato = ''" & Replace("" & grdGridContatos.Rows(e.RowIndex).Cells("ContatoAnt").Value, "'", "''''") & "''',0", "GERAL", Guid.NewGuid(), False, True)
-                Else
+                End If
+                If grdGridContatos.Rows(e.RowIndex).Cells("EmailAnt").Value <> "" Then
                     Dim vlr2 As String
                     vlr2 = ""
                     Dim vlrCtColQt As Integer
@@ -870,7 +871,7 @@ Public Class frmClienteContatos
                     If Len(vlr2) > 2 Then
                         vlr2 = Strings.Left(vlr2, Len(vlr2) - 1)
                     End If
-                    If vlr2 <> "" Then
+                    If vlr2 <> "" Or grdGridContatos.Rows(e.RowIndex).Cells("EmailAnt").Value <> "" Then
                         Service.ExecuteService("EXEC Exclusao 'GERAL', 'Email', ' WHERE Forcli = " & pbCodCliente & " and Email = ''" & Replace("" & grdGridContatos.Rows(e.RowIndex).Cells("EmailAnt").Value, "'", "''''") & "''  and (Tipo in (Select Items from Geral..Split(''" & Replace(vlr2, "'", "''''") & "'','','')) or Tipo = ''" & Replace(vlr2, "'", "''''") & "'')',0", "GERAL", Guid.NewGuid(), False, True)
                     End If
                 End If
