@@ -252,6 +252,7 @@ Public Class frmCobranca
         strGuid = Guid.NewGuid
 
         ExecuteService("UPDATE DranolixCobranca SET Status = 2, Sincronizar = 1 WHERE Controle IN(" & strSelecao & ")", "GERAL", strGuid, False, True)
+        dbCupomLite.Execute("UPDATE TempCobrancaCompumate SET Status = 2 WHERE Controle IN(" & strSelecao & ")")
 
         Call VisualizarDocumento(strSelecao)
 
@@ -370,7 +371,7 @@ Public Class frmCobranca
             Exit Function
         End If
 
-        If CInt(Microsoft.VisualBasic.Right(txtPeriodoInicial.text, 4)) < 1900 And CInt(Microsoft.VisualBasic.Right(txtPeriodoInicial.text, 4)) > 2000 Then
+        If CInt(Microsoft.VisualBasic.Right(txtPeriodoInicial.text, 4)) < 1900 Or CInt(Microsoft.VisualBasic.Right(txtPeriodoInicial.text, 4)) > Year(Today) + 1 Then
             MsgBox("Período inicial inválido!", vbCritical, "Mensagem")
             txtPeriodoInicial.Focus()
             Exit Function
@@ -394,7 +395,7 @@ Public Class frmCobranca
             Exit Function
         End If
 
-        If CInt(Microsoft.VisualBasic.Right(txtPeriodoFinal.text, 4)) < 1900 And CInt(Microsoft.VisualBasic.Right(txtPeriodoFinal.text, 4)) > 2000 Then
+        If CInt(Microsoft.VisualBasic.Right(txtPeriodoFinal.text, 4)) < 1900 Or CInt(Microsoft.VisualBasic.Right(txtPeriodoFinal.text, 4)) > Year(Today) + 1 Then
             MsgBox("Período final inválido!", vbCritical, "Mensagem")
             txtPeriodoFinal.Focus()
             Exit Function
