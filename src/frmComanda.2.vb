@@ -280,13 +280,11 @@ Partial Public Class frmComanda
                     Dim rsComandaTeleEntrega As New CentralCompumate.Net.Recordset
                     Dim strSQLTele As String = ""
                     strSQLTele = "SELECT StatusPedido FROM ComandaTeleEntrega WHERE ComandaTeleEntrega = " & rsComandaTemp.Fields("Comanda")
-                    ' If this query fails, the method returns and later records and grid rows are
-                    ' left unsettled.
-                    If Not MyExtensions.OpenService(rsComandaTeleEntrega, strSQLTele, "ComandaTeleEntrega", "GERAL", False, True, 0) Then
-                        Exit Sub
-                    End If
+                    ' If this query fails, the delivery status is not updated for this record and
+                    ' settlement goes on.
+                    Dim blnTeleEntregaAberta As Boolean = MyExtensions.OpenService(rsComandaTeleEntrega, strSQLTele, "ComandaTeleEntrega", "GERAL", False, True, 0)
 
-                    If Not rsComandaTeleEntrega.EOF Then
+                    If blnTeleEntregaAberta AndAlso Not rsComandaTeleEntrega.EOF Then
                         ' Orders already finalised, with or without a review, are left alone. This
                         ' check runs once for each record consumed.
                         If rsComandaTeleEntrega.Fields("StatusPedido") <> EnvioWhatsApp.Enums.StatusPedido.FinalizadoSemAvaliacao And
