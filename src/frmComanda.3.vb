@@ -11,11 +11,11 @@ Partial Public Class frmComanda
         lTextoFinal = lTextoFinal & Centraliza_Texto("SEM VALOR FISCAL", fTAM) & vbCrLf
         lTextoFinal = lTextoFinal & StrDup(fTAM, "-") & vbCrLf
         For i As Integer = 0 To grd.RowCount - 1
-            If Len(Format(grd.Rows(i).Cells("QuantidadeAPagar").Value, "0.##")) > LarguraRec Then
-                LarguraRec = Len(Format(grd.Rows(i).Cells("QuantidadeAPagar").Value, "0.##"))
+            If Len(CDbl(grd.Rows(i).Cells("QuantidadeAPagar").Value).ToString) > LarguraRec Then
+                LarguraRec = Len(CDbl(grd.Rows(i).Cells("QuantidadeAPagar").Value).ToString)
             End If
         Next
-        ' Widest quantity as formatted with "0.##", plus 3 for the " x " separator. Quantities 2
+        ' Widest quantity as MontaItemLinha writes it, plus 3 for the " x " separator. Quantities 2
         ' and 10.5 give "10.5", 4 characters, so the column is 7.
         LarguraRec += 3
         For i As Integer = 0 To grd.RowCount - 1
@@ -244,6 +244,7 @@ Partial Public Class frmComanda
                     Else
                         PosPalavra = PosInicio
                         PosPalavra = InStr(PosPalavra, XTemp, " ", CompareMethod.Text)
+                        If PosPalavra = 0 Then Exit For
                     End If
                     If Conta >= byQtdePalavrasNaoJustifica Then
                         ' Repeats the space at PosPalavra, widening that gap by one. The +2 skips
@@ -323,7 +324,7 @@ Partial Public Class frmComanda
     End Function
 
     Public Sub AbrirTouchTerminalVenda()
-        On Error Resume Next
+        On Error GoTo IGNORA
 
         ' A running terminal is brought to the front and sent F5 after a short wait. Otherwise it
         ' is launched through rundll32 and dfshim.
