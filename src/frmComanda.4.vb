@@ -35,7 +35,7 @@ Partial Public Class frmComanda
                 While lRSComandaItemPromo.EOF = False
                     ' Only quantities ordered inside the promotion window count toward it.
                     lRsComandaTemp.OpenService("SELECT SUM(Quantidade) AS Quantidade, MIN(ValorUnitario) AS ValorUnitario FROM ComandaTemp WHERE PDVTerminal = " & glTblPDVTerminal("Codigo") & " AND Produto = " & lRSComandaItemPromo.Fields("Produto") & " AND Data BETWEEN " & glCommander.DataPesquisaHora(lRSComandaItemPromo.Fields("ApartirDataHora")) & " AND " & glCommander.DataPesquisaHora(lRSComandaItemPromo.Fields("AteDataHora")), "ComandaTemp", "GERAL", False, True, 0)
-                    If lRsComandaTemp.EOF = False Then
+                    If lRsComandaTemp.EOF = False AndAlso Not IsDBNull(lRsComandaTemp.Fields("Quantidade")) Then
                         ' This commits a pending cell edit so that QuantidadeAPagar holds the
                         ' typed value.
                         grd.EndEdit()
@@ -96,7 +96,7 @@ Partial Public Class frmComanda
                                                 For lTotalPromocao = lRSComandaItemPromo.Fields("QtdeApartirDe") + lRSComandaItemPromo.Fields("QtdeBrinde") To grd.Rows(li).Cells("QuantidadeAPagar").Value Step lRSComandaItemPromo.Fields("QtdeApartirDe") + lRSComandaItemPromo.Fields("QtdeBrinde")
                                                     lTotalSomadoAPromocao += lRSComandaItemPromo.Fields("QtdeApartirDe")
                                                     lTotalJaContabilizado += lRSComandaItemPromo.Fields("QtdeBrinde")
-                                                    If lTotalCompra < (lTotalSomadoAPromocao + lTotalJaContabilizado) Then
+                                                    If lTotalCompra >= (lTotalSomadoAPromocao + lTotalJaContabilizado) Then
                                                         lTotal = lTotalJaContabilizado
                                                     Else
                                                     End If
@@ -150,6 +150,8 @@ Partial Public Class frmComanda
                                         lRSProduto.OpenService(lSQL, "Produto", "GERAL", False, True, 0)
                                         If lRSProduto.EOF = False Then
                                             lValorUnitario = lRSProduto.Fields("EXPrecoVenda")
+                                        Else
+                                            lValorUnitario = 0
                                         End If
                                         grd.Rows(li).Cells("QuantidadeBrinde").Value = 0
                                     Else
@@ -187,6 +189,7 @@ Partial Public Class frmComanda
         ' calls.
         If fCalculando Then Exit Sub
         fCalculando = True
+        Try
         If grd.Columns("QuantidadeAPagar").Index = e.ColumnIndex Then
             If IsNumeric(grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value) Then
                 ' The quantity to pay must lie between 0 and the ordered quantity. Anything else
@@ -248,7 +251,9 @@ Partial Public Class frmComanda
                 AtualizaTotal()
             End If
         End If
-        fCalculando = False
+        Finally
+            fCalculando = False
+        End Try
 
     End Sub
 
@@ -327,6 +332,7 @@ Partial Public Class frmComanda
                 lblAcrescimo.Text = "Acrés. " & Format(fAcrescimo, "###,##0.##") & "% serv./garçom: " & Format(lTotalAcrecimo, "###,##0.00")
             End If
             lblTotal.Text = "Total: " & Format(pbTotalAPagar + lTotalAcrecimo, "###,##0.00")
+            If pbTotalAPagar >= pbValorDescontoKGLivre Then lblTotal.Text = "Total: " & Format(pbTotalAPagar - pbValorDescontoKGLivre + lTotalAcrecimo, "###,##0.00")
         End If
     End Sub
 
@@ -371,6 +377,7 @@ Partial Public Class frmComanda
 
         If grd.ColumnCount = 0 Then MontaGrid()
         fCalculando = True
+        Try
         grd.Rows.Clear()
         MyExtensions.OpenService(rsItens, "SELECT Produto, ProdutoNome, ValorUnitario, SUM(Quantidade - QuantidadePaga) AS Quantidade, MIN(Data) AS Data FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " GROUP BY Produto, ProdutoNome, ValorUnitario ORDER BY MIN(Data)", "ComandaTemp", "GERAL", False, True, 0)
         Do While Not rsItens.EOF
@@ -392,7 +399,9 @@ Partial Public Class frmComanda
         Loop
         lblComandas.Text = "Comandas: " & lComandas
         AtualizaTotal()
-        fCalculando = False
+        Finally
+            fCalculando = False
+        End Try
     End Sub
 
     ''' <summary>

@@ -46,15 +46,21 @@ Partial Public Class frmComanda
                 fUsarAcrecimoServGarcom = Not fUsarAcrecimoServGarcom
                 fAcrescimo = 10
                 fCalculando = True
-                AtualizaTotal()
-                fCalculando = False
+                Try
+                    AtualizaTotal()
+                Finally
+                    fCalculando = False
+                End Try
             Case Keys.I
                 MontaImpressaoItensConsumidos()
             Case Keys.R
                 RemoverDescontoKGLivre()
                 fCalculando = True
-                AtualizaTotal()
-                fCalculando = False
+                Try
+                    AtualizaTotal()
+                Finally
+                    fCalculando = False
+                End Try
             Case Keys.T
                 frmComandaTransferencia.ShowDialog()
             Case Keys.Z
