@@ -825,7 +825,7 @@ Public Class frmCheques
             Dim chequeGuid As Guid = Guid.NewGuid
 
             Do While (ExecuteServiceID("INSERT INTO Cheques " & tblCheque.Insert(False), "GERAL", chequeGuid, False, True)) <= 0
-
+                If MsgBox("Falha ao gravar o cheque. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Function
 
             Loop
 

@@ -190,6 +190,7 @@ Partial Public Class frmComanda
                                         Dim Guid12 As Guid = Guid.NewGuid
 
                                         Do While ExecuteServiceID("INSERT INTO ComandaItemObservacao " & rsComandaItemObs.Insert(True), "GERAL", Guid12, False, True) <= 0
+                                            If MsgBox("Falha ao gravar o item. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Do
                                         Loop
 
                                         rsComandaItemObs.MoveNext()

@@ -219,14 +219,14 @@ Partial Public Class frmComanda
 
             .Add("Controle", "@Controle", Recordset.TP.tpUseVar) 'note que o VAR pode ser qualquer coisa, mas o ideal é que seja interpretável
             Dim guid As Guid = Guid.NewGuid
-            ' Repeats the insert until a nonzero id comes back, passing the same guid on every
-            ' attempt; the function returns that id.
+            ' Repeats the insert until a nonzero id comes back or the user cancels, passing the
+            ' same guid on every attempt; the function returns that id, or zero when cancelled.
             Do
                 GravarComandaHistorico = ExecuteServiceID("INSERT INTO ComandaHistorico " & .Insert, "GERAL", guid)
-            Loop While GravarComandaHistorico = 0
+            Loop While GravarComandaHistorico = 0 AndAlso MsgBox("Falha ao gravar o item. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbRetry
 
             'Gravar as observações de item
-            If (byControleComanda > 0) Then
+            If (byControleComanda > 0) AndAlso GravarComandaHistorico <> 0 Then
                 rsItemObservacao.OpenService("SELECT * FROM ComandaItemObservacao WHERE ControleComanda = " & byControleComanda, "ComandaItemObservacao")
                 While Not rsItemObservacao.EOF
                     ' Each observation row of the open tab item is re-pointed at the new history
@@ -235,11 +235,12 @@ Partial Public Class frmComanda
                     rsItemObservacao.EndAdd()
 
                     ' A fresh guid is used for each observation row, and that insert repeats until
-                    ' a positive id comes back.
+                    ' a positive id comes back or a few attempts fail.
                     guid = Guid.NewGuid
                     rsItemObservacao.Add("Controle", "@Controle", Recordset.TP.tpUseVar) 'note que o VAR pode ser qualquer coisa, mas o ideal é que seja interpretável
-                    While ExecuteServiceID("INSERT INTO ComandaItemObservacao " & rsItemObservacao.Insert(True), "GERAL", guid) <= 0
-
+                    Dim tentativasObs As Integer = 0
+                    While ExecuteServiceID("INSERT INTO ComandaItemObservacao " & rsItemObservacao.Insert(True), "GERAL", guid) <= 0 AndAlso tentativasObs < 3
+                        tentativasObs += 1
                     End While
                     rsItemObservacao.MoveNext()
                 End While

@@ -101,9 +101,11 @@ Public Class frmLiquidacaoCadastro
         Dim lGuid As Guid = Guid.NewGuid()
         If pbAutoNumero > 0 Then
             While Not ExecuteService("UPDATE LiquidacaoTemp " & lReg.Update(False) & " WHERE AutoNumero = " & pbAutoNumero, "CRP0001", lGuid, False, True)
+                If MsgBox("Falha ao gravar. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Sub
             End While
         Else
             While ExecuteServiceID("INSERT INTO LiquidacaoTemp " & lReg.Insert(False), "CRP0001", lGuid, False, True) <= 0
+                If MsgBox("Falha ao gravar. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Sub
             End While
         End If
 
