@@ -232,7 +232,7 @@ Public Class frmComandaAdicionarItem
                 ' For other scale types the value must divide evenly by the unit price. 37.50 /
                 ' 12.50 = 3 gives quantity 3. 10.00 / 3.00 = 3.333 does not divide evenly, so the
                 ' barcode value becomes the unit price and the quantity is 1.
-                If Format(CInt(vValorLista / vValorUnitario), "0.000") = Format(vValorLista / vValorUnitario, "0.000") Then
+                If vValorUnitario <> 0 AndAlso Format(CInt(vValorLista / vValorUnitario), "0.000") = Format(vValorLista / vValorUnitario, "0.000") Then
                     vQuantidade = vValorLista / vValorUnitario
                 Else
                     vValorUnitario = vValorLista
@@ -353,11 +353,12 @@ Public Class frmComandaAdicionarItem
 
             ' Chama metodo de update passando o GUID que inicia a transacao e Herda os registros Alterados ou inseridos com o ID 
             vIdTransacao = Guid.NewGuid
-            ' Repeats until the service returns a positive id. That id links the ComandaTemp row
-            ' below to this Comanda row through Controle.
+            ' Repeats until the service returns a positive id or the user cancels. That id links
+            ' the ComandaTemp row below to this Comanda row through Controle.
             Do
                 vRegistro = ExecuteServiceID("INSERT INTO Comanda " & rBanco.Insert(False), "GERAL", vIdTransacao, False, True)
                 If vRegistro > 0 Then Exit Do
+                If MsgBox("Falha ao gravar o item. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Sub
             Loop
 
         End If
@@ -382,6 +383,7 @@ Public Class frmComandaAdicionarItem
             vIdTransacao = Guid.NewGuid
             Do
                 If ExecuteServiceID("INSERT INTO ComandaTemp " & rBanco.Insert(False), "GERAL", vIdTransacao, False, True) > 0 Then Exit Do
+                If MsgBox("Falha ao gravar o item. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel Then Exit Sub
             Loop
         Else
             rBanco.Add("Controle", vRegistro)
