@@ -111,6 +111,7 @@ Public Class frmConsultaGTIN
                 tbl.OpenService(sql, "Produto", "GERAL", False, True)
 
                 If tbl.EOF = False Then
+                    Dim produtoTexto As String = tbl("Codigo") & " - " & tbl("nome")
                     While tbl.EOF = False
                         If Trim(glCommander.ValNull(tbl("Barra"), "")) <> "" Then
                             If fMovimentoBarras <> "" Then fMovimentoBarras &= ","
@@ -121,7 +122,7 @@ Public Class frmConsultaGTIN
                     End While
 
                     If fMovimentoBarras <> "" Then
-                        cmdConsultarGTINNota.Text = "Consultar GTIN do produto " & tbl("Codigo") & " - " & tbl("nome")
+                        cmdConsultarGTINNota.Text = "Consultar GTIN do produto " & produtoTexto
                         cmdConsultarGTINNota.Enabled = True
                     End If
                 End If
@@ -131,6 +132,10 @@ Public Class frmConsultaGTIN
 
     Private Sub grd_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grd.CellDoubleClick
         If fTblAtualiza.Source = "" Then Return
+        If fTblAtualiza.DataTable.Rows.Count > 0 Then fTblAtualiza.MoveFirst()
+        While fTblAtualiza.EOF = False AndAlso fTblAtualiza.Fields("Controle") <> grd.CurrentRow.Cells("Controle").Value
+            fTblAtualiza.MoveNext()
+        End While
         If fTblAtualiza.EOF = True Then Return
         ' Lookups that matched no product have nothing to update.
         If glCommander.ValNull(fTblAtualiza.Fields("ProdutoCodigo"), "**") = 0 Then Return
