@@ -44,7 +44,7 @@ Public Class frmESNumerario
         If e.KeyCode = Keys.Escape Then Me.Close()
         If e.KeyCode = Keys.F3 Then Gravacao()
 
-        If (e.KeyCode = Keys.P) And (gltblFilial("UF") = "SC") Then
+        If (e.KeyCode = Keys.P) And Me.ActiveControl IsNot txtDescricao And (gltblFilial("UF") = "SC") Then
             Dim frmPAFNFce As New PAFNFce.frmPAFNFce
             frmPAFNFce.pbURL = glCommander.URL
             frmPAFNFce.pbCodOperador = glCodigoOperador
