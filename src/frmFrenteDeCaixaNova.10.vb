@@ -22,6 +22,7 @@ Partial Public Class frmFrenteDeCaixaNova
             If glDataVersaoCarga < Today Then
                 MsgBox("Terminal com carga desatualizada!" & vbCrLf & "Gere uma nova carga e entre novamente no CaldaRio.", vbOKOnly + vbCritical, "Erro")
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -30,12 +31,13 @@ Partial Public Class frmFrenteDeCaixaNova
         'Faz On Error, pois se ainda não existir as novas colunas no banco de dados, há erro aqui.
         On Error Resume Next
         pbBalanca = glTblPDVTerminal("UsarBalancaPDV")
-        pbBalancaSelfCheckout = glCommander.ValNull(glTblPDVTerminal("UsarBalancaPDVSelfCheckout"), "**")
         ' Only the PDV scale flag is zeroed on error; the self-checkout flag keeps whatever it
         ' held before if its own read failed.
         If Err.Number Then
             pbBalanca = 0
         End If
+        Err.Clear()
+        pbBalancaSelfCheckout = glCommander.ValNull(glTblPDVTerminal("UsarBalancaPDVSelfCheckout"), "**")
         On Error GoTo 0
 
         If pbBalanca = 1 Then
