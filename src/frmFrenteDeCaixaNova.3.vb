@@ -351,6 +351,8 @@ Partial Public Class frmFrenteDeCaixaNova
             Dim pnCabecalhoLay As layCabeçalho = pnCabecalho.Controls(0)
 
             pnCabecalhoLay.MostraDadosCarga(False)
+        Else
+            Threads.ContinuarThreads()
         End If
 
 
