@@ -14,17 +14,17 @@ Partial Public Class frmFrenteDeCaixaNova
     Inherits System.Windows.Forms.Form
 
     Public Function ProcuraProduto(byCodigoProduto As String) As Boolean
+buscaproduto:
         Try
             Return ProcurarProduto(byCodigoProduto)
 
         Catch ex As Exception
-buscaproduto:
-            If MsgBox("Erro pesquisando produto. Erro: " & Err.Description & "  - ESC para finalizar sistema.", vbCritical + vbYesNo + vbOKCancel + vbQuestion, "Atenção") = vbCancel Then
+            If MsgBox("Erro pesquisando produto. Erro: " & Err.Description & "  - ESC para finalizar sistema.", vbCritical + vbRetryCancel, "Atenção") = vbCancel Then
                 ' Exit Try falls through to End Function with no Return, so the function yields
                 ' False and the caller reads it as not found.
                 Exit Try
             Else
-                ' Any answer but Cancel shows the dialog again.
+                ' Any answer but Cancel runs the search again.
                 GoTo buscaproduto
             End If
         End Try
