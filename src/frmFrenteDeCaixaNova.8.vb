@@ -151,7 +151,7 @@ Partial Public Class frmFrenteDeCaixaNova
                         lblDesconto.Text = "Acréscimo R$ " & Format(glTblMovimento("ValorAcrescimo") + glCommander.ValNull(glTblMovimento("ValorOutros"), "**") - glTblMovimento("ValorDesconto") - glCresceVendasTotalDescontoItem + glCondicaoPgtoAcrescimo, "#,###,##0.00")
                         lblDesconto.ForeColor = Color.Blue
                     Else
-                        lblDesconto.Text = "Desconto R$ " & Format(glTblMovimento("ValorAcrescimo") + glCommander.ValNull(glTblMovimento("ValorOutros"), "**") - glTblMovimento("ValorDesconto") - glCresceVendasTotalDescontoItem, "#,###,##0.00")
+                        lblDesconto.Text = "Desconto R$ " & Format(glTblMovimento("ValorAcrescimo") + glCommander.ValNull(glTblMovimento("ValorOutros"), "**") - glTblMovimento("ValorDesconto") - glCresceVendasTotalDescontoItem + glCondicaoPgtoAcrescimo, "#,###,##0.00")
                         lblDesconto.ForeColor = Color.Red
                     End If
                 Else
