@@ -92,7 +92,7 @@ Aguarde:
 MsgNFCe65:
                     ' Yes continues the sale and No refuses it. Cancel, the default, shows the
                     ' prompt again, so the user must choose.
-                    Dim MensagemResposta As MsgBoxResult = MsgBox("Caixa será BLOQUEADO caso não resolva as pendências." & vbNewLine & "PENDÊNCIAS: " & vbNewLine & lsNFeVerificacaoDeNumeracaoTotal65 & vbNewLine & "Deseja realmente continuar?", CType(MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton3, MsgBoxStyle), "U R G E N T E")
+                    Dim MensagemResposta As MsgBoxResult = MsgBox("Caixa será BLOQUEADO caso não resolva as pendências." & vbNewLine & "PENDÊNCIAS: " & vbNewLine & lsNFeVerificacaoDeNumeracaoTotal65 & vbNewLine & "Deseja realmente continuar?", CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton3, MsgBoxStyle), "U R G E N T E")
 
                     If MensagemResposta = MsgBoxResult.Yes Then
                         ' DoNothing
@@ -481,7 +481,7 @@ TentarNovamente:
         Else
 PerguntaQuantidade:
             ' Retry shows the message again without reading new input. Only Cancel leaves.
-            If MsgBox("Quantidade inválida! - ESC para Cancelar.", CType(MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.RetryCancel, MsgBoxStyle), "Atenção") = MsgBoxResult.Cancel Then
+            If MsgBox("Quantidade inválida! - ESC para Cancelar.", CType(MsgBoxStyle.Critical + MsgBoxStyle.RetryCancel, MsgBoxStyle), "Atenção") = MsgBoxResult.Cancel Then
                 Return False
             Else
                 GoTo PerguntaQuantidade
