@@ -167,6 +167,7 @@ Partial Public Class frmLiquidacaoManutencao
             cValorJuro = 0
             cTotalLiquidacao = 0
             bTextoComprovanteVinculoELiquidacao = True
+            bAchouTitulo = False
 
             glCommander.GravarLog(Me.Name & "-Gravacao 6", True, "", "")
 
@@ -395,8 +396,8 @@ Partial Public Class frmLiquidacaoManutencao
                         Else
                             rsTitulo.Add("Debito", pbTblCRPEmpresa.Fields("ContaJuroP"), TP.INFOR)
                             rsTitulo.Add("Credito", rsLiquidacaoTemp.Fields("Debito"), TP.INFOR)
-                            ' bAchouTitulo still holds the result of the previous row's account
-                            ' lookup here, because it is only reset further down.
+                            ' bAchouTitulo is cleared at the start of each installment, so no
+                            ' earlier row's account lookup is seen here.
                             If bAchouTitulo = True Then
                                 rsTitulo.Add("Credito", rsLiquidacaoTemp.Fields("Credito"), TP.INFOR)
                             End If
@@ -823,7 +824,7 @@ Partial Public Class frmLiquidacaoManutencao
                                 glCommander.GravarLog(Me.Name & "-Gravacao 41", True, "", "")
 
                                 fGuid = Guid.NewGuid
-                                While (Service.ExecuteService("UPDATE LiquidacaoTemp SET ValorUtilizadoIndividual = ValorUtilizadoIndividual + " & Replace(((rsLiquidacaoTemp.Fields("Valor") - rsLiquidacaoTemp.Fields("Troco")) - rsLiquidacaoTemp.Fields("ValorUtilizadoIndividual")), ",", ".") & " WHERE AutoNumero = " & rsLiquidacaoTemp.Fields("Autonumero"), "CRP0001", fGuid, False, True) = False)
+                                While (Service.ExecuteService("UPDATE LiquidacaoTemp SET ValorUtilizadoIndividual = ValorUtilizadoIndividual + " & Replace(((rsLiquidacaoTemp.Fields("Valor") - rsLiquidacaoTemp.Fields("Troco")) - rsLiquidacaoTemp.Fields("ValorUtilizado")), ",", ".") & " WHERE AutoNumero = " & rsLiquidacaoTemp.Fields("Autonumero"), "CRP0001", fGuid, False, True) = False)
                                 End While
 
                                 glCommander.GravarLog(Me.Name & "-Gravacao 42", True, "", "")
@@ -1030,7 +1031,7 @@ Partial Public Class frmLiquidacaoManutencao
                 If rsExtratoCC.Fields("RecPag") = 0 Then
                     'Imprime Comprovante
                     If frmExtratoCliente.cmbImprimirComprovantePgto.SelectedIndex = 1 Then
-                        ImprimeComprovantePgtoParcela(rsExtratoCC.Fields("forcli"), rsExtratoCC.Fields("NomeForcli"), rsExtratoCC.Fields("LimiteCredito"), 0, 0, 0, "", "", cTotalValorPago - cTotalValorLiquido, sTextoComprovanteVinculoELiquidacao, True, cTotalJuro, cTotalLiquidacao, -1)
+                        ImprimeComprovantePgtoParcela(rsExtratoCC.Fields("forcli"), rsExtratoCC.Fields("NomeForcli"), rsExtratoCC.Fields("LimiteCredito"), 0, 0, 0, "", "", cTotalValorPago - cTotalValorLiquido, sTextoComprovanteVinculoELiquidacao, True, cTotalJuro, cTotalValorLiquido, -1)
                     End If
                 End If
             End If
@@ -1111,6 +1112,8 @@ Partial Public Class frmLiquidacaoManutencao
                     End While
 
                     If sControlesBaixa <> "" Then
+                        rsExtratoCC.MoveFirst()
+                        fGuid = Guid.NewGuid
                         Service.ExecuteService("UPDATE TituloParcelas SET Comentario = '" & sControlesBaixa & "' WHERE ControleTitulo = " & rsExtratoCC.Fields("ControleTitulo") & " AND Parcela = " & rsExtratoCC.Fields("Parcela") & " AND Tipo = " & rsLiquidacaoTemp.Fields("Tipo") & " AND Controle IN (" & strControleTitulo & ")", "CRP0001", fGuid, False, True)
                     End If
 
