@@ -158,6 +158,10 @@ Partial Public Class frmLiquidacaoManutencao
                     ' The surcharge is whatever was paid above the slip's face value, and the
                     ' percentage is its share of the amount paid. Example: paid 110.00 on a 100.00
                     ' slip gives a surcharge of 10.00 and a share of 10/110 ≈ 0.0909.
+                    dbAcrescimo = 0
+                    dbPorcentagemLimiteCreditoUsado = 0
+                    dbAcrescimoUsed = 0
+                    dbAcrescimoDividido = 0
                     If dbValorPagoParcela > tblCRPMovtoBanco.Fields("Valor") Then
                         dbAcrescimo = dbValorPagoParcela - tblCRPMovtoBanco.Fields("Valor")
                         dbPorcentagemLimiteCreditoUsado = Convert.ToDouble(dbAcrescimo / dbValorPagoParcela)
@@ -230,7 +234,7 @@ Partial Public Class frmLiquidacaoManutencao
                     ' booked in dbAcrescimoDividido.
                     If dbAcrescimo > 0 Then
                         If tblCRPTitulo.RecordCount = tblCRPTitulo.AbsolutePosition Then
-                            dbAcrescimoUsed = dbAcrescimoUsed + (dbAcrescimo - dbAcrescimoDividido)
+                            dbAcrescimoUsed = dbAcrescimo - dbAcrescimoDividido
                         Else
                             dbAcrescimoUsed = Convert.ToDouble(dbAcrescimo * dbPorcentagemLimiteCreditoUsado)
                         End If
