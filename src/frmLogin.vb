@@ -458,8 +458,9 @@ Public Class frmLogin
             Next
 
             ' The even-position characters become the operator code and the odd ones the password,
-            ' despite the variable names. CInt drops leading zeros ("012345" becomes 12345) and
-            ' throws if the even characters are not numeric.
+            ' despite the variable names. CInt drops leading zeros ("012345" becomes 12345). If the
+            ' even characters are not a number, the typed text is left as it is.
+            If Not IsNumeric(txtScanerSenha) Then Exit Sub
             txtOperador.Text = CInt(txtScanerSenha)
 
             If IsNumeric(txtScanerOperador) Then
@@ -530,6 +531,7 @@ Public Class frmLogin
             txtScanerSenha += Mid(txtScaner, cont + cont, 1)
         Next
 
+        If Not IsNumeric(txtScanerSenha) Then Exit Sub
         txtOperador.Text = CInt(txtScanerSenha)
 
         If IsNumeric(txtScanerOperador) Then
