@@ -65,7 +65,7 @@ Public Class frmMotivo
         lblTitulo.Update()
         grdGridMotivos.Focus()
         ' The first row is selected again each time the form is activated.
-        grdGridMotivos.Rows(0).Selected = True
+        If grdGridMotivos.Rows.Count > 0 Then grdGridMotivos.Rows(0).Selected = True
     End Sub
 
     Private Sub MontaGrid()
@@ -133,9 +133,9 @@ Public Class frmMotivo
             grdGridMotivos.DataSource = TmpRst.DataTable.Copy.DefaultView
         Else
             Call PDV.MsgBoxNovo("Não foi encontrado nenhum motivo para " & fTipo.ToString, "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
-            ' On an empty result this cancels and disposes from inside Load, so the caller gets
+            ' On an empty result this sets Cancel from inside Load, so the caller gets
             ' DialogResult.Cancel without the list ever showing.
-            Call ProcessaEvento(Keys.Escape)
+            DialogResult = DialogResult.Cancel
         End If
     End Sub
 
