@@ -305,7 +305,14 @@ Partial Public Class frmNFCeManutencao
         Dim c As New NFCe
 
         ' Single quotes are stripped from the selection before it is passed for printing.
-        c.MontaImpressaoCupom(Replace(getSelecao(False), "'", ""), False, True)
+        Dim Nota As String = Replace(getSelecao(False), "'", "")
+
+        If Nota = "" Then
+            MsgBox("Nenhuma nota selecionada!", MsgBoxStyle.Information, "Mensagem")
+            Exit Sub
+        End If
+
+        c.MontaImpressaoCupom(Nota, False, True)
 
         MsgBox("Novas impressões foram geradas", MsgBoxStyle.OkCancel, "Mensagem Administrador")
 
