@@ -279,7 +279,7 @@ Public Class frmOutrosDados
         lcRsMov.Add("PostoPlaca", txtPlaca.Text, Recordset.TP.tpTexto)
         ' Km is stored as grouped text, e.g. 123456 becomes "123,456" using the current culture's
         ' separator; zero is stored as an empty string.
-        If CLng(txtKm.Text) > 0 Then
+        If Trim(txtKm.Text) <> "" AndAlso CLng(txtKm.Text) > 0 Then
             lcRsMov.Add("PostoKm", Format(CLng(txtKm.Text), "###,###,###"), Recordset.TP.tpTexto)
         Else
             lcRsMov.Add("PostoKm", "", Recordset.TP.tpTexto)
@@ -380,7 +380,7 @@ Public Class frmOutrosDados
 
 
     Private Sub txtKm_LostFocus(sender As Object, e As EventArgs) Handles txtKm.LostFocus
-        txtKm.Text = Format(CLng(txtKm.Text), "###,###,###")
+        If Trim(txtKm.Text) <> "" Then txtKm.Text = Format(CLng(txtKm.Text), "###,###,###")
     End Sub
 
     ''' <summary>
