@@ -108,13 +108,13 @@ Public Class frmTEFRecebimentoValor
 
     Private Sub cmdCancelar_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.GotFocus
 
-        InverteCorBotao(cmdConfirmar)
+        InverteCorBotao(cmdCancelar)
 
     End Sub
 
     Private Sub cmdCancelar_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.LostFocus
 
-        InverteCorBotao(cmdConfirmar)
+        InverteCorBotao(cmdCancelar)
 
     End Sub
 
