@@ -168,7 +168,7 @@ Public Class frmTEFSmartPOS
         ' WHERE text is itself a string literal for Exclusao.
         mComando = mComando & vbNewLine & "EXEC Exclusao 'GERAL', 'TEFCaldaRioPOS', 'WHERE Terminal = " & glCodigoTerminal &
             " AND TerminalSequencia = " & glTerminal_UltimaSequencia &
-            " AND Controle NOT IN (" & Replace(fControlesEnviadoSmartPOS, "'", "''") & ")" &
+            " AND Controle NOT IN (" & If(fControlesEnviadoSmartPOS = "", "''''", Replace(fControlesEnviadoSmartPOS, "'", "''")) & ")" &
             " AND ISNULL(TEFTransacaoControle, 0) = 0'," &
             " " & glCodigoOperador
 
@@ -179,6 +179,10 @@ Public Class frmTEFSmartPOS
             ' Polls once a second until no sent row is pending but at least one still exists. If
             ' every row has vanished, it sets fFecharCancelar and keeps looping until Timer1
             ' aborts the thread.
+            If fControlesEnviadoSmartPOS = "" Then
+                fFecharOK = True
+                Exit Sub
+            End If
             Do
                 Call Thread.Sleep(1000)
                 Call OpenService(rs, "SELECT TEFTransacaoControle" &
@@ -198,8 +202,10 @@ Public Class frmTEFSmartPOS
 
                     End If
                 End If
-                ' Escape only ends the worker; Cancelar on the UI thread does the cleanup.
-                If fCancelar Then Exit Sub
+                ' Escape only pauses the worker; Cancelar on the UI thread does the cleanup.
+                While fCancelar
+                    Call Thread.Sleep(1000)
+                End While
             Loop
 
             Call OpenService(rs, "SELECT TEFTransacaoControle" &
