@@ -155,11 +155,11 @@ Public Class frmUtilizaDadosTransacaoAnterior
     End Sub
 
     Private Sub cmdCancelar_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.GotFocus
-        PDV.InverteCorBotao(Me.cmdConfirmar)
+        PDV.InverteCorBotao(Me.cmdCancelar)
     End Sub
 
     Private Sub cmdCancelar_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancelar.LostFocus
-        PDV.InverteCorBotao(Me.cmdConfirmar)
+        PDV.InverteCorBotao(Me.cmdCancelar)
     End Sub
 
     Private Sub MontaGrid()
