@@ -103,10 +103,16 @@ Public Class frmValeTroco
                 Dim pbGuidTransacao As Guid = Guid.NewGuid
 
 SalvarDados:
-                ' Repeats the same update until the service reports success, then resets the input
-                ' and reloads the grid.
+                ' Repeats the same update, while the operator agrees, until the service reports
+                ' success, then resets the input and reloads the grid.
                 If ExecuteService("UPDATE ValeTroco " & tblOperacional.Update(False) &
-                           " WHERE NumVale = " & CLng(Val(txtNumero.Text)), "GERAL", pbGuidTransacao, False, True) = False Then GoTo SalvarDados
+                           " WHERE NumVale = " & CLng(Val(txtNumero.Text)), "GERAL", pbGuidTransacao, False, True) = False Then
+                    If MsgBoxNovo("Não foi possível gravar o vale. Tentar novamente?", "Atenção", frmMensagem.TipoMensagem.MensagemYesNo, 2) = Windows.Forms.DialogResult.No Then
+                        txtNumero.SelecionaTexto()
+                        Exit Sub
+                    End If
+                    GoTo SalvarDados
+                End If
 
                 txtNumero.Value = 0
 
@@ -200,7 +206,9 @@ SalvarDados:
             vSql &= " AND NumVale = " & byNumVale
         End If
 
-        If ExecuteService(vSql, "GERAL", pbGuidTransacao, False, True) = False Then GoTo SalvarDados
+        If ExecuteService(vSql, "GERAL", pbGuidTransacao, False, True) = False Then
+            If MsgBoxNovo("Não foi possível gravar o vale. Tentar novamente?", "Atenção", frmMensagem.TipoMensagem.MensagemYesNo, 2) = Windows.Forms.DialogResult.Yes Then GoTo SalvarDados
+        End If
 
     End Sub
 
