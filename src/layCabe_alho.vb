@@ -72,7 +72,7 @@ Public Class layCabeçalho
     Private Sub layCabeçalho_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Widths of 1024 or less shrink the name font from 18 to 14; it is never restored when
         ' widening.
-        If Me.Width <= 1024 Then
+        If Me.Width <= 1024 AndAlso lblEmpresaNome.Font.Size <> 14 Then
             lblEmpresaNome.Font = New Font(lblEmpresaNome.Font.FontFamily, 14, lblEmpresaNome.Font.Style)
         End If
     End Sub
