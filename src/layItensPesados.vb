@@ -23,7 +23,9 @@ Public Class layItensPesados
         Try
             ' Load or scaling errors are swallowed, keeping the designer image. The thumbnail is
             ' stretched to the box size without keeping its proportions.
-            PictureBoxImagem.Image = ConverterBitmap(Image.FromFile(PDV.glCommander.Path & "\ProdutoArquivo\tn_" & rs("Arquivo")), PictureBoxImagem.Width, PictureBoxImagem.Height)
+            Using imagemOrigem As Image = Image.FromFile(PDV.glCommander.Path & "\ProdutoArquivo\tn_" & rs("Arquivo"))
+                PictureBoxImagem.Image = ConverterBitmap(imagemOrigem, PictureBoxImagem.Width, PictureBoxImagem.Height)
+            End Using
         Catch ex As Exception
         End Try
 
