@@ -188,6 +188,12 @@ Public Class BalcaoTestes
 
             vpComanda.ProcessaEvento(Keys.G)
             Assert.Equal("", vpComanda.lblAcrescimo.Text)
+
+            ' Take 1, get 1 of the same product: of product 3's two units, one is the gift.
+            Assert.True(CaldaRio.Service.ExecuteService("INSERT INTO ComandaItemPromo VALUES (3, 3, 1, 1, 0, 0, '2025/01/01 00:00', '2025/01/02 00:00')", "GERAL", Guid.NewGuid, False, False))
+            vpComanda.AtualizaTemp(11, False)
+            vpComanda.AtualizaGrid()
+            Assert.Equal(12.74, vpComanda.pbTotalAPagar, 2)
             CaldaRio.My.MyProject.Forms.frmComanda = Nothing
         End Using
     End Sub

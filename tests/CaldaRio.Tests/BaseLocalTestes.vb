@@ -38,6 +38,18 @@ Public Class BaseLocalTestes
         End Using
     End Sub
 
+    ' A row sent to the back office keeps every digit of a large integer.
+    <Fact>
+    Public Sub EndAddLevaOInteiroGrandeInteiro()
+        Using New PastaTemporaria()
+            CriarBaseSQliteCupom()
+            Dim vpRs As New RecordsetSQLite
+            vpRs.Open("select 12345678901234567 as Controle", dbCupomLite, True, 0, 10, 0)
+            vpRs.EndAdd()
+            Assert.Contains("12345678901234567", vpRs.Insert(False))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ConectarBaseMaisRecenteFalhaSemBaseUtilizavel()
         Using New PastaTemporaria()

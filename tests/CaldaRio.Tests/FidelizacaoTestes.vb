@@ -66,6 +66,19 @@ Public Class FidelizacaoTestes
         End Using
     End Sub
 
+    ''' <summary>With the club not answering, the sale still closes and is marked as not sent (1).</summary>
+    <Fact>
+    Public Sub CresceVendasForaDoArMarcaAVendaNaoEnviada()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens()
+            LigarCresceVendas(vpRetaguarda)
+            GravaEntradaPadraoSQLite(CaldaRio.PDV.glCommander, "CresceVendasURL", "http://127.0.0.1:9/crescevendas", dbGeralLite)
+
+            VenderAoCliente()
+
+            Assert.Equal(1, CInt(Caixa.Ler("SELECT CresceVendas FROM Movimento")(0)))
+        End Using
+    End Sub
+
     ''' <summary>A sale sent to the back office and then cancelled is cancelled at the club; F6 in the customer register asks the club for the customer.</summary>
     <Fact>
     Public Sub CresceVendasCancelaACompraEConsultaOCliente()

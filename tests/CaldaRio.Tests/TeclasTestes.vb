@@ -29,6 +29,30 @@ Public Class TeclasTestes
         End Using
     End Sub
 
+    ' C opens the calculator: a number and = keeps the number; a lone comma is 0, so , + 3 = gives 3.
+    <Fact>
+    Public Sub CAbreACalculadora()
+        Dim vpVisor As New List(Of String)
+        Using vpCaixa As New Caixa(), vpCalculadora As New Responder(Of CaldaRio.frmCalculadora)(Sub(vpForm)
+                                                                                                     vpForm.cmd5.PerformClick()
+                                                                                                     vpForm.cmdResultado.PerformClick()
+                                                                                                     vpVisor.Add(vpForm.TextBox1.Text)
+                                                                                                     vpForm.cmdVirgula.PerformClick()
+                                                                                                     vpForm.cmdSoma.PerformClick()
+                                                                                                     vpForm.cmd3.PerformClick()
+                                                                                                     vpForm.cmdResultado.PerformClick()
+                                                                                                     vpVisor.Add(vpForm.TextBox1.Text)
+                                                                                                 End Sub)
+            Try
+                Venda.ProcessaEvento(Keys.C)
+
+                Assert.Equal({"5", "3"}, vpVisor.ToArray())
+            Finally
+                CaldaRio.My.MyProject.Forms.frmFrenteDeCaixaNova = Nothing
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub F3AbreAGavetaPelaImpressoraComSenha()
         Using vpCaixa As New Caixa(), vpSenha As New ConfirmarSenha("1", "1")
