@@ -243,16 +243,16 @@ Partial Module PDV
         glTecladoBloqueado = False
     End Sub
     Public Sub setPosUp()
-        ' Virtual keys 16 (Shift) and 9 (Tab); flag 2 releases a key. Shift+Tab moves focus to the
+        ' Virtual keys 16 (Shift) and 9 (Tab); KEYEVENTF_KEYUP releases a key. Shift+Tab moves focus to the
         ' previous control.
         keybd_event(16, 0, 0, 0)
         keybd_event(9, 0, 0, 0)
-        keybd_event(9, 0, 2, 0)
-        keybd_event(16, 0, 2, 0)
+        keybd_event(9, 0, KEYEVENTF_KEYUP, 0)
+        keybd_event(16, 0, KEYEVENTF_KEYUP, 0)
     End Sub
     Public Sub setPosDown()
         keybd_event(9, 0, 0, 0)
-        keybd_event(9, 0, 2, 0)
+        keybd_event(9, 0, KEYEVENTF_KEYUP, 0)
     End Sub
 
     Public Sub ProcuraCadastroGeral(ByVal byControl As TextBoxEx, Optional byLista As String = "", Optional byWhere As String = "")
