@@ -25,24 +25,24 @@ Public Class frmAbastecimento
     End Sub
 
     Public Sub ProcessaEvento(ByVal KeyCode As Integer, e As System.Windows.Forms.KeyEventArgs)
-        If KeyCode = 112 Then  'F1
+        If KeyCode = Keys.F1 Then
             Dim Tecla As New frmTeclasAtalho(Me.Name)
             Tecla.ShowDialog()
         End If
 
-        If KeyCode = 113 Then  'F2
+        If KeyCode = Keys.F2 Then
             frmAbastecimentoManual.ShowDialog()
         End If
 
-        If KeyCode = 115 Then  'F4
+        If KeyCode = Keys.F4 Then
             Call SelecionarAbastecimento()
         End If
 
-        If KeyCode = 116 Then  'F5
+        If KeyCode = Keys.F5 Then
             Call AtualizaGrid()
         End If
 
-        If KeyCode = 117 Then  'F6
+        If KeyCode = Keys.F6 Then
             Dim i As Double
             grd.EndEdit()
             For lIndex As Integer = 0 To grd.RowCount - 1
@@ -54,7 +54,7 @@ Public Class frmAbastecimento
 
         End If
 
-        If KeyCode = 118 Then  'F7
+        If KeyCode = Keys.F7 Then
             Dim i As Double
             grd.EndEdit()
             For lIndex As Integer = 0 To grd.RowCount - 1
@@ -63,21 +63,21 @@ Public Class frmAbastecimento
             lblTotalSelecionado.Text = "Total: R$ 0,00"
         End If
 
-        If KeyCode = 119 AndAlso grd.CurrentCell IsNot Nothing Then  'F8
+        If KeyCode = Keys.F8 AndAlso grd.CurrentCell IsNot Nothing Then
             frmAbastecimentoSelecionaCor.pbCodProduto = CStr(grd.Rows(grd.CurrentCell.RowIndex).Cells("CodProduto").Value)
             frmAbastecimentoSelecionaCor.pbNomeProduto = CStr(grd.Rows(grd.CurrentCell.RowIndex).Cells("NomeProduto").Value)
             frmAbastecimentoSelecionaCor.ShowDialog()
         End If
 
-        If KeyCode = 65 Then  'A
+        If KeyCode = Keys.A Then
             Call Afericao()
         End If
 
-        If KeyCode = 46 Then  'DELETE
+        If KeyCode = Keys.Delete Then
             Call ExcluirAbastecimento()
         End If
 
-        If KeyCode = 27 Then  'Esc
+        If KeyCode = Keys.Escape Then
             Me.Close()
         End If
 

@@ -54,7 +54,7 @@ Public Class frmTEFRecebimentoValor
 
         End If
 
-        If e.KeyCode = 27 Then 'ESC
+        If e.KeyCode = Keys.Escape Then
 
             Close()
 
