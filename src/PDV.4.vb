@@ -298,57 +298,57 @@ Partial Module PDV
 
                     lfrmMensagem.Show()
                     Try
-                    ' DoEvents lets the waiting message paint before the blocking service call.
-                    DoEvents()
+                        ' DoEvents lets the waiting message paint before the blocking service call.
+                        DoEvents()
 
-                    ' This batch is T-SQL run through OpenService, not SQLite. The percentage
-                    ' comes back through the procedure's OUTPUT parameter. glMovimentoForcli is
-                    ' numeric and goes in without quotes.
-                    lSQL = "DECLARE @RetornarPecentual MONEY"
-                    lSQL &= " EXEC SindEmDia  " & glMovimentoForcli & ", '', 0, '', 0, 0, @RetornarPecentual OUTPUT, 1"
-                    lSQL &= " SELECT @RetornarPecentual AS PercentualDesconto"
-                    lTbl.OpenService(lSQL, "SindEmDia", "GERAL", False, True)
-                    If Not lTbl.EOF Then
-                        ' A zero or negative percentage leaves the sale untouched.
-                        If glCommander.ValNull(lTbl("PercentualDesconto"), "**") > 0 Then
-                            lPercentualDesconto = lTbl("PercentualDesconto")
+                        ' This batch is T-SQL run through OpenService, not SQLite. The percentage
+                        ' comes back through the procedure's OUTPUT parameter. glMovimentoForcli is
+                        ' numeric and goes in without quotes.
+                        lSQL = "DECLARE @RetornarPecentual MONEY"
+                        lSQL &= " EXEC SindEmDia  " & glMovimentoForcli & ", '', 0, '', 0, 0, @RetornarPecentual OUTPUT, 1"
+                        lSQL &= " SELECT @RetornarPecentual AS PercentualDesconto"
+                        lTbl.OpenService(lSQL, "SindEmDia", "GERAL", False, True)
+                        If Not lTbl.EOF Then
+                            ' A zero or negative percentage leaves the sale untouched.
+                            If glCommander.ValNull(lTbl("PercentualDesconto"), "**") > 0 Then
+                                lPercentualDesconto = lTbl("PercentualDesconto")
 
-                            lSQL = "SELECT SUM(TotalItem) AS TotalItem"
-                            lSQL &= " FROM MovimentoItem"
-                            lSQL &= " WHERE ItemControle = '" & glTblMovimento("Controle").ToString & "'"
-                            ' With glUsarValorBrutoParaDesconto at 0, items flagged
-                            ' NaoPermitirDesconto are left out of the base. Any other value bases
-                            ' the discount on all items.
-                            If glUsarValorBrutoParaDesconto = 0 Then lSQL &= " AND NaoPermitirDesconto = 0"
+                                lSQL = "SELECT SUM(TotalItem) AS TotalItem"
+                                lSQL &= " FROM MovimentoItem"
+                                lSQL &= " WHERE ItemControle = '" & glTblMovimento("Controle").ToString & "'"
+                                ' With glUsarValorBrutoParaDesconto at 0, items flagged
+                                ' NaoPermitirDesconto are left out of the base. Any other value bases
+                                ' the discount on all items.
+                                If glUsarValorBrutoParaDesconto = 0 Then lSQL &= " AND NaoPermitirDesconto = 0"
 
-                            ' lTbl is reopened here, which replaces the service result. That is
-                            ' why the percentage was copied into lPercentualDesconto before this
-                            ' point.
-                            lTbl.Open(lSQL, dbCupomLite, True)
-                            If Not lTbl.EOF Then
-                                If glCommander.ValNull(lTbl("TotalItem"), "**") > 0 Then
-                                    ' Unlike the agreement discount, this amount is rounded to
-                                    ' cents by Format. The resulting string is then converted back
-                                    ' to Decimal.
-                                    glDescontoSindicatoValor = Format(lTbl("TotalItem") * lPercentualDesconto / 100, "0.00")
+                                ' lTbl is reopened here, which replaces the service result. That is
+                                ' why the percentage was copied into lPercentualDesconto before this
+                                ' point.
+                                lTbl.Open(lSQL, dbCupomLite, True)
+                                If Not lTbl.EOF Then
+                                    If glCommander.ValNull(lTbl("TotalItem"), "**") > 0 Then
+                                        ' Unlike the agreement discount, this amount is rounded to
+                                        ' cents by Format. The resulting string is then converted back
+                                        ' to Decimal.
+                                        glDescontoSindicatoValor = Format(lTbl("TotalItem") * lPercentualDesconto / 100, "0.00")
 
-                                    lTblUpd.Add()
-                                    lTblUpd.Add("ValorDesconto", glDescontoSindicatoValor, Recordset.TP.Decimal_0)
-                                    lTblUpd.Add("DataAlt", Today & " " & TimeOfDay, Recordset.TP.Data_Hora_3)
-                                    lTblUpd.Add("OperadorAlt", glCodigoOperador, Recordset.TP.Inteiro_1)
-                                    ' ValorDesconto is set, not added to. Any discount already on
-                                    ' the sale header is replaced.
-                                    dbCupomLite.Execute("UPDATE Movimento " & lTblUpd.Update(False) & " WHERE Controle = '" & glTblMovimento("Controle").ToString & "'")
-                                    RatearDesconto(glTblMovimento("Controle").ToString)
-                                    LerMovimento("")
+                                        lTblUpd.Add()
+                                        lTblUpd.Add("ValorDesconto", glDescontoSindicatoValor, Recordset.TP.Decimal_0)
+                                        lTblUpd.Add("DataAlt", Today & " " & TimeOfDay, Recordset.TP.Data_Hora_3)
+                                        lTblUpd.Add("OperadorAlt", glCodigoOperador, Recordset.TP.Inteiro_1)
+                                        ' ValorDesconto is set, not added to. Any discount already on
+                                        ' the sale header is replaced.
+                                        dbCupomLite.Execute("UPDATE Movimento " & lTblUpd.Update(False) & " WHERE Controle = '" & glTblMovimento("Controle").ToString & "'")
+                                        RatearDesconto(glTblMovimento("Controle").ToString)
+                                        LerMovimento("")
+                                    End If
                                 End If
                             End If
                         End If
-                    End If
 
                     Finally
-                    ' The message form is disposed whether or not a discount was applied.
-                    lfrmMensagem.Dispose()
+                        ' The message form is disposed whether or not a discount was applied.
+                        lfrmMensagem.Dispose()
                     End Try
                 End If
             End If

@@ -190,67 +190,67 @@ Partial Public Class frmComanda
         If fCalculando Then Exit Sub
         fCalculando = True
         Try
-        If grd.Columns("QuantidadeAPagar").Index = e.ColumnIndex Then
-            If IsNumeric(grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value) Then
-                ' The quantity to pay must lie between 0 and the ordered quantity. Anything else
-                ' resets both cells to 0.
-                If grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value >= 0 And grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value <= grd.Rows(e.RowIndex).Cells("Quantidade").Value Then
-                    grd.Rows(e.RowIndex).Cells("ValorTotal").Value = grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value * grd.Rows(e.RowIndex).Cells("ValorUnitario").Value
+            If grd.Columns("QuantidadeAPagar").Index = e.ColumnIndex Then
+                If IsNumeric(grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value) Then
+                    ' The quantity to pay must lie between 0 and the ordered quantity. Anything else
+                    ' resets both cells to 0.
+                    If grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value >= 0 And grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value <= grd.Rows(e.RowIndex).Cells("Quantidade").Value Then
+                        grd.Rows(e.RowIndex).Cells("ValorTotal").Value = grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value * grd.Rows(e.RowIndex).Cells("ValorUnitario").Value
+                    Else
+                        MsgBox("Quantidade inválida!", MsgBoxStyle.Critical, "Mensagem")
+                        grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
+                        grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
+                    End If
                 Else
-                    MsgBox("Quantidade inválida!", MsgBoxStyle.Critical, "Mensagem")
+                    grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
+                    grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
+                End If
+                AtualizaTotal()
+            End If
+            If grd.Columns("ValorTotal").Index = e.ColumnIndex Then
+                If IsNumeric(grd.Rows(e.RowIndex).Cells("ValorTotal").Value) Then
+                    If grd.Rows(e.RowIndex).Cells("ValorTotal").Value >= 0 And grd.Rows(e.RowIndex).Cells("ValorTotal").Value <= grd.Rows(e.RowIndex).Cells("ValorUnitario").Value * grd.Rows(e.RowIndex).Cells("Quantidade").Value Then
+                        ' This reduces to ValorTotal / ValorUnitario. For example, a value of 25.00 at
+                        ' a unit price of 12.50 gives a quantity of 2.
+                        grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = grd.Rows(e.RowIndex).Cells("Quantidade").Value / (grd.Rows(e.RowIndex).Cells("ValorUnitario").Value * grd.Rows(e.RowIndex).Cells("Quantidade").Value) * grd.Rows(e.RowIndex).Cells("ValorTotal").Value
+                    Else
+                        MsgBox("Valor inválido!", MsgBoxStyle.Critical, "Mensagem")
+                        grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
+                        grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
+                    End If
+                Else
                     grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
                     grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
                 End If
-            Else
-                grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
-                grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
+                AtualizaTotal()
             End If
-            AtualizaTotal()
-        End If
-        If grd.Columns("ValorTotal").Index = e.ColumnIndex Then
-            If IsNumeric(grd.Rows(e.RowIndex).Cells("ValorTotal").Value) Then
-                If grd.Rows(e.RowIndex).Cells("ValorTotal").Value >= 0 And grd.Rows(e.RowIndex).Cells("ValorTotal").Value <= grd.Rows(e.RowIndex).Cells("ValorUnitario").Value * grd.Rows(e.RowIndex).Cells("Quantidade").Value Then
-                    ' This reduces to ValorTotal / ValorUnitario. For example, a value of 25.00 at
-                    ' a unit price of 12.50 gives a quantity of 2.
-                    grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = grd.Rows(e.RowIndex).Cells("Quantidade").Value / (grd.Rows(e.RowIndex).Cells("ValorUnitario").Value * grd.Rows(e.RowIndex).Cells("Quantidade").Value) * grd.Rows(e.RowIndex).Cells("ValorTotal").Value
-                Else
-                    MsgBox("Valor inválido!", MsgBoxStyle.Critical, "Mensagem")
-                    grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
-                    grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
-                End If
-            Else
-                grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = 0
-                grd.Rows(e.RowIndex).Cells("ValorTotal").Value = 0
-            End If
-            AtualizaTotal()
-        End If
-        If grd.Columns("Rateio").Index = e.ColumnIndex Then
-            If IsNumeric(grd.Rows(e.RowIndex).Cells("Rateio").Value) Then
-                ' Rateio must be a whole number of at least 1. Otherwise it falls back to 1, which
-                ' means no split.
-                If grd.Rows(e.RowIndex).Cells("Rateio").Value >= 1 And CInt(grd.Rows(e.RowIndex).Cells("Rateio").Value) = grd.Rows(e.RowIndex).Cells("Rateio").Value Then
+            If grd.Columns("Rateio").Index = e.ColumnIndex Then
+                If IsNumeric(grd.Rows(e.RowIndex).Cells("Rateio").Value) Then
+                    ' Rateio must be a whole number of at least 1. Otherwise it falls back to 1, which
+                    ' means no split.
+                    If grd.Rows(e.RowIndex).Cells("Rateio").Value >= 1 And CInt(grd.Rows(e.RowIndex).Cells("Rateio").Value) = grd.Rows(e.RowIndex).Cells("Rateio").Value Then
 
+                    Else
+                        MsgBox("Rateio inválido!", MsgBoxStyle.Critical, "Mensagem")
+                        grd.Rows(e.RowIndex).Cells("Rateio").Value = 1
+                    End If
                 Else
-                    MsgBox("Rateio inválido!", MsgBoxStyle.Critical, "Mensagem")
                     grd.Rows(e.RowIndex).Cells("Rateio").Value = 1
                 End If
-            Else
-                grd.Rows(e.RowIndex).Cells("Rateio").Value = 1
-            End If
-            ' The share is rounded to two decimals through Format. For example, a quantity of 1
-            ' split among 3 gives 0.33.
-            grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = Format(grd.Rows(e.RowIndex).Cells("Quantidade").Value / grd.Rows(e.RowIndex).Cells("Rateio").Value, "#,###,##0.00")
-            grd.Rows(e.RowIndex).Cells("ValorTotal").Value = grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value * grd.Rows(e.RowIndex).Cells("ValorUnitario").Value
-            AtualizaTotal()
-        Else
-            ' When any other column changes on a split row, the share is re-derived, so
-            ' QuantidadeAPagar always stays Quantidade / Rateio.
-            If grd.Rows(e.RowIndex).Cells("Rateio").Value > 1 Then
+                ' The share is rounded to two decimals through Format. For example, a quantity of 1
+                ' split among 3 gives 0.33.
                 grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = Format(grd.Rows(e.RowIndex).Cells("Quantidade").Value / grd.Rows(e.RowIndex).Cells("Rateio").Value, "#,###,##0.00")
                 grd.Rows(e.RowIndex).Cells("ValorTotal").Value = grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value * grd.Rows(e.RowIndex).Cells("ValorUnitario").Value
                 AtualizaTotal()
+            Else
+                ' When any other column changes on a split row, the share is re-derived, so
+                ' QuantidadeAPagar always stays Quantidade / Rateio.
+                If grd.Rows(e.RowIndex).Cells("Rateio").Value > 1 Then
+                    grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value = Format(grd.Rows(e.RowIndex).Cells("Quantidade").Value / grd.Rows(e.RowIndex).Cells("Rateio").Value, "#,###,##0.00")
+                    grd.Rows(e.RowIndex).Cells("ValorTotal").Value = grd.Rows(e.RowIndex).Cells("QuantidadeAPagar").Value * grd.Rows(e.RowIndex).Cells("ValorUnitario").Value
+                    AtualizaTotal()
+                End If
             End If
-        End If
         Finally
             fCalculando = False
         End Try
@@ -378,27 +378,27 @@ Partial Public Class frmComanda
         If grd.ColumnCount = 0 Then MontaGrid()
         fCalculando = True
         Try
-        grd.Rows.Clear()
-        MyExtensions.OpenService(rsItens, "SELECT Produto, ProdutoNome, ValorUnitario, SUM(Quantidade - QuantidadePaga) AS Quantidade, MIN(Data) AS Data FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " GROUP BY Produto, ProdutoNome, ValorUnitario ORDER BY MIN(Data)", "ComandaTemp", "GERAL", False, True, 0)
-        Do While Not rsItens.EOF
-            Dim lBalancaTipo As Object
-            Using vpCmd As New System.Data.SQLite.SQLiteCommand("SELECT BalancaTipo FROM Produto WHERE Codigo = @Codigo", dbGeralLite.NetConnection, dbGeralLite.NetTransaction)
-                vpCmd.Parameters.AddWithValue("@Codigo", CLng(rsItens.Fields("Produto")))
-                lBalancaTipo = vpCmd.ExecuteScalar()
-            End Using
-            grd.Rows.Add(rsItens.Fields("Produto"), rsItens.Fields("ProdutoNome"), rsItens.Fields("Quantidade"), rsItens.Fields("ValorUnitario"), 0, 0,
-                         rsItens.Fields("Quantidade"), rsItens.Fields("Quantidade") * rsItens.Fields("ValorUnitario"), rsItens.Fields("Data"), glCommander.ValNull(lBalancaTipo, ""), 1)
-            rsItens.MoveNext()
-        Loop
+            grd.Rows.Clear()
+            MyExtensions.OpenService(rsItens, "SELECT Produto, ProdutoNome, ValorUnitario, SUM(Quantidade - QuantidadePaga) AS Quantidade, MIN(Data) AS Data FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " GROUP BY Produto, ProdutoNome, ValorUnitario ORDER BY MIN(Data)", "ComandaTemp", "GERAL", False, True, 0)
+            Do While Not rsItens.EOF
+                Dim lBalancaTipo As Object
+                Using vpCmd As New System.Data.SQLite.SQLiteCommand("SELECT BalancaTipo FROM Produto WHERE Codigo = @Codigo", dbGeralLite.NetConnection, dbGeralLite.NetTransaction)
+                    vpCmd.Parameters.AddWithValue("@Codigo", CLng(rsItens.Fields("Produto")))
+                    lBalancaTipo = vpCmd.ExecuteScalar()
+                End Using
+                grd.Rows.Add(rsItens.Fields("Produto"), rsItens.Fields("ProdutoNome"), rsItens.Fields("Quantidade"), rsItens.Fields("ValorUnitario"), 0, 0,
+                             rsItens.Fields("Quantidade"), rsItens.Fields("Quantidade") * rsItens.Fields("ValorUnitario"), rsItens.Fields("Data"), glCommander.ValNull(lBalancaTipo, ""), 1)
+                rsItens.MoveNext()
+            Loop
 
-        MyExtensions.OpenService(rsItens, "SELECT DISTINCT Comanda FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " ORDER BY Comanda", "ComandaTemp", "GERAL", False, True, 0)
-        Do While Not rsItens.EOF
-            If lComandas <> "" Then lComandas &= ", "
-            lComandas &= glCommander.ValNull(rsItens.Fields("Comanda"), "**")
-            rsItens.MoveNext()
-        Loop
-        lblComandas.Text = "Comandas: " & lComandas
-        AtualizaTotal()
+            MyExtensions.OpenService(rsItens, "SELECT DISTINCT Comanda FROM ComandaTemp WHERE PDVTerminal = " & lTerminal & " ORDER BY Comanda", "ComandaTemp", "GERAL", False, True, 0)
+            Do While Not rsItens.EOF
+                If lComandas <> "" Then lComandas &= ", "
+                lComandas &= glCommander.ValNull(rsItens.Fields("Comanda"), "**")
+                rsItens.MoveNext()
+            Loop
+            lblComandas.Text = "Comandas: " & lComandas
+            AtualizaTotal()
         Finally
             fCalculando = False
         End Try
