@@ -44,8 +44,8 @@ Public Class frmTEFDiscado
           Me.cmdMensagem.Visible = False
           Exit Sub
         End If
-        ' The first call runs with 0 and every retry with 1. The loop repeats until a call returns
-        ' True or the cashier declines a retry.
+        ' The call with 0 sends the request; the one with 1 completes it and is repeated until it
+        ' returns True or the cashier declines a retry.
         If TefDiscado.TefVRCRT(CStr(0), 0, mControleTEF, pbValorRecebimento, 0, False, "") Then
           Do Until TefDiscado.TefVRCRT(CStr(0), 0, mControleTEF, pbValorRecebimento, 1, False, "") = True
             If MsgBox("Operação com CARTÃO NÃO REALIZADA, tentar novamente?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
