@@ -78,8 +78,7 @@ Public Module TSQL
 
         ' CONVERT(varchar(n), x) -> CAST(x AS TEXT), CONVERT(numeric, x) -> CAST(x AS NUMERIC): sem estilo; com o 103, a data em dd/mm/yyyy; com o 112, em yyyymmdd; TRY_CAST -> CAST.
         s = TrocarFuncao(s, "CONVERT", Function(a)
-                                           If a.Count = 3 AndAlso a(2) = "103" AndAlso Regex.IsMatch(a(0), "^n?(var)?char\b", Opcoes) Then Return "strftime(" & Lit("'%d/%m/%Y'") & ", replace(" & a(1) & ", " & Lit("'/'") & ", " & Lit("'-'") & "))"
-                                           If a.Count = 3 AndAlso a(2) = "112" AndAlso Regex.IsMatch(a(0), "^n?(var)?char\b", Opcoes) Then Return "strftime(" & Lit("'%Y%m%d'") & ", replace(" & a(1) & ", " & Lit("'/'") & ", " & Lit("'-'") & "))"
+                                           If a.Count = 3 AndAlso (a(2) = "103" OrElse a(2) = "112") AndAlso Regex.IsMatch(a(0), "^n?(var)?char\b", Opcoes) Then Return "strftime(" & Lit(If(a(2) = "103", "'%d/%m/%Y'", "'%Y%m%d'")) & ", replace(" & a(1) & ", " & Lit("'/'") & ", " & Lit("'-'") & "))"
                                            If a.Count <> 2 OrElse Not Regex.IsMatch(a(0), "^(n?(var)?char|numeric)\b", Opcoes) Then Throw New LoteNaoSuportado("CONVERT só é suportado para texto ou numeric, sem estilo.")
                                            Return "CAST(" & a(1) & If(Regex.IsMatch(a(0), "^numeric", Opcoes), " AS NUMERIC)", " AS TEXT)")
                                        End Function)
