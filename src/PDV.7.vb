@@ -339,17 +339,17 @@ Partial Module PDV
             LRecordSet.Clear()
             LRecordSet.Add("Chave", byChave, CentralCompumate.Net.Recordset.TP.Texto)
             LRecordSet.Add("Dado", byTexto, CentralCompumate.Net.Recordset.TP.Texto)
-            ' Retries with no limit and no pause, so this call does not return until the service
-            ' reports success. The same LGuid goes with every attempt.
+            ' Retries until the service reports success or the user cancels, which leaves the
+            ' entry unwritten. The same LGuid goes with every attempt.
             Do
                 LRetornoRunId = Service.ExecuteService("Insert into ConfigRelatorio " & LRecordSet.Insert(False), "GERAL", LGuid, False, True)
-            Loop Until LRetornoRunId = True
+            Loop Until LRetornoRunId = True OrElse MsgBox("Falha ao gravar. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel
         Else
             LRecordSet.Clear()
             LRecordSet.Add("Dado", byTexto, CentralCompumate.Net.Recordset.TP.Texto)
             Do
                 LRetornoRunId = Service.ExecuteService("update ConfigRelatorio " & LRecordSet.Update(False) & " where Chave = '" & Replace(byChave, "'", "''") & "'", "GERAL", LGuid, False, True)
-            Loop Until LRetornoRunId = True
+            Loop Until LRetornoRunId = True OrElse MsgBox("Falha ao gravar. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbCancel
         End If
     End Sub
 

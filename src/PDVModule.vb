@@ -5,8 +5,8 @@ Partial Module PDV
 
     ''' <summary>
     ''' Reprices the open receipt's items for byProduto, or for its whole price group when the
-    ''' special price covers the group. It returns True only when more than one item row was
-    ''' rewritten, so a single change still returns False. With byExcluirItem set and no tier
+    ''' special price covers the group. It returns True when at least one item row was
+    ''' rewritten. With byExcluirItem set and no tier
     ''' reached, the rows are reset to PrecoVenda plus ValorAdicional.
     ''' </summary>
     Public Function GravaPrecoPromocional(ByVal byControle As String, ByVal byProduto As Double, Optional ByVal byExcluirItem As Boolean = False) As Boolean
@@ -207,8 +207,7 @@ Partial Module PDV
                 gltblControleItem.MoveNext()
             End While
         End If
-        ' A count of exactly one leaves the result False.
-        If glQtdAplicacoes > 1 Then
+        If glQtdAplicacoes > 0 Then
             GravaPrecoPromocional = True
         End If
     End Function

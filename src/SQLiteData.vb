@@ -51,7 +51,7 @@ Public Class SQLiteData
             ' Close resets the table so ReadXml fills an empty one, taking its columns from the
             ' schema written by GetXMLCompress.
             Me.Close()
-            bytes = System.Text.Encoding.Default.GetBytes(compressString)
+            bytes = System.Text.Encoding.GetEncoding(1252).GetBytes(compressString)
             Using inMs As New MemoryStream(bytes)
                 Using uncomprStream As New GZipStream(inMs, CompressionMode.Decompress, True)
                     _Tabela.ReadXml(uncomprStream)
@@ -79,9 +79,9 @@ Public Class SQLiteData
                 End Using
                 compressedBytes = ms.ToArray()
             End Using
-            ' The compressed bytes travel as an Encoding.Default string. SetXMLDecompress turns
-            ' them back with the same encoding, so both ends need the same system code page.
-            Return System.Text.Encoding.Default.GetString(compressedBytes)
+            ' The compressed bytes travel as a Windows-1252 string, one char per byte. SetXMLDecompress
+            ' turns them back with the same encoding, whatever the system code page.
+            Return System.Text.Encoding.GetEncoding(1252).GetString(compressedBytes)
         End Function
 
         Public Function GetXML(TableName As String, Optional ByVal mode As XmlWriteMode = XmlWriteMode.WriteSchema) As String

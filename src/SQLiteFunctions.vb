@@ -299,7 +299,7 @@ Module SQLiteFunctions
         If Not lRst2.EOF Then
             mNota = glCommander.ValNull(lRst2.Fields("Nota"), "**") - 1
 
-            If Today.AddDays(mdias) < lRst2.Fields("Data") Then mdias = DateDiff(DateInterval.Day, Today, lRst2.Fields("Data"))
+            If Today.AddDays(mdias) > lRst2.Fields("Data") Then mdias = DateDiff(DateInterval.Day, Today, lRst2.Fields("Data"))
         End If
 
         glCommander.GravarLog("CriarBaseSQliteCupom - DELETE", True, "", "")

@@ -704,9 +704,9 @@ Public Class TEFDedicado
                     Call PDV.MsgBoxNovo(Buffer, mForm, frmMensagem.TipoMensagem.MensagemOk, 1)
                     Buffer = Space(20000)
                 Case 121
-                    glTEFPrimeiraVia = Trim(Buffer)
+                    glTEFPrimeiraVia = Trim(ProcessarBuffer(Buffer))
                 Case 122
-                    glTEFSegundaVia = Trim(Buffer)
+                    glTEFSegundaVia = Trim(ProcessarBuffer(Buffer))
                 Case 130
                     mPixKey = ProcessarBuffer(Buffer)
                     If IsNumeric(mPixKey) Then
@@ -715,7 +715,7 @@ Public Class TEFDedicado
                 Case 133
                     ' The NSU arrives as text and is converted to Long on assignment. The cf.
                     ' marker is written only once a receipt via has been received.
-                    glTEFNSU = Trim(Buffer)
+                    glTEFNSU = Trim(ProcessarBuffer(Buffer))
                     If Trim(glTEFPrimeiraVia) <> "" Or Trim(glTEFSegundaVia) <> "" Then
                         Call TEFDedicadoGravaArquivoFim()
                     End If

@@ -1004,7 +1004,7 @@ Retorna_0:
 
                     ' There is no empty check here: a reply without a 028 line makes CLng raise an
                     ' error.
-                    If CLng(lCancelamentoRespCodigo) > 0 Then
+                    If CLng(lCancelamentoRespCodigo) > 0 And lStatus = "CRT" And CLng(lControleVR) = lControle Then
                         'Cancela Transação'
                         lCancelarTransacao = False
                         PDV.DoEvents()
@@ -1374,10 +1374,10 @@ Retorna_0:
 
     ''' <summary>
     ''' Cheque check, with the same two-call shape as TefVRCRT: byTipo 0 sends CHQ and waits for the
-    ''' reply, and byTipo 1 prints the receipt and sends CNF or NCN. byControle is ByVal here, so
-    ''' the number chosen in the byTipo 0 path stays local.
+    ''' reply, and byTipo 1 prints the receipt and sends CNF or NCN. As in TefVRCRT, byControle is
+    ''' ByRef, so the number chosen in the byTipo 0 path goes back for the byTipo 1 call.
     ''' </summary>
-    Public Function TefVRCHQ(byControleMovimento As String, byCondicaoPgto As Long, byControle As Long, byValor As Decimal, byTipo As Byte, byVinculado As Boolean, byCaption As Object) As Boolean
+    Public Function TefVRCHQ(byControleMovimento As String, byCondicaoPgto As Long, ByRef byControle As Long, byValor As Decimal, byTipo As Byte, byVinculado As Boolean, byCaption As Object) As Boolean
 
         Dim lStr As String
         Dim lTemp As String = ""
@@ -1638,7 +1638,7 @@ Retorna_0:
 
                     ' There is no empty check here: a reply without a 028 line makes CLng raise an
                     ' error.
-                    If CLng(lCancelamentoRespCodigo) > 0 Then
+                    If CLng(lCancelamentoRespCodigo) > 0 And lStatus = "CHQ" And CLng(lControleVR) = lControle Then
                         'Cancela Transação'
                         lCancelarTransacao = False
                         byCaption.text = lCancelamentoRespDescricao

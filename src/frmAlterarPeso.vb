@@ -82,7 +82,7 @@ Public Class frmAlterarPeso
     Private Sub txtPesoBruto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPesoBruto.KeyPress
         If e.KeyChar = Chr(13) Then
             If Me.txtPesoBruto.Text = "" Then Me.txtPesoBruto.Text = 0
-            If Len(Me.txtPesoBruto.Text) > 0 And fAlterarPeso = True And fPesoBruto <> CDbl(Me.txtPesoBruto.Text) And CDbl(Me.txtPesoBruto.Text) > 0 Then
+            If IsNumeric(Me.txtPesoBruto.Text) AndAlso fAlterarPeso = True AndAlso fPesoBruto <> CDbl(Me.txtPesoBruto.Text) AndAlso CDbl(Me.txtPesoBruto.Text) > 0 Then
                 Gravacao()
             End If
         End If
@@ -188,6 +188,7 @@ Public Class frmAlterarPeso
         Label2.Visible = False
         txtPesoBruto.Visible = False
         pbImagem.Visible = False
+        fAlterarPeso = False
         txtCodigo.Focus()
     End Sub
 

@@ -217,7 +217,11 @@ Public Class frmBoletoGerar
         ' Only PDF modes build the merged file. In mode 2 nothing is merged or shown.
         if fArquivosJuntar <> "" Then
             fArquivoBoletosJuntos = "" & glCommander.Path & "\Boleto\Boleto.pdf"
-            CreateMergedPDF(fArquivoBoletosJuntos, fArquivosJuntar)
+            If Not CreateMergedPDF(fArquivoBoletosJuntos, fArquivosJuntar) Then
+                MsgBoxNovo("Problema para montar impressão do boleto!", "Mensagem", frmMensagem.TipoMensagem.MensagemOk, 1)
+                Me.fFecharCancelar = True
+                Exit Sub
+            End If
         End If
         Me.fFecharOK = True
         Exit Sub

@@ -188,7 +188,7 @@ Public Class frmCopiarMovimento
         sSQL &= " WHERE Movimento.Nota = " & Val(txtCupom.Text)
         ' The series matches as typed or in integer form. For example, "001" also finds sales
         ' stored with series "1".
-        sSQL &= " AND (Movimento.Serie = '" & Replace(txtSerie.Text, "'", "''") & "' OR Movimento.Serie = '" & CStr(CInt(txtSerie.Text)) & "')"
+        sSQL &= " AND (Movimento.Serie = '" & Replace(txtSerie.Text, "'", "''") & "' OR Movimento.Serie = '" & CStr(Val(txtSerie.Text)) & "')"
         sSQL &= " AND Movimento.Filial = " & glTblPDVTerminal("Filial")
         ' The payment-term join gives one row per payment term. Header data come from the first
         ' row, which is the latest sale, and the grid lists every row.

@@ -464,8 +464,8 @@ MsgNFCe65:
 
 TentarNovamente:
 
-        ' Retries until the update succeeds. There is no attempt limit.
-        If Service.ExecuteService("UPDATE ComandaCadastro SET Bloqueada = 1 WHERE Codigo = " & byComanda, "GERAL", Guid.NewGuid, False, True) = False Then GoTo TentarNovamente
+        ' Retries until the update succeeds or the user cancels, which leaves the tab unlocked.
+        If Service.ExecuteService("UPDATE ComandaCadastro SET Bloqueada = 1 WHERE Codigo = " & byComanda, "GERAL", Guid.NewGuid, False, True) = False AndAlso MsgBox("Falha ao bloquear a comanda. - ESC para Cancelar.", vbExclamation + vbRetryCancel, "Atenção") = vbRetry Then GoTo TentarNovamente
 
     End Sub
 

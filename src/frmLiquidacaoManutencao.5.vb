@@ -430,7 +430,7 @@ Partial Public Class frmLiquidacaoManutencao
             Do While Not ExecuteService("DELETE FROM LiquidacaoTemp WHERE AutoNumero = " & grd.Rows(grd.CurrentCell.RowIndex).Cells("AutoNumero").Value, "CRP0001", fGuid, False, True)
             Loop
 
-            If fTblAtualiza!Tipo = glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "TIPOBAIXAVALECREDITO", dbGeralLite), "**") Then frmValeTroco.ExcluirVale(0, glTblPDVTerminal("ChaveRegistro"))
+            If grd.Rows(grd.CurrentCell.RowIndex).DataBoundItem!Tipo = glCommander.ValNull(BuscaEntradaPadraoSQLite(glCommander, "TIPOBAIXAVALECREDITO", dbGeralLite), "**") Then frmValeTroco.ExcluirVale(0, glTblPDVTerminal("ChaveRegistro"))
 
             AtualizaGrid()
 

@@ -490,7 +490,7 @@ ErrHand:
         If Senha = "" Then
             Exit Sub
         End If
-        If UCase(Senha) <> "NIMDA" & (Date.Today.Day + 100) Then
+        If UCase(Senha) <> SenhaAdministrador() Then
             MsgBox("SENHA INVÁLIDA. Acesso restrito ao administrador do Banco de Dados !", vbInformation, "Mensagem")
             Exit Sub
         End If

@@ -94,7 +94,7 @@ Public Class frmValeTroco
                 tblOperacional.Add("FilialRetorno", glTblPDVTerminal("Filial"), Recordset.TP.Inteiro)
                 tblOperacional.Add("OperadorRetorno", glCodigoOperador, Recordset.TP.Inteiro)
                 ' The full value of the voucher is recorded as used.
-                tblOperacional.Add("ValorUtilizado", tblNotas.Fields("Valor"), Recordset.TP.Inteiro)
+                tblOperacional.Add("ValorUtilizado", tblNotas.Fields("Valor"), Recordset.TP.tpDIN)
 
                 glCommander.AtribuirDataOperador(tblOperacional)
 

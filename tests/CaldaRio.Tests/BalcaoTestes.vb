@@ -254,6 +254,25 @@ Public Class BalcaoTestes
 
                 vpPeso.txtPesoBruto.Text = "5,125"
                 vpPeso.GetType.GetMethod("txtPesoBruto_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtPesoBruto, New KeyPressEventArgs(Chr(13))})
+
+                ' A lone comma is no weight: Enter saves nothing.
+                vpPeso.txtCodigo.Text = "7891000100103"
+                vpPeso.GetType.GetMethod("txtCodigo_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtCodigo, New KeyPressEventArgs(Chr(13))})
+                vpPeso.txtPesoBruto.Text = ","
+                vpPeso.GetType.GetMethod("txtPesoBruto_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtPesoBruto, New KeyPressEventArgs(Chr(13))})
+
+                ' An unknown barcode clears the product: the scale's weight, saved automatically, goes to none.
+                vpPeso.chkGravarAutomatico.Checked = True
+                vpPeso.txtCodigo.Text = "7890000000000"
+                vpPeso.GetType.GetMethod("txtCodigo_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.txtCodigo, New KeyPressEventArgs(Chr(13))})
+                CaldaRio.Balanca.glPesoBalanca = "2,500"
+                CaldaRio.Balanca.glBalancaEstavel = True
+                Try
+                    vpPeso.GetType.GetMethod("BalancaTimer_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso.BalancaTimer, EventArgs.Empty})
+                Finally
+                    CaldaRio.Balanca.glPesoBalanca = ""
+                    CaldaRio.Balanca.glBalancaEstavel = False
+                End Try
             End Using
 
             Assert.Equal(5.125D, CDec(Retaguarda("SELECT PesoBruto FROM Produto WHERE Codigo = 1")("PesoBruto")))
@@ -268,6 +287,27 @@ Public Class BalcaoTestes
             vpDialogos.Responder(Of CaldaRio.frmAlterarPeso)(Sub(vpPeso) vpPeso.GetType.GetMethod("frmAlterarPeso_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpPeso, {vpPeso, New KeyPressEventArgs(Chr(27))}))
             vpTela.ProcessaEvento(Keys.Y)
             Assert.True(vpTela.Enabled)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' With the back office out of reach, locking a printed comanda and saving a setting ask Retry or
+    ''' Cancel after each failure; Cancel gives up, and neither is written.
+    ''' </summary>
+    <Fact>
+    Public Sub SemRetaguardaBloquearAComandaEGravarAConfiguracaoSeCancelam()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Tela()
+            CaldaRio.Service.CarregarURL("http://127.0.0.1:1/servico.svc")
+            ' The back office is back after 5 s, which ends a retry that never asks.
+            Using vpVolta As New Timer With {.Interval = 5000, .Enabled = True}
+                AddHandler vpVolta.Tick, Sub() CaldaRio.Service.CarregarURL(vpRetaguarda.Url & "/servico.svc")
+                vpTela.BloqueiaComanda(10)
+                CaldaRio.PDV.GravaEntradaPadraoService("ChaveTeste", "1")
+            End Using
+            CaldaRio.Service.CarregarURL(vpRetaguarda.Url & "/servico.svc")
+
+            Assert.Equal(0, Contar("ComandaCadastro WHERE Codigo = 10 AND Bloqueada = 1"))
+            Assert.Equal(0, Contar("ConfigRelatorio WHERE Chave = 'ChaveTeste'"))
         End Using
     End Sub
 

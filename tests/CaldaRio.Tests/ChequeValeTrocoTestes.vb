@@ -75,6 +75,7 @@ Public Class ChequeValeTrocoTestes
     <Fact>
     Public Sub ValeTrocoDaClienteFicaPresoAVendaQueElePaga()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos(), vpTela = VenderACliente2()
+            Assert.True(CaldaRio.Service.ExecuteService("UPDATE ValeTroco SET Valor = 19.5 WHERE NumVale = 5001", "GERAL", Guid.NewGuid, False, False))
             vpDialogos.Responder(Of CaldaRio.frmValeTroco)(Sub(vpForm)
                                                                 vpForm.txtNumero.Text = "5001"
                                                                 vpForm.AdicionaVale()
@@ -82,11 +83,11 @@ Public Class ChequeValeTrocoTestes
                                                             End Sub)
             Dim vpControle As String = CaldaRio.PDV.glTblMovimento("Controle").ToString
             Dim vpPagamento = Pagamento(vpTela)
-            Pagar(vpPagamento, 4.9D, 0, 0, 0, 0, 20)
+            Pagar(vpPagamento, 5.4D, 0, 0, 0, 0, 19.5D)
             Finalizar(vpPagamento)
 
             Dim vpVale = Retaguarda.Ler("SELECT GuidNotaRetorno, ValorUtilizado, TerminalRetorno FROM ValeTroco WHERE NumVale = 5001", "GERAL")
-            Assert.Equal({vpControle, "20", "1"}, {CStr(vpVale(0)), CStr(CDec(vpVale(1))), CStr(vpVale(2))})
+            Assert.Equal({vpControle, "19,5", "1"}, {CStr(vpVale(0)), CStr(CDec(vpVale(1))), CStr(vpVale(2))})
         End Using
     End Sub
 

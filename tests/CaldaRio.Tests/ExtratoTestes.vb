@@ -25,6 +25,19 @@ Public Class ExtratoTestes
         Return vpTela
     End Function
 
+    ' The settlement of the marked titles, paid today, where a voucher payment takes voucher 5001.
+    Private Function ManutencaoComVale5001(byDialogos As Dialogos) As CaldaRio.frmLiquidacaoManutencao
+        byDialogos.Responder(Of CaldaRio.frmValeTroco)(Sub(vpForm)
+                                                            vpForm.txtNumero.Text = "5001"
+                                                            vpForm.AdicionaVale()
+                                                            vpForm.ProcessaEvento(Keys.F3)
+                                                        End Sub)
+        Dim vpManutencao = CaldaRio.My.MyProject.Forms.frmLiquidacaoManutencao
+        vpManutencao.pbDataPgto = Format(Today, "dd/MM/yyyy")
+        vpManutencao.Show()
+        Return vpManutencao
+    End Function
+
     <Fact>
     Public Sub ConsultarMostraAsParcelasEmAbertoComJuroEMultaEImprimeOExtrato()
         Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpMensagens As New FecharMensagens(), vpTela = Extrato()
@@ -78,14 +91,7 @@ Public Class ExtratoTestes
             vpTela.Consultar()
             vpTela.grd.Rows(2).Cells("PgtoComJuro").Value = True
             CaldaRio.PDV.glValorMininoValeTroco = 1
-            vpDialogos.Responder(Of CaldaRio.frmValeTroco)(Sub(vpForm)
-                                                                vpForm.txtNumero.Text = "5001"
-                                                                vpForm.AdicionaVale()
-                                                                vpForm.ProcessaEvento(Keys.F3)
-                                                            End Sub)
-            Dim vpManutencao = CaldaRio.My.MyProject.Forms.frmLiquidacaoManutencao
-            vpManutencao.pbDataPgto = Format(Today, "dd/MM/yyyy")
-            vpManutencao.Show()
+            Dim vpManutencao = ManutencaoComVale5001(vpDialogos)
             Using vpPagamento As New CaldaRio.frmLiquidacaoCadastro
                 vpPagamento.Show()
                 vpPagamento.cmbTipo.SelectedItem = "5 - VALE CREDITO"
@@ -99,6 +105,34 @@ Public Class ExtratoTestes
             Dim vpNovo = CaldaRio.Tests.Retaguarda.Ler("SELECT Valor, Forcli, Obs FROM ValeTroco WHERE NumVale <> 5001", "GERAL")
             Assert.Equal("5 2 Ref.: 5001", CDec(vpNovo(0)) & " " & vpNovo(1) & " " & vpNovo(2))
             Assert.NotEmpty(Directory.GetFiles(Path.Combine(vpCaixa.Pasta.Pasta, "spool"), "*.pdf"))
+        End Using
+    End Sub
+
+    ''' <summary>Deleting the voucher payment, listed below a cash one, releases the voucher.</summary>
+    <Fact>
+    Public Sub ExcluirOPagamentoNoValeLiberaOVale()
+        Using vpCaixa As New Caixa(), vpRetaguarda As New Retaguarda(), vpDialogos As New Dialogos With {.Sim = True}, vpTela = Extrato()
+            vpTela.grd.Rows(0).Cells("PgtoComJuro").Value = True
+            Dim vpManutencao = ManutencaoComVale5001(vpDialogos)
+            Try
+                For Each vpTipo In {"1 - DINHEIRO", "5 - VALE CREDITO"}
+                    Using vpPagamento As New CaldaRio.frmLiquidacaoCadastro
+                        vpPagamento.Show()
+                        vpPagamento.cmbTipo.SelectedItem = vpTipo
+                        vpPagamento.txtValor.Value = 20
+                        vpPagamento.cmdGravar.PerformClick()
+                    End Using
+                Next
+                Assert.Equal("VALE CREDITO", Trim(vpManutencao.grd.Rows(1).Cells("TipoNome").Value))
+
+                vpManutencao.grd.CurrentCell = vpManutencao.grd.Rows(1).Cells("Valor")
+                vpManutencao.cmdExcluir.PerformClick()
+
+                Assert.Equal(1, vpManutencao.grd.RowCount)
+                Assert.Equal("", CaldaRio.Tests.Retaguarda.Ler("SELECT GuidNotaRetorno FROM ValeTroco WHERE NumVale = 5001", "GERAL")(0).ToString)
+            Finally
+                vpManutencao.Close()
+            End Try
         End Using
     End Sub
 

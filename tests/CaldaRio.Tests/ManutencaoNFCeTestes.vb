@@ -232,6 +232,10 @@ Public Class ManutencaoNFCeTestes
             Dim vpCopiar As New CaldaRio.frmCopiarMovimento
             vpCopiar.Show()
             vpCopiar.txtCupom.Text = vpOriginal("Nota").ToString
+            ' Leaving the number with the series still empty finds no sale.
+            vpCopiar.txtSerie.Text = ""
+            vpCopiar.GetType.GetMethod("txtCupom_LostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vpCopiar, {vpCopiar.txtCupom, EventArgs.Empty})
+            Assert.Equal("", vpCopiar.txtInformacoes.Text)
             vpCopiar.txtSerie.Text = vpOriginal("Serie").ToString
             vpCopiar.cmdSalvar.PerformClick()
 

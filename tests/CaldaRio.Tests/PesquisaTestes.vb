@@ -30,4 +30,22 @@ Public Class PesquisaTestes
         End Using
     End Sub
 
+    ''' <summary>The list's SQL command opens with the administrator's password (operator 0's).</summary>
+    <Fact>
+    Public Sub ComandoSQLAbreComASenhaDoAdministrador()
+        Using vpCaixa As New Caixa(), vpDialogos As New Dialogos()
+            Dim vpAbriu As Boolean = False
+            vpDialogos.Responder(Of System.Windows.Forms.Form)(Sub(vpSenha)
+                                                                   vpSenha.Controls.OfType(Of System.Windows.Forms.TextBox).Single.Text = CaldaRio.PDV.SenhaAdministrador()
+                                                                   vpSenha.AcceptButton.PerformClick()
+                                                               End Sub)
+            vpDialogos.Responder(Of CaldaRio.frmPesquisa)(Sub(vpForm) GetType(CaldaRio.frmPesquisa).GetMethod("mnuComandoSQL_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vpForm, {Nothing, EventArgs.Empty}))
+            vpDialogos.Responder(Of CaldaRio.frmPesquisaComando)(Sub(vpForm) vpAbriu = True)
+
+            CaldaRio.PDV.Pesquisar.MontaListaSQL("CALDARIOPRODUTO")
+
+            Assert.True(vpAbriu)
+        End Using
+    End Sub
+
 End Class

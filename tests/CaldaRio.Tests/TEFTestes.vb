@@ -210,6 +210,38 @@ Public Class TEFDiscadoTestes
         End Using
     End Sub
 
+    ''' <summary>A reply of another control waits on disk unprinted; the line's own reply, once there, prints once.</summary>
+    <Fact>
+    Public Sub RespostaDeOutroControleNaoEImpressa()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF()
+            Dim vpLinhas = {"000-000 = CRT", "001-000 = 1111", "003-000 = 2550", "009-000 = 0", "012-000 = 998877", "022-000 = 14122026",
+                            "023-000 = 153045", "028-000 = 1", "029-001 = ""VIA CLIENTE""", "999-999 = 0"}
+            File.WriteAllLines(Resposta, vpLinhas, Text.Encoding.Default)
+            CaldaRio.TEF.glTEFDiscadoRealizado = 2
+            Using vpTroca As New Threading.Timer(Sub()
+                                                     File.WriteAllLines(Resposta & ".tmp", vpLinhas.Select(Function(vpLinha) vpLinha.Replace("1111", "4321")), Text.Encoding.Default)
+                                                     File.Copy(Resposta & ".tmp", Resposta, True)
+                                                 End Sub, Nothing, 3000, Threading.Timeout.Infinite)
+                Assert.True(CaldaRio.TefDiscado.TefVRCRT("venda", 2, 4321, 25.5D, 1, True, "linha-1"))
+            End Using
+
+            Assert.Equal(1, CInt(Caixa.Ler("SELECT COUNT(*) FROM Impressao WHERE ConteudoTipo = 'TEF'")(0)))
+        End Using
+    End Sub
+
+    ''' <summary>The cheque check: CHQ goes to the manager, and the second call confirms the same control with CNF.</summary>
+    <Fact>
+    Public Sub ConsultaDeChequeConfirmaComOControleDoPedido()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF(), vpRotulo As New Label()
+            CaldaRio.TEF.glTEFDiscadoRealizado = 2
+            Dim vpControle As Long = 0
+            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30D, 0, False, vpRotulo))
+            Assert.Equal("CHQ " & vpControle & " valor 3000", vpGerenciador.Pedidos.First())
+            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30D, 1, False, vpRotulo))
+            Assert.Equal("CNF " & vpControle, vpGerenciador.Pedidos.Last())
+        End Using
+    End Sub
+
     ''' <summary>F at the sale screen opens the file exchange's menu, whose 2 runs ADM with the manager and confirms it.</summary>
     <Fact>
     Public Sub FNaVendaAbreOMenuDaTrocaDeArquivosEO2FazOAdministrativo()

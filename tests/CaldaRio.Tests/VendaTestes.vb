@@ -72,4 +72,16 @@ Public Class VendaTestes
         End Using
     End Sub
 
+    ''' <summary>A special price from one unit, set after the item was sold, reprices its one row and says so.</summary>
+    <Fact>
+    Public Sub PrecoDiferenciadoDeUmaUnidadeRemarcaOItemVendido()
+        Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = vpCaixa.Tela()
+            Digitar(vpTela, "7891000100103")
+            dbGeralLite.Execute("INSERT INTO ProdutoPrecoDiferenciado (Controle, Produto, ListaPreco, Quantidade, Valor, PercDesconto, InicioValidade, FimValidade, Unidade) VALUES (1, 1, " & CaldaRio.PDV.glTblPDVTerminal("ListaPreco") & ", 1, 20, 0, '2000/01/01 00:00:00.000', '2099/12/31 00:00:00.000', 'UN')")
+
+            Assert.True(CaldaRio.PDV.GravaPrecoPromocional(CaldaRio.PDV.glTblMovimento("Controle").ToString, 1))
+            Assert.Equal(20D, CDec(Caixa.Ler("SELECT TotalItem FROM MovimentoItem")("TotalItem")))
+        End Using
+    End Sub
+
 End Class
