@@ -20,6 +20,7 @@ Partial Module PDV
         Dim rsLiveCompumate As New SQLiteData.RecordsetSQLite
         Dim rsBeneficioCompumate As New SQLiteData.RecordsetSQLite
         Dim rsCondicao As New SQLiteData.RecordsetSQLite
+        Dim rsAlteracoes As New SQLiteData.RecordsetSQLite
         Dim blEntrouNoDesconto As Boolean
 
         Dim dbValorDesconto, dbCondicaoQuantidadeComprada, dbTotalPromocaoVendidap, dbQuantidadeBarra, dbValorLiquido As Decimal
@@ -28,6 +29,7 @@ Partial Module PDV
         Dim blEntrouPromocaoPrecioFijo As Boolean = False
         Dim dbIdentificador As Long = 0
         Dim inLimiteVendaPromocao As Integer = 0
+        Dim dbAlteracoes As Long = 0
 
         ' Single quotes are doubled because these values are placed inside SQL string literals
         ' built by concatenation.
@@ -134,6 +136,10 @@ Partial Module PDV
             dbCupomLite.Execute("UPDATE MovimentoItem SET ValorDesconto = 0, ValorUnitario = PrecoVenda, ValorUnitarioAux = PrecoVenda, RefProduto = '', TotalItem = (PrecoVenda * QuantidadeCaixa) WHERE Itemcontrole = '" & byMovimento_Controle & "' AND RefProduto LIKE 'COMPUMATE%'")
         End If
         Do While rsCondicaoCompumate.EOF = False
+            ' total_changes() counts the rows this connection has written, so the end of the pass
+            ' can tell whether it wrote any.
+            rsAlteracoes.Open("SELECT total_changes() AS Alteracoes", dbCupomLite, True, 0, 10)
+            dbAlteracoes = rsAlteracoes("Alteracoes")
             '########### Verificação para caso tenha alguma condição com a mesma promoção entao não entrará no próximo IF
             If rsCondicaoCompumate("Identificador") <> dbIdentificador Then
                 dbIdentificador = rsCondicaoCompumate("Identificador")
@@ -678,7 +684,12 @@ Partial Module PDV
             ' The outer recordset is re-queried here instead of advanced, so the loop ends only
             ' when its query returns no rows. Each pass must therefore remove or disqualify the
             ' current offer's rows in TempDescontoCompumate, through DeletaTempDescontoCompumate
-            ' and the temp updates above, or the same offer comes back on the next pass.
+            ' and the temp updates above, or the same offer comes back on the next pass. A pass that
+            ' wrote nothing (no promotion row, quantity short of the condition, no benefit row in
+            ' the sale, a type not handled here) would come back unchanged, so its row is consumed
+            ' as a benefit row of which nothing was used.
+            rsAlteracoes.Requery()
+            If rsAlteracoes("Alteracoes") = dbAlteracoes Then DeletaTempDescontoCompumate(rsCondicaoCompumate("Identificador"), "", 0, rsCondicaoCompumate("Controle"), 0, 0)
             rsCondicaoCompumate.Requery()
         Loop
         ' blEntrouNoDesconto starts False on each call and is only set to True, so one applied

@@ -1002,9 +1002,8 @@ Retorna_0:
                     Loop
                     FileClose(1)
 
-                    ' There is no empty check here: a reply without a 028 line makes CLng raise an
-                    ' error.
-                    If CLng(lCancelamentoRespCodigo) > 0 And lStatus = "CRT" And CLng(lControleVR) = lControle Then
+                    ' A reply without a 028 line counts as no receipt lines.
+                    If Val(lCancelamentoRespCodigo) > 0 And lStatus = "CRT" And CLng(lControleVR) = lControle Then
                         'Cancela Transação'
                         lCancelarTransacao = False
                         PDV.DoEvents()
@@ -1425,7 +1424,7 @@ Retorna_0:
                 PrintLine(1, "002-000 = " & PDV.glNFCe_UltimaNota)
             End If
 
-            PrintLine(1, "003-000 = " & byValor * 100)
+            PrintLine(1, "003-000 = " & Format((byValor * 100), "000"))
 
             PrintLine(1, "999-999 = 0")
             FileClose(1)
@@ -1636,9 +1635,8 @@ Retorna_0:
                     Loop
                     FileClose(1)
 
-                    ' There is no empty check here: a reply without a 028 line makes CLng raise an
-                    ' error.
-                    If CLng(lCancelamentoRespCodigo) > 0 And lStatus = "CHQ" And CLng(lControleVR) = lControle Then
+                    ' A reply without a 028 line counts as no receipt lines.
+                    If Val(lCancelamentoRespCodigo) > 0 And lStatus = "CHQ" And CLng(lControleVR) = lControle Then
                         'Cancela Transação'
                         lCancelarTransacao = False
                         byCaption.text = lCancelamentoRespDescricao
@@ -2219,7 +2217,7 @@ Retorna_0:
         PrintLine(1, "000-000 = PAG")
         PrintLine(1, "001-000 = " & lControle)
         ' The amount is sent in cents, as in the other requests.
-        PrintLine(1, "003-000 = " & byValor * 100)
+        PrintLine(1, "003-000 = " & Format((byValor * 100), "000"))
         PrintLine(1, "999-999 = 0")
         FileClose(1)
 

@@ -63,13 +63,21 @@ Public Class OutrosPagamentosTestes
         End Using
     End Sub
 
-    ''' <summary>The shop's own "take 3, pay 2" on the soap: one of three units is free.</summary>
+    ''' <summary>
+    ''' The shop's own "take 3, pay 2" on the soap: one of three units is free. Made a gift offer
+    ''' whose gift (product 8) is not in the sale, it gives nothing and working it out again ends.
+    ''' </summary>
     <Fact>
     Public Sub PromocaoDaCasaLeveTresPagueDois()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpTela = Vender("3*", "7891000500507")
             Assert.Equal({2.75D}, Itens("ValorDesconto"))
             Assert.Equal({5.5D}, Itens("TotalItem"))
             Assert.Equal(5.5D, Pagamento(vpTela).pbTotalAPagar)
+
+            dbGeralLite.Execute("UPDATE ProdutoScanntech SET Tipo = 'ADICIONAL_REGALO', BeneficioQuantidade = 1, BeneficioBarra = '7891000800805' WHERE Identificador = 1")
+            Dim vpRecalculo = Threading.Tasks.Task.Run(Function() CaldaRio.PDV.GravaDescontoScanntech(CaldaRio.PDV.glTblMovimento("Controle").ToString, ""))
+            Assert.True(vpRecalculo.Wait(30000))
+            Assert.Equal({8.25D}, Itens("TotalItem"))
         End Using
     End Sub
 

@@ -187,7 +187,7 @@ Public Class TEFDiscadoTestes
     End Sub
 
     ''' <summary>
-    ''' An approved reply (a card without receipt lines) becomes the TEFTransacao row of the
+    ''' An approved reply (a card without receipt lines, no 028) becomes the TEFTransacao row of the
     ''' payment line, and the transaction is confirmed with CNF of the same control.
     ''' </summary>
     <Fact>
@@ -195,7 +195,7 @@ Public Class TEFDiscadoTestes
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF()
             File.WriteAllLines(Resposta, {"000-000 = CRT", "001-000 = 4321", "003-000 = 2550", "009-000 = 0", "010-000 = REDE", "011-000 = 11",
                                           "012-000 = 998877", "013-000 = A1B2C3", "018-000 = 03", "022-000 = 14122026", "023-000 = 153045",
-                                          "027-000 = FIN", "028-000 = 0", "030-000 = APROVADA", "040-000 = MASTERCARD", "999-999 = 0"}, Text.Encoding.Default)
+                                          "027-000 = FIN", "030-000 = APROVADA", "040-000 = MASTERCARD", "999-999 = 0"}, Text.Encoding.Default)
             CaldaRio.TEF.glTEFDiscadoRealizado = 2
 
             Assert.True(CaldaRio.TefDiscado.TefVRCRT("venda", 2, 4321, 25.5D, 1, True, "linha-1"))
@@ -229,15 +229,15 @@ Public Class TEFDiscadoTestes
         End Using
     End Sub
 
-    ''' <summary>The cheque check: CHQ goes to the manager, and the second call confirms the same control with CNF.</summary>
+    ''' <summary>The cheque check: CHQ goes to the manager with the amount in cents, and the second call confirms the same control with CNF.</summary>
     <Fact>
     Public Sub ConsultaDeChequeConfirmaComOControleDoPedido()
         Using vpCaixa As New Caixa(), vpMensagens As New FecharMensagens(), vpGerenciador As New GerenciadorTEF(), vpRotulo As New Label()
             CaldaRio.TEF.glTEFDiscadoRealizado = 2
             Dim vpControle As Long = 0
-            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30D, 0, False, vpRotulo))
-            Assert.Equal("CHQ " & vpControle & " valor 3000", vpGerenciador.Pedidos.First())
-            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30D, 1, False, vpRotulo))
+            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30.5D, 0, False, vpRotulo))
+            Assert.Equal("CHQ " & vpControle & " valor 3050", vpGerenciador.Pedidos.First())
+            Assert.True(CaldaRio.TefDiscado.TefVRCHQ("0", 0, vpControle, 30.5D, 1, False, vpRotulo))
             Assert.Equal("CNF " & vpControle, vpGerenciador.Pedidos.Last())
         End Using
     End Sub
